@@ -1,0 +1,4 @@
+Partial Class AssetInspectionForm2
+    Inherits RALBETRA.ufrmTabOne
+
+End Class

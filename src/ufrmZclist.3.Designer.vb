@@ -1,0 +1,72 @@
+Partial Class ufrmZclist
+    Inherits RALBETRA.ufrmTabOne
+
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents AssetNameBox As System.Windows.Forms.TextBox '名称
+    Friend WithEvents ShortNameLabel As System.Windows.Forms.Label
+    Friend WithEvents AssetCodeBox As System.Windows.Forms.TextBox '编号
+    Friend WithEvents CodeLabel As System.Windows.Forms.Label
+    Friend WithEvents DsMain As RALBETRA.dsLibrary
+    Friend WithEvents adtMain As System.Data.OleDb.OleDbDataAdapter
+    Friend WithEvents OleDbCommand2 As System.Data.OleDb.OleDbCommand
+    Friend WithEvents OleDbCommand3 As System.Data.OleDb.OleDbCommand
+    Friend WithEvents OleDbCommand4 As System.Data.OleDb.OleDbCommand
+    Friend WithEvents OleDbCommand1 As System.Data.OleDb.OleDbCommand
+    Friend WithEvents UnitBox As System.Windows.Forms.TextBox
+    Friend WithEvents pnlCheck As System.Windows.Forms.Panel
+    Friend WithEvents ReviewPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents ReviewStatusBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtSHDAT As System.Windows.Forms.TextBox
+    Friend WithEvents txtSHNAM As System.Windows.Forms.TextBox
+    Friend WithEvents txtSHGH As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents TextBox38 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TextBox36 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox37 As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents SpecModelBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents chkView As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents EntryDateBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtSL As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ManufacturerNameBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents SupplierNameBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents txtCD As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents UsageTypeCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents StorageLocationCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents UsageDateBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents UsageDateButton As System.Windows.Forms.Button
+    Friend WithEvents EntryDateButton As System.Windows.Forms.Button
+    Friend WithEvents StorageButton As System.Windows.Forms.Button
+    Friend WithEvents UsageTypeButton As System.Windows.Forms.Button
+    Friend WithEvents DepartmentButton As System.Windows.Forms.Button
+    Friend WithEvents UsageStatusButton As System.Windows.Forms.Button
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents btnCopy As System.Windows.Forms.Button
+    Friend WithEvents tvData As System.Windows.Forms.TreeView
+    Friend WithEvents DepreciationMethodCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents DepreciationRateCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents tabD1 As System.Windows.Forms.TabPage
+    Friend WithEvents ReportButton As System.Windows.Forms.Button
+    Friend WithEvents txtTYPID As System.Windows.Forms.TextBox
+    Friend WithEvents txtTYPBH As System.Windows.Forms.TextBox
+    Friend WithEvents txtTYPNAM As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents button5 As System.Windows.Forms.Button
+End Class
