@@ -103,8 +103,8 @@ Partial Public Class AssetInspectionForm2
         ' states so the next save does not send them again.
         MainAdpt.Update(Mainds, myhashTab("MASTTAB"))
         Mainds.Tables(myhashTab("MASTTAB")).AcceptChanges()
-        AssetGrid.Refresh()
-        AssetGrid.Update()
+        dgvView.Refresh()
+        dgvView.Update()
         Return True
     End Function
 #End Region
@@ -311,7 +311,7 @@ Partial Public Class AssetInspectionForm2
     End Sub
 
     '离职人员
-    Private Sub btnLJBX_Click(sender As System.Object, e As System.EventArgs) Handles btnLJBX.Click
+    Private Sub btnLJBX_Click(sender As System.Object, e As System.EventArgs) Handles AccumulateButton.Click
         ' The same open-loan filter, narrowed to borrowers whose Employees row has a leaving date
         ' filled in.
         Buildwhe = "(isnull(JYSL,0)>isnull(GHSL,0)) and (EMPID in (select SYSBH from Employees where (ZZZT=N'在职') and (isnull(離職日期,'')<>'')))"
@@ -328,16 +328,16 @@ Partial Public Class AssetInspectionForm2
     End Sub
 
     '用于改变它与明细表不同的背景颜色(只是突出显示)
-    Private Sub dgvView_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles AssetGrid.CellFormatting
+    Private Sub dgvView_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvView.CellFormatting
         '检查数据合法性
-        If AssetGrid.Rows(e.RowIndex).Cells("JYSL") Is Nothing Or AssetGrid.Rows(e.RowIndex).Cells("GHSL") Is Nothing Or AssetGrid.Rows(e.RowIndex).Cells("WGHSL") Is Nothing Or AssetGrid.Rows(e.RowIndex).Cells("GHRQ") Is Nothing Then GoTo lnExit
+        If dgvView.Rows(e.RowIndex).Cells("JYSL") Is Nothing Or dgvView.Rows(e.RowIndex).Cells("GHSL") Is Nothing Or dgvView.Rows(e.RowIndex).Cells("WGHSL") Is Nothing Or dgvView.Rows(e.RowIndex).Cells("GHRQ") Is Nothing Then GoTo lnExit
 
         ' Pink marks a loan not fully returned whose return date is today or earlier. The dates
         ' are yyyy-MM-dd text, so comparing the strings follows date order. Fully returned rows
         ' are Khaki.
-        If AssetGrid.Rows(e.RowIndex).Cells("JYSL").Value > AssetGrid.Rows(e.RowIndex).Cells("GHSL").Value And sysUtils.readValue(AssetGrid.Rows(e.RowIndex).Cells("GHRQ").Value, "") <= Format(Date.Today, "yyyy-MM-dd") Then
+        If dgvView.Rows(e.RowIndex).Cells("JYSL").Value > dgvView.Rows(e.RowIndex).Cells("GHSL").Value And sysUtils.readValue(dgvView.Rows(e.RowIndex).Cells("GHRQ").Value, "") <= Format(Date.Today, "yyyy-MM-dd") Then
             e.CellStyle.BackColor = Color.Pink
-        ElseIf AssetGrid.Rows(e.RowIndex).Cells("JYSL").Value = AssetGrid.Rows(e.RowIndex).Cells("GHSL").Value Then
+        ElseIf dgvView.Rows(e.RowIndex).Cells("JYSL").Value = dgvView.Rows(e.RowIndex).Cells("GHSL").Value Then
             e.CellStyle.BackColor = Color.Khaki
         End If
 

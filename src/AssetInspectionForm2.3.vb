@@ -4,7 +4,7 @@ Imports MicoLibrary.sysUtils
 Partial Public Class AssetInspectionForm2
     Inherits ufrmTabOne
 
-    Private Sub btnXcg_Click(sender As System.Object, e As System.EventArgs) Handles btnXcg.Click
+    Private Sub btnXcg_Click(sender As System.Object, e As System.EventArgs) Handles ReturnButton.Click
         Dim fg As New ufrmShowtip
         fg.thisCheck = False
         fg.thisImport = True
@@ -44,23 +44,23 @@ Partial Public Class AssetInspectionForm2
     End Sub
 
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
-        If AssetGrid.CurrentRow Is Nothing Then
+        If dgvView.CurrentRow Is Nothing Then
             Exit Sub
         End If
 
         Dim ys1 As New ufrmXCd
-        ys1.lbITEMID.Text = readValue(AssetGrid.CurrentRow.Cells("SYSBH").Value, "")
-        ys1.lbZCID.Text = readValue(AssetGrid.CurrentRow.Cells("ZCID").Value, "")
-        ys1.txtZCMC.Text = readValue(AssetGrid.CurrentRow.Cells("ZCMC").Value, "")
+        ys1.lbITEMID.Text = readValue(dgvView.CurrentRow.Cells("SYSBH").Value, "")
+        ys1.lbZCID.Text = readValue(dgvView.CurrentRow.Cells("ZCID").Value, "")
+        ys1.txtZCMC.Text = readValue(dgvView.CurrentRow.Cells("ZCMC").Value, "")
 
         Dim st1 As String
-        st1 = readValue(AssetGrid.CurrentRow.Cells("JYSL").Value, "")
+        st1 = readValue(dgvView.CurrentRow.Cells("JYSL").Value, "")
         ' A blank quantity becomes "0" so CDbl below does not fail.
         st1 = IIf(st1 = "", "0", st1)
         ys1.txtJYSL.Text = readValue(st1, "")
 
         Dim st2 As String
-        st2 = readValue(AssetGrid.CurrentRow.Cells("GHSL").Value, "")
+        st2 = readValue(dgvView.CurrentRow.Cells("GHSL").Value, "")
         st2 = IIf(st2 = "", "0", st2)
         ys1.txtGHSL.Text = readValue(st2, "")
 
@@ -75,16 +75,16 @@ Partial Public Class AssetInspectionForm2
             ssql = "update tbzcjc set ghsl=isnull(ghsl,0)+" & Val(sysUtils.pubStrTmp1).ToString(Globalization.CultureInfo.InvariantCulture)  '归还数量
             ssql += ",ghmc=" & AddYh(sysUtils.pubEmpNam, 3)
             ssql += ",sjghrq=" & AddYh(Format(Today, "yyyy-MM-dd"), 3)  '实际归还日期
-            ssql += " where sysbh=0" & Val(readValue(AssetGrid.CurrentRow.Cells("SYSBH").Value, "")).ToString(Globalization.CultureInfo.InvariantCulture)
+            ssql += " where sysbh=0" & Val(readValue(dgvView.CurrentRow.Cells("SYSBH").Value, "")).ToString(Globalization.CultureInfo.InvariantCulture)
 
             ExecSQL(ssql, False, Nothing, True, Nothing)
 
             ' The grid row is updated in place to match the saved values instead of being
             ' reloaded.
-            AssetGrid.CurrentRow.Cells("GHSL").Value = (AssetGrid.CurrentRow.Cells("GHSL").Value + CDbl(sysUtils.pubStrTmp1)).ToString  '归还数量
-            AssetGrid.CurrentRow.Cells("WGHSL").Value = sysUtils.pubStrTmp2  '未归还数量
-            AssetGrid.CurrentRow.Cells("GHMC").Value = sysUtils.pubEmpNam
+            dgvView.CurrentRow.Cells("GHSL").Value = (dgvView.CurrentRow.Cells("GHSL").Value + CDbl(sysUtils.pubStrTmp1)).ToString  '归还数量
+            dgvView.CurrentRow.Cells("WGHSL").Value = sysUtils.pubStrTmp2  '未归还数量
+            dgvView.CurrentRow.Cells("GHMC").Value = sysUtils.pubEmpNam
         End If
-        AssetGrid.Refresh()
+        dgvView.Refresh()
     End Sub
 End Class

@@ -58,7 +58,7 @@ Partial Public Class AssetInspectionForm2
         pnlBottomts.SendToBack()
     End Sub
 
-    Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AssetCodeBox.KeyDown, txtZCMC.KeyDown, txtDW.KeyDown, txtGGXH.KeyDown, txtMEMO.KeyDown
+    Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AssetCodeBox.KeyDown, AssetNameBox.KeyDown, txtDW.KeyDown, txtGGXH.KeyDown, txtMEMO.KeyDown
         Try
             If e.KeyValue = 13 Or e.KeyValue = 40 Then
                 Me.SelectNextControl(CType(sender, Control), True, True, True, False)
@@ -162,8 +162,8 @@ Partial Public Class AssetInspectionForm2
             drstmp.Delete()
             edtForm.MainAdpt.Update(edtForm.Mainds, myhashTab("MASTTAB"))
             edtForm.Mainds.Tables.Item(myhashTab("MASTTAB")).AcceptChanges()
-            AssetGrid.Refresh()
-            AssetGrid.Update()
+            dgvView.Refresh()
+            dgvView.Update()
             Return True
         Else
             Return False

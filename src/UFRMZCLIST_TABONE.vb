@@ -247,11 +247,11 @@ Partial Public Class ufrmZclist
         End If
     End Sub
 
-    Private Sub btnRZRQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRZRQ.Click
+    Private Sub btnRZRQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EntryDateButton.Click
         showDat(EntryDateBox)
     End Sub
 
-    Private Sub btnSYRQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSYRQ.Click
+    Private Sub btnSYRQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsageDateButton.Click
         showDat(UsageDateBox)
     End Sub
 
@@ -259,7 +259,7 @@ Partial Public Class ufrmZclist
     ''' After editing the lookup list, the combo is reloaded and the previous text reselected. If
     ''' that entry was removed, IndexOf returns -1 and the selection is cleared.
     ''' </summary>
-    Private Sub btnCFDD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCFDD.Click
+    Private Sub btnCFDD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StorageButton.Click
         Dim myForm As New ufrmType
 
 
@@ -276,7 +276,7 @@ Partial Public Class ufrmZclist
         StorageLocationCombo.SelectedIndex = StorageLocationCombo.Items.IndexOf(strtmp)
     End Sub
 
-    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJFFX.Click
+    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllocateButton.Click
         Dim myForm As New ufrmType
         myForm.SQLF = readValue("计费方向", ShowTyp)
         myForm.COL1 = readValue("备注", ShowTyp)
@@ -289,7 +289,7 @@ Partial Public Class ufrmZclist
         getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, pubTempHash2, AllocationTypeComboBox)
     End Sub
 
-    Private Sub btnJJYT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJJYT.Click
+    Private Sub btnJJYT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsageTypeButton.Click
         Dim myForm As New ufrmType
         Dim strtmp As String
         myForm.SQLF = readValue("经济用途", ShowTyp)
@@ -322,7 +322,7 @@ Partial Public Class ufrmZclist
         txt2CZ.Text = readValue(DsMain.Tables(myhashTab("MASTTAB").ToString).Compute("sum(YCZ)", ""), "")
     End Sub
 
-    Private Sub btnBDFS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBDFS.Click
+    Private Sub btnBDFS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DepartmentButton.Click
         Dim myForm As New ufrmType
         myForm.SQLF = readValue("变动方式", ShowTyp)
         myForm.COL1 = readValue("备注", ShowTyp)

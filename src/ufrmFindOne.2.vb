@@ -10,10 +10,10 @@ Partial Public Class ufrmFindOne
 
     Private txtDat As TextBox
 
-    Friend edtForm As TFrmEdit
+    Friend edtForm As New TFrmEdit
     Friend myhashTab As Hashtable
 
-    Private Sub ufrmFindOne_Load(sender As Object, e As EventArgs)
+    Private Sub ufrmFindOne_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim j As Integer
         For i = 0 To cmsMenu.Items.Count - 1

@@ -10,7 +10,7 @@ Partial Public Class ufrmFindOne
     Friend picSign3 As System.Windows.Forms.PictureBox
     Friend picSign4 As System.Windows.Forms.PictureBox
 
-    Private Sub ufrmFindOne_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ufrmFindOne_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Single-element array, because the table key is the one MASTKEY column.
         Dim dColArr(0) As System.Data.DataColumn
         oInitData()

@@ -1,11 +1,11 @@
 Imports System.Data.OleDb
-Imports TalrovelLibrary
-Imports TalrovelLibrary.sysUtils
+Imports MicoLibrary
+Imports MicoLibrary.sysUtils
 Imports Model
 Imports Microsoft.Reporting.WinForms
 
 Partial Public Class ufrmFindOne
-    Inherits TalrovelLibrary.ufrmCommon
+    Inherits MicoLibrary.ufrmCommon
 
     Partial Public Class TFrmEdit
         Implements Model.IEditForm
@@ -81,7 +81,7 @@ Partial Public Class ufrmFindOne
         ''' Refuses to save when the record matches any HJn_XGLIMIT condition. Otherwise it makes
         ''' sure the record has a number and saves it.
         ''' </summary>
-        Function SavData(ByVal intBH As Long) As Boolean
+        Function SavData(ByVal intBH As Long) As Boolean Implements Model.IEditForm.SavData
             Dim mySQLwhere As String = ""
             Dim StrCURD As String = ""
             Dim FrmTemp As Form = ufrmMain
@@ -116,7 +116,7 @@ Partial Public Class ufrmFindOne
             FrmEdit.lbSysbh.Text = mySQLwhere : Return False
         End Function
 
-        Function SysSetup() As Boolean
+        Function SysSetup() As Boolean Implements Model.IEditForm.SysSetup
             Dim FrmTemp As Form = ufrmMain
             Dim FrmEdit As ufrmFindOne = ufrmMain.ActiveMdiChild
             pubTempHash1.Clear()
@@ -127,13 +127,13 @@ Partial Public Class ufrmFindOne
                 pubTempHash1.Add(FrmEdit.myhashTab.Keys(intI), FrmEdit.myhashTab.Values(intI))
             Next
             pubStrTmp1 = FrmEdit.myhashTab("MGRDTAB")
-            Dim ufrmSX As New TalrovelLibrary.ufrmSX
+            Dim ufrmSX As New MicoLibrary.ufrmSX
             ufrmSX.Tag = FrmEdit.Tag
             ufrmSX.ShowDialog()
             Return True
         End Function
 
-        Function SavFormat(ByVal blDel As Boolean, ByVal grdView As DataGridView) As Boolean
+        Function SavFormat(ByVal blDel As Boolean, ByVal grdView As DataGridView) As Boolean Implements Model.IEditForm.SavFormat
             Dim FrmTemp As Form = ufrmMain
             Dim FrmEdit As ufrmFindOne = ufrmMain.ActiveMdiChild
             If pubRead1 IsNot Nothing Then pubRead1.Close()
@@ -146,7 +146,7 @@ Partial Public Class ufrmFindOne
             Return True
         End Function
 
-        Function RefreshScreen() As Boolean
+        Function RefreshScreen() As Boolean Implements Model.IEditForm.RefreshScreen
             Dim FrmTemp As Form = ufrmMain
             Dim FrmEdit As ufrmFindOne = ufrmMain.ActiveMdiChild
             ' The load handler runs again before oRefresh.

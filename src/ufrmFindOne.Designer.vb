@@ -1,5 +1,7 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class ufrmFindOne
     Inherits MicoLibrary.ufrmCommon
+    Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Button7 As System.Windows.Forms.Button
     Friend WithEvents pnlMain As System.Windows.Forms.Panel

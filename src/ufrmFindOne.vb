@@ -1,8 +1,8 @@
-Imports TalrovelLibrary
-Imports TalrovelLibrary.modMain
+Imports MicoLibrary
+Imports MicoLibrary.modMain
 
 Partial Public Class ufrmFindOne
-    Inherits TalrovelLibrary.ufrmCommon
+    Inherits MicoLibrary.ufrmCommon
 
     Protected Friend WithEvents tcMain As System.Windows.Forms.TabControl
     Protected Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
@@ -38,7 +38,7 @@ Partial Public Class ufrmFindOne
     ''' Activated fires each time the form regains focus, so the window is re-maximized on every
     ''' return to it, even after the user restored it.
     ''' </summary>
-    Private Sub ufrmFindOne_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ufrmFindOne_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         edtForm.FormKind = 1
         Me.WindowState = FormWindowState.Maximized
         ' Raises the calendar above the grid and panels so it is not hidden behind them when

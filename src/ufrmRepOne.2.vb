@@ -5,7 +5,7 @@ Imports MicoLibrary.sysUtils
 Partial Public Class ufrmRepOne
     Inherits MicoLibrary.ufrmCommon
 
-    Friend edtForm As TFrmEdit
+    Friend edtForm As New TFrmEdit
     Friend myhashTab As System.Collections.Hashtable
     Friend BillState As TBillState
     Friend picSign1 As System.Windows.Forms.PictureBox
@@ -13,7 +13,7 @@ Partial Public Class ufrmRepOne
     Friend picSign3 As System.Windows.Forms.PictureBox
     Friend picSign4 As System.Windows.Forms.PictureBox
 
-    Private Sub ufrmRepOne_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ufrmRepOne_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         Dim j As Integer
 
@@ -220,7 +220,7 @@ Partial Public Class ufrmRepOne
         End If
     End Sub
 
-    Private Sub ufrmRepOne_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ufrmRepOne_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         Dim colKey(0) As DataColumn
 
         oInitData()

@@ -73,7 +73,7 @@ Partial Public Class ufrmRepOne
     ''' first shown. A user who restores or shrinks the window gets it maximized again on returning
     ''' to it.
     ''' </summary>
-    Private Sub ufrmRepOne_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ufrmRepOne_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' The value is reassigned on every activation rather than once at load.
         edtForm.FormKind = 1
         Me.WindowState = FormWindowState.Maximized

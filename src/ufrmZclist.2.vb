@@ -198,7 +198,7 @@ Partial Public Class ufrmZclist
     End Sub
 
     Private Sub txt_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
-        Handles txtZCMC.KeyDown, AssetCodeBox.KeyDown, txtDW.KeyDown, txtGGXH.KeyDown, txtMEMO.KeyDown
+        Handles AssetNameBox.KeyDown, AssetCodeBox.KeyDown, UnitBox.KeyDown, SpecModelBox.KeyDown, txtMEMO.KeyDown
 
         '将回车键＝》Tab
         Try

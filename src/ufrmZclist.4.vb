@@ -10,7 +10,7 @@ Partial Public Class ufrmZclist
     ''' reselect the previous text. If that text is gone, IndexOf gives -1 and the selection is
     ''' cleared.
     ''' </summary>
-    Private Sub btnSYZT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSYZT.Click
+    Private Sub btnSYZT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsageStatusButton.Click
         Dim frm As New ufrmType
         frm.SQLF = readValue("运行状态", ShowTyp)
         frm.COL1 = readValue("备注", ShowTyp)
@@ -49,7 +49,7 @@ Partial Public Class ufrmZclist
 
     End Sub
 
-    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYZTZ.Leave
+    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdjustmentTextBox.Leave
 
     End Sub
     '计提折旧 改 现值
@@ -150,7 +150,7 @@ Partial Public Class ufrmZclist
     End Sub
     Private Sub txtEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
         txtSL.KeyPress, txtJE.KeyPress, UnitPriceTextBox.KeyPress, _
-        txtYZTZ.KeyPress, WorkloadTextBox.KeyPress, PriorValueTextBox.KeyPress, _
+        AdjustmentTextBox.KeyPress, WorkloadTextBox.KeyPress, PriorValueTextBox.KeyPress, _
         ReplacementRateTextBox.KeyPress, DepreciationTextBox.KeyPress, DepreciationPeriodTextBox.KeyPress, txtYZ.KeyPress, txtEXP2.KeyPress, _
         txt1JZ.KeyPress, txt1DJ.KeyPress, txt1JE.KeyPress, txt1SL.KeyPress
 
@@ -181,7 +181,7 @@ Partial Public Class ufrmZclist
     End Sub
     '管理
     Private Sub DelDate_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
-        txtRZRQ.KeyPress, txtSYRQ.KeyPress, txtJTQJ.KeyPress
+        EntryDateBox.KeyPress, UsageDateBox.KeyPress, JtqjDateBox.KeyPress
         ' Backspace clears the whole date. A digit is swallowed and the box is passed to showDat.
         ' Every other key is swallowed.
         If CStr(e.KeyChar) = vbBack Then
@@ -245,8 +245,8 @@ Partial Public Class ufrmZclist
         DepreciationPeriodTextBox.Text = IIf(JointDepreciationCheckBox.Checked, Format(dblZYNX * dblZCJMotnh, "0"), "0")
     End Sub
 
-    Private Sub leaveDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRZRQ.Leave, _
-        txtSYRQ.Leave, txtJTQJ.Leave
+    Private Sub leaveDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles EntryDateBox.Leave, _
+        UsageDateBox.Leave, JtqjDateBox.Leave
         ' Only the length of 10 (yyyy-MM-dd) is checked, not the content. Empty is allowed.
         If DirectCast(sender, System.Windows.Forms.TextBox).Text.Length <> 10 And DirectCast(sender, System.Windows.Forms.TextBox).Text.Trim <> "" Then
             MsgBox(readValue("日期格式不正确(正确格式:xxxx-xx-xx),请点击栏位旁边的三角按钮重新选择日期", ShowTyp))
@@ -255,7 +255,7 @@ Partial Public Class ufrmZclist
     End Sub
 #End Region
     '栏目查询
-    Private Sub btnXlb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXlb.Click
+    Private Sub btnXlb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
         Call Me.txtTYPNAM_DoubleClick(Me.txtTYPNAM, e)
     End Sub
 

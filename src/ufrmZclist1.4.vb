@@ -203,7 +203,7 @@ Partial Public Class ufrmZclist1
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'存放位置'", True, sysUtils.pubTempHash2, Me.cmbCFDD)
     End Sub
 
-    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJFFX.Click
+    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointsDistributeButton.Click
 
         Dim frm As New ufrmType
         frm.SQLF = sysUtils.readValue("计费方向", sysUtils.ShowTyp)

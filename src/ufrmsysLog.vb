@@ -63,8 +63,8 @@ Public Class ufrmsysLog
     Friend Overrides Function oSavData() As Boolean
         If edtForm.Mainds.Tables(myhashTab("MASTTAB").ToString.Trim).Rows.Count > 0 Then
             edtForm.Mainds.Tables(myhashTab("MASTTAB").ToString.Trim).GetChanges()
-            edtForm.MainAdpt().ContinueUpdateOnError = False
-            edtForm.MainAdpt().Update(edtForm.Mainds, myhashTab("MASTTAB").ToString.Trim)
+            edtForm.MainAdpt.ContinueUpdateOnError = False
+            edtForm.MainAdpt.Update(edtForm.Mainds, myhashTab("MASTTAB").ToString.Trim)
         End If
         Return True
     End Function
