@@ -1,0 +1,5 @@
+Namespace Global.MicoLibrary
+    Public Class ufrmAdvance
+        Inherits Form
+    End Class
+End Namespace

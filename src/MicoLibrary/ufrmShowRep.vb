@@ -1,0 +1,5 @@
+Namespace Global.MicoLibrary
+    Public Class ufrmShowRep
+        Inherits Form
+    End Class
+End Namespace

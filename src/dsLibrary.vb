@@ -1,0 +1,3 @@
+Public Class dsLibrary
+    Inherits DataSet
+End Class

@@ -1,0 +1,3 @@
+Public Class ufrmCwParam
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class ufrmXBak
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class ufrmXCsh
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class ufrmXLck
+    Inherits Form
+End Class

@@ -1,0 +1,3 @@
+Public Class ufrmXPwd
+    Inherits Form
+End Class

@@ -1,0 +1,106 @@
+Imports System.Reflection
+Imports Npgsql
+
+''' <summary>A fresh PostgreSQL database made from the shipped schema, and the program's connection pointed at it.</summary>
+Public Module TestDb
+    Public ReadOnly Property Host As String
+        Get
+            Return If(Environment.GetEnvironmentVariable("PGHOST"), "localhost")
+        End Get
+    End Property
+
+    Public Function AdminConnString(ByVal db As String) As String
+        Return "Host=" & Host & ";Username=sa;Password=SA;Database=" & db & ";Pooling=false"
+    End Function
+
+    ''' <summary>Drops and re-creates the database from JTERP_Data.sql, then points pubConn at it.</summary>
+    Public Sub Fresh(Optional ByVal db As String = "jterp1_test")
+        If pubConn.State <> ConnectionState.Closed Then pubConn.Close()
+        NpgsqlConnection.ClearAllPools()
+        Using conn As New NpgsqlConnection(AdminConnString("postgres"))
+            conn.Open()
+            Using cmd As New NpgsqlCommand("drop database if exists " & db & " with (force)", conn)
+                cmd.ExecuteNonQuery()
+            End Using
+            Using cmd As New NpgsqlCommand("create database " & db & " encoding 'UTF8' template template0", conn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Using conn As New NpgsqlConnection(AdminConnString(db))
+            conn.Open()
+            Using cmd As New NpgsqlCommand(IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JTERP_Data.sql")), conn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        pubConn.ConnectionString = "Provider=SQLOLEDB;Data Source=" & Host & ";Password=SA;User ID=SA;Initial Catalog=" & db & ";ConnectionTimeout=0"
+        pubShareHash.Clear()
+        pubEmpNo = "SYS01" : pubEmpNam = "系统管理员" : pubEmpTrant = "1" : ShowTyp = ""
+    End Sub
+
+    ''' <summary>First column of the first row of a query, run straight on the test database.</summary>
+    Public Function Scalar(ByVal sql As String, Optional ByVal db As String = "jterp1_test") As Object
+        Using conn As New NpgsqlConnection(AdminConnString(db))
+            conn.Open()
+            Using cmd As New NpgsqlCommand(sql, conn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+End Module
+
+''' <summary>While alive, closes every message box the code shows and keeps its text; answers come from Answers.</summary>
+Public Class MsgBoxes
+    Implements IDisposable
+    Public ReadOnly Texts As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Private WithEvents tmr As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        tmr.Start()
+    End Sub
+
+    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.GetType.Name.StartsWith("MessageBox") Then
+                Dim fld As FieldInfo = frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Texts.Add(If(fld Is Nothing, frm.Text, CStr(fld.GetValue(frm))))
+                frm.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    Public ReadOnly Property All As String
+        Get
+            Return String.Join("|", Texts)
+        End Get
+    End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Stop()
+        tmr.Dispose()
+    End Sub
+End Class
+
+''' <summary>Calls a private member of the program's own code, as the control it handles would.</summary>
+Public Module Ui
+    Public Function Invoke(ByVal target As Object, ByVal method As String, ParamArray args() As Object) As Object
+        Dim t As Type = target.GetType
+        Do While t IsNot Nothing
+            Dim m As MethodInfo = t.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If m IsNot Nothing Then Return m.Invoke(target, args)
+            t = t.BaseType
+        Loop
+        Throw New MissingMethodException(target.GetType.Name, method)
+    End Function
+
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = target.GetType
+        Do While t IsNot Nothing
+            Dim f As FieldInfo = t.GetField("_" & name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If f Is Nothing Then f = t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return f.GetValue(target)
+            t = t.BaseType
+        Loop
+        Throw New MissingFieldException(target.GetType.Name, name)
+    End Function
+End Module
