@@ -134,46 +134,236 @@ Namespace Global.MicoLibrary
             If frm IsNot Nothing Then frm.Cursor = Cursors.Default
         End Sub
 
-        Public Function ParseBH(ByVal tag As Object, ByVal blLast As Boolean) As String
-            Return ""
+        ''' <summary>A parameter for new SQL, bound by position to its "?".</summary>
+        Private Function NewPar(ByVal value As Object) As OleDbParameter
+            Dim par As New OleDbParameter
+            par.OleDbType = If(TypeOf value Is Integer, OleDbType.Integer, OleDbType.VarChar)
+            par.Value = value
+            Return par
         End Function
 
+        Private Function GetTable(ByVal strSQL As String, ByVal ParamArray values() As Object) As DataTable
+            Dim tab As New DataTable
+            Using adp As New OleDbDataAdapter(strSQL, pubConn)
+                For Each v As Object In values
+                    adp.SelectCommand.Parameters.Add(NewPar(v))
+                Next
+                adp.Fill(tab)
+            End Using
+            Return tab
+        End Function
+
+        ''' <summary>Tree node tags are "code@id": True gives the id, False the code; "" for no tag.</summary>
+        Public Function ParseBH(ByVal tag As Object, ByVal blLast As Boolean) As String
+            Dim parts() As String = readValue(tag, "").Split("@"c)
+            Return If(blLast, parts(parts.Length - 1), parts(0)).Trim
+        End Function
+
+        ''' <summary>Adds the nodes of a tree view (columns SYSID, PREID, TYPBH code, TYPNAM name) whose PREID is intPre.</summary>
         Public Sub ReadNode(ByVal nodes As TreeNodeCollection, ByVal intPre As Integer, ByVal strView As String, ByVal strWhere As String)
+            AddNodes(nodes, GetTable("select * from " & strView & " where (preid=?)" & returnStr(strWhere.Trim = "", "", " and " & strWhere) & " order by typbh", intPre), 0)
         End Sub
 
+        ''' <summary>Loads every level of the tree under the nodes already there.</summary>
         Public Sub ReadChild(ByVal nodes As TreeNodeCollection, ByVal intPre As Integer, ByVal strView As String)
+            AddChildren(nodes, GetTable("select * from " & strView & " order by typbh"))
         End Sub
 
+        Private Sub AddChildren(ByVal nodes As TreeNodeCollection, ByVal tab As DataTable)
+            For Each nod As TreeNode In nodes
+                AddNodes(nod.Nodes, New DataView(tab, "preid=" & Val(ParseBH(nod.Tag, True)), "", DataViewRowState.CurrentRows).ToTable, 2)
+                AddChildren(nod.Nodes, tab)
+            Next
+        End Sub
+
+        Private Sub AddNodes(ByVal nodes As TreeNodeCollection, ByVal tab As DataTable, ByVal intImage As Integer)
+            For Each row As DataRow In tab.Rows
+                Dim nod As TreeNode = nodes.Add(readValue(row("typnam"), ShowTyp).Trim)
+                nod.Tag = readValue(row("typbh"), "").Trim & "@" & readValue(row("sysid"), "")
+                nod.ImageIndex = intImage : nod.SelectedImageIndex = intImage + 1
+            Next
+        End Sub
+
+        ''' <summary>Shows the image stored in strTable.strField of the row whose strKey is strValue; no row or no bytes clears it.</summary>
         Public Sub showPicout(ByVal pic As PictureBox, ByVal strTable As String, ByVal strField As String, ByVal strKey As String, ByVal strValue As String)
+            Dim tab As DataTable = GetTable("select " & strField & " from " & strTable & " where cast(" & strKey & " as varchar(50))=?", readValue(strValue, "").Trim)
+            pic.Image = Nothing
+            If tab.Rows.Count = 0 OrElse IsDBNull(tab.Rows(0)(0)) Then Exit Sub
+            pic.Image = Image.FromStream(New IO.MemoryStream(CType(tab.Rows(0)(0), Byte())))
         End Sub
 
+        ''' <summary>Confidential columns: 1 quantity (…SL, 数量), 2 price or value (DJ JE YZ YCZ ZJ ZCJZ JZ, 价/金额), 0 other.</summary>
+        Friend Function BaomiKind(ByVal strCol As String) As Integer
+            strCol = readValue(strCol, "").Trim.ToUpper
+            If strCol.EndsWith("SL") Or strCol.Contains("数量") Or strCol.Contains("數量") Then Return 1
+            If Array.IndexOf({"DJ", "JE", "YZ", "YCZ", "ZJ", "ZCJZ", "JZ"}, strCol) >= 0 Or strCol.Contains("价") Or strCol.Contains("價") Or strCol.Contains("金额") Or strCol.Contains("金額") Then Return 2
+            Return 0
+        End Function
+
+        ''' <summary>
+        ''' Builds the grid's columns from the layout saved in tbsysgridfmt for (bh, strTab, strEmpNo); strCond, when it is
+        ''' a predicate "(…)", filters the saved rows. Without a saved layout a bound grid gets one column per data column
+        ''' and an unbound one keeps its columns. blHideQT/blHideJG hide the quantity/price columns (BaomiKind).
+        ''' </summary>
         Public Sub initGridColumns(ByVal bh As Long, ByVal strTab As String, ByVal grid As DataGridView, ByVal strEmpNo As String, ByVal blMulti As Boolean, ByVal strCond As String, ByVal blHideQT As Boolean, ByVal blHideJG As Boolean, ByVal blFlag As Boolean)
+            Dim tab As DataTable = GetTable("select * from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)" & returnStr(readValue(strCond, "").Trim.StartsWith("("), " and " & strCond, "") & " order by colidx", bh.ToString, readValue(strTab, "").Trim, strEmpNo)
+            Dim col As DataGridViewColumn
+            If tab.Rows.Count > 0 Then
+                grid.AutoGenerateColumns = False
+                grid.Columns.Clear()
+                For Each row As DataRow In tab.Rows
+                    col = New DataGridViewTextBoxColumn
+                    col.Name = readValue(row("colnam"), "").Trim : col.DataPropertyName = col.Name
+                    col.HeaderText = readValue(row("coltitle"), ShowTyp).Trim
+                    col.Width = CInt(row("colwidth")) : col.Visible = readValue(row("isshow"), "") = "1"
+                    grid.Columns.Add(col)
+                Next
+                For Each row As DataRow In tab.Rows
+                    grid.Columns(readValue(row("colnam"), "").Trim).DisplayIndex = Math.Min(CInt(row("colidx")), grid.Columns.Count - 1)
+                Next
+                For Each row As DataRow In tab.Rows
+                    grid.Columns(readValue(row("colnam"), "").Trim).Frozen = readValue(row("frozen"), "") = "1"
+                Next
+            ElseIf grid.Columns.Count = 0 Then
+                Dim dt As DataTable = If(TypeOf grid.DataSource Is DataSet, CType(grid.DataSource, DataSet).Tables(grid.DataMember), TryCast(grid.DataSource, DataTable))
+                If dt IsNot Nothing Then
+                    For Each dc As DataColumn In dt.Columns
+                        col = New DataGridViewTextBoxColumn
+                        col.Name = dc.ColumnName : col.DataPropertyName = dc.ColumnName : col.HeaderText = readValue(dc.ColumnName, ShowTyp)
+                        grid.Columns.Add(col)
+                    Next
+                End If
+            End If
+            For Each col In grid.Columns
+                If (blHideQT And BaomiKind(col.Name) = 1) Or (blHideJG And BaomiKind(col.Name) = 2) Then col.Visible = False
+            Next
         End Sub
 
-        Public Sub ModInit(ByVal strBH As String, ByRef hashMod As Hashtable)
-        End Sub
-
-        Public Sub iniShowform(ByVal hashMod As Hashtable)
-        End Sub
-
-        Public Sub ShowValue(ByVal conTmp As Control, ByVal frm As Form, ByVal grid As DataGridView, ByVal intStart As Integer)
-        End Sub
-
-        Public Sub dgvMouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
-        End Sub
-
+        ''' <summary>Saves the grid's column layout (title, width, order, frozen, shown) for initGridColumns, or deletes it when blDel.</summary>
         Public Sub saveGridFormat(ByVal strBH As String, ByVal strTab As String, ByVal strEmpNo As String, ByVal strGrid As String, ByVal cols As DataGridViewColumnCollection, ByVal blDel As Boolean)
+            OpenConn()
+            Dim comm As New OleDbCommand("delete from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)", pubConn)
+            For Each v As Object In {strBH.Trim, strTab.Trim, strEmpNo}
+                comm.Parameters.Add(NewPar(v))
+            Next
+            comm.ExecuteNonQuery()
+            If blDel Then Exit Sub
+            For Each col As DataGridViewColumn In cols
+                comm = New OleDbCommand("insert into tbsysgridfmt (bh,tabnam,empno,colnam,coltitle,colwidth,colidx,frozen,isshow) values (?,?,?,?,?,?,?,?,?)", pubConn)
+                For Each v As Object In {strBH.Trim, strTab.Trim, strEmpNo, returnStr(col.DataPropertyName = "", col.Name, col.DataPropertyName), col.HeaderText, col.Width, col.DisplayIndex, If(col.Frozen, 1, 0), If(col.Visible, 1, 0)}
+                    comm.Parameters.Add(NewPar(v))
+                Next
+                comm.ExecuteNonQuery()
+            Next
         End Sub
 
+        ''' <summary>Loads the module's configuration row (tbsysmenusub, event = strBH) and the user's rights T1..T22.</summary>
+        Public Sub ModInit(ByVal strBH As String, ByRef hashMod As Hashtable)
+            hashMod = New Hashtable
+            Dim tab As DataTable = GetTable("select * from tbsysmenusub where (event=?)", CInt(strBH))
+            For Each dc As DataColumn In tab.Columns
+                hashMod(dc.ColumnName.ToUpper) = If(tab.Rows.Count = 0, "", readValue(tab.Rows(0)(dc), "").Trim)
+            Next
+            hashMod("BH") = strBH.Trim
+            tab = GetTable("select * from tbsystrant where (modbh=?) and (show=1) and ((((isgrp=0) and (trtid in (select grpid from tbsysuser where (yhgh=?))))" & _
+                " and (grpusrid in (select yhid from tbsysuser where (yhgh=?) and (isusrtrt=1)))) or ((isgrp=1) and (grpusrid in (select grpid from tbsysuser where (yhgh=?) and (isgrptrt=1)))))", _
+                CInt(strBH), pubEmpNo, pubEmpNo, pubEmpNo)
+            For i As Integer = 1 To 22
+                hashMod("T" & i) = returnStr(pubEmpTrant = "1", "1", "0")
+                For Each row As DataRow In tab.Rows
+                    If readValue(row("t" & i), "") = "1" Or readValue(row("t" & i), "") = "True" Then hashMod("T" & i) = "1"
+                Next
+            Next
+        End Sub
+
+        ''' <summary>Makes sure every configuration key the forms read exists ("" when the row has none; DEFWHERE "(1=1)", HJn_QM "False").</summary>
+        Public Sub iniShowform(ByVal hashMod As Hashtable)
+            Dim keys As New List(Of String)("AUTOBH CANPRT CODENAM DEFWHERE DGRDDET1 DGRDDET2 ISBILL MASTDAT MASTKEY MASTKEYSTR MASTTAB MAXCON MAXKEY MGRDTAB MODBH MODNAM ORDERPX SEARCHTABNAM SHOWDETWHE1 SHOWDETWHE2 ZD1 ZD2 ZD3 ZD4 ZD5 DETTAB1 DETTAB2 DETTAB3 DETTAB4 DETTAB5".Split(" "c))
+            For n As Integer = 1 To 4
+                For Each k As String In "COND COND_F CZNAM CZNAM_F DELLIMIT FDZT HJNAM INSDATFIED INSGHFIED INSNAMFIED INSSTAFIED JSZT KSZT PIC PIC_F PROC PROC_F QM XGLIMIT".Split(" "c)
+                    keys.Add("HJ" & n & "_" & k)
+                Next
+            Next
+            For Each k As String In keys
+                If hashMod(k) Is Nothing Then hashMod(k) = ""
+            Next
+            If hashMod("DEFWHERE") = "" Then hashMod("DEFWHERE") = "(1=1)"
+            For n As Integer = 1 To 4
+                If hashMod("HJ" & n & "_QM") = "" Then hashMod("HJ" & n & "_QM") = "False"
+            Next
+        End Sub
+
+        ''' <summary>Copies the grid's current row into the controls of conTmp (and their children) whose Tag names a column.</summary>
+        Public Sub ShowValue(ByVal conTmp As Control, ByVal frm As Form, ByVal grid As DataGridView, ByVal intStart As Integer)
+            If conTmp Is Nothing OrElse grid.CurrentRow Is Nothing Then Exit Sub
+            Dim drv As DataRowView = TryCast(grid.CurrentRow.DataBoundItem, DataRowView)
+            For Each ctr As Control In conTmp.Controls
+                ShowValue(ctr, frm, grid, intStart)
+                Dim strCol As String = readValue(ctr.Tag, "").Trim
+                Dim v As Object
+                If strCol = "" Then Continue For
+                If drv IsNot Nothing AndAlso drv.Row.Table.Columns.Contains(strCol) Then
+                    v = drv(strCol)
+                ElseIf grid.Columns.Contains(strCol) Then
+                    v = grid.CurrentRow.Cells(strCol).Value
+                Else
+                    Continue For
+                End If
+                If TypeOf ctr Is CheckBox Then
+                    CType(ctr, CheckBox).Checked = Array.IndexOf({"1", "True", "T", "Y"}, readValue(v, "").Trim) >= 0
+                ElseIf TypeOf ctr Is DateTimePicker Then
+                    If IsDate(v) Then CType(ctr, DateTimePicker).Value = CDate(v)
+                Else
+                    ctr.Text = readValue(v, "").Trim
+                End If
+            Next
+        End Sub
+
+        ''' <summary>The grid's share action (表格安全性, middle button or menu): refused without the T22 right, otherwise mails the visible rows.</summary>
+        Public Sub dgvMouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
+            If pubStrTmp1 = "NoTrant" Then
+                MsgBox(readValue("您没有表格安全性的权限！", ShowTyp))
+                Exit Sub
+            End If
+            Dim grid As DataGridView = TryCast(sender, DataGridView)
+            If grid Is Nothing Then Exit Sub
+            Try
+                Process.Start("mailto:?subject=" & Uri.EscapeDataString(pubStrTmp2) & "&body=" & Uri.EscapeDataString(GridText(grid, vbTab)))
+            Catch ex As Exception
+                MsgBox(readValue(ex.Message, ShowTyp))
+            End Try
+        End Sub
+
+        ''' <summary>The visible columns (in display order) and rows of a grid as text, one line each; "," gives quoted CSV.</summary>
+        Private Function GridText(ByVal grid As DataGridView, ByVal strSep As String) As String
+            Dim cols As List(Of DataGridViewColumn) = grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList
+            Dim fmt As Func(Of Object, String) = Function(v) If(strSep = ",", """" & readValue(v, "").Replace("""", """""") & """", readValue(v, ""))
+            Dim sb As New System.Text.StringBuilder
+            sb.AppendLine(String.Join(strSep, cols.Select(Function(c) fmt(c.HeaderText))))
+            For Each row As DataGridViewRow In grid.Rows
+                If Not row.IsNewRow Then sb.AppendLine(String.Join(strSep, cols.Select(Function(c) fmt(row.Cells(c.Index).FormattedValue))))
+            Next
+            Return sb.ToString
+        End Function
+
+        ''' <summary>Writes the grid's visible columns and rows to strFile as CSV (UTF-8 with BOM), which a spreadsheet opens.</summary>
         Public Sub intoExcel(ByVal frm As Form, ByVal grid As DataGridView, ByVal strTitle As String, ByVal strFile As String)
+            IO.File.WriteAllText(strFile, GridText(grid, ","), New System.Text.UTF8Encoding(True))
+            MsgBox(readValue(strTitle & " 已导出到 " & strFile, ShowTyp))
         End Sub
 
         Public Function expFileDialog() As String
-            Return ""
+            Using dlg As New SaveFileDialog
+                dlg.Filter = "CSV (*.csv)|*.csv"
+                Return If(dlg.ShowDialog() = DialogResult.OK, dlg.FileName, "")
+            End Using
         End Function
 
+        ''' <summary>Runs the approval-step function strProc(sysbh, bh, other) and returns its message ("" without a procedure).</summary>
         Public Function ExeCheck(ByVal strProc As String, ByVal strSysbh As String, ByVal strBH As String, ByVal strOther As String) As String
-            Return ""
+            If readValue(strProc, "").Trim = "" Then Return ""
+            Dim tab As DataTable = GetTable("select * from " & strProc.Trim & "(?,?,?)", strSysbh, strBH, strOther)
+            Return If(tab.Rows.Count = 0, "", readValue(tab.Rows(0)(0), ""))
         End Function
     End Module
 End Namespace
