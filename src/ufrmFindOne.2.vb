@@ -176,6 +176,8 @@ Partial Public Class ufrmFindOne
     End Function
 
     Friend Overridable Function oInitData() As Boolean
+        If edtForm.MainAdpt Is Nothing Then edtForm.MainAdpt = TableAdapter(myhashTab("MASTTAB"), myhashTab("MASTKEY")) : edtForm.Mainds = New DataSet
+        If edtForm.StrbhControl Is Nothing Then edtForm.StrbhControl = New TextBox With {.Tag = myhashTab("MASTKEYSTR")} : edtForm.EditContain1 = TabPage2 : TabPage2.Controls.Add(edtForm.StrbhControl)
         ' CommandTimeout 0 means no time limit. Each command is checked because an adapter may
         ' lack any of them.
         If edtForm.MainAdpt Is Nothing = False Then

@@ -153,6 +153,28 @@ Namespace Global.MicoLibrary
             Return tab
         End Function
 
+        ''' <summary>
+        ''' An adapter over one table with the INSERT, UPDATE and DELETE (by its key column) that Update needs, for a form
+        ''' run only from its module row (ufrmFindOne has no adapter of its own). Values go as text, typed by the database.
+        ''' </summary>
+        Friend Function TableAdapter(ByVal strTab As String, ByVal strKey As String) As OleDbDataAdapter
+            Dim adp As New OleDbDataAdapter("select * from " & strTab, pubConn)
+            Dim cols() As String = GetTable("select * from " & strTab & " where (1=2)").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray
+            adp.InsertCommand = TableCommand("insert into " & strTab & " (" & String.Join(",", cols) & ") values (" & String.Join(",", cols.Select(Function(c) "?")) & ")", cols, "")
+            adp.UpdateCommand = TableCommand("update " & strTab & " set " & String.Join(",", cols.Select(Function(c) c & "=?")) & " where " & strKey & "=?", cols, strKey)
+            adp.DeleteCommand = TableCommand("delete from " & strTab & " where " & strKey & "=?", {}, strKey)
+            Return adp
+        End Function
+
+        Private Function TableCommand(ByVal strSQL As String, ByVal cols() As String, ByVal strKey As String) As OleDbCommand
+            Dim comm As New OleDbCommand(strSQL, pubConn)
+            For Each c As String In cols.Concat(If(strKey = "", {}, {strKey}))
+                comm.Parameters.Add(New OleDbParameter With {.OleDbType = OleDbType.VarChar, .SourceColumn = c})
+            Next
+            If strKey <> "" Then comm.Parameters(comm.Parameters.Count - 1).SourceVersion = DataRowVersion.Original
+            Return comm
+        End Function
+
         ''' <summary>Tree node tags are "code@id": True gives the id, False the code; "" for no tag.</summary>
         Public Function ParseBH(ByVal tag As Object, ByVal blLast As Boolean) As String
             Dim parts() As String = readValue(tag, "").Split("@"c)
