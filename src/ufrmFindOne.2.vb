@@ -178,6 +178,8 @@ Partial Public Class ufrmFindOne
     Friend Overridable Function oInitData() As Boolean
         If edtForm.MainAdpt Is Nothing Then edtForm.MainAdpt = TableAdapter(myhashTab("MASTTAB"), myhashTab("MASTKEY")) : edtForm.Mainds = New DataSet
         If edtForm.StrbhControl Is Nothing Then edtForm.StrbhControl = New TextBox With {.Tag = myhashTab("MASTKEYSTR")} : edtForm.EditContain1 = TabPage2 : TabPage2.Controls.Add(edtForm.StrbhControl)
+        Dim strKey As String = String.Join(" or ", From k In {"ZD1", "ZD2", "ZD3", "ZD4", "ZD5"} Where myhashTab(k) <> "" Select "(" & myhashTab(k) & " like " & AddYh("%" & TextBox1.Text.Trim & "%", 3) & ")")
+        edtForm.Buildwhe = "(1=1)" & returnStr(TextBox1.Text.Trim = "" Or strKey = "", "", " and (" & strKey & ")") & returnStr(chkDat.Checked And myhashTab("MASTDAT") <> "", " and (" & myhashTab("MASTDAT") & " between " & AddYh(dat1.Text, 3) & " and " & AddYh(dat2.Text, 3) & ")", "") : edtForm.Buildord = myhashTab("ORDERPX")
         ' CommandTimeout 0 means no time limit. Each command is checked because an adapter may
         ' lack any of them.
         If edtForm.MainAdpt Is Nothing = False Then
