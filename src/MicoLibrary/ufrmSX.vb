@@ -12,9 +12,9 @@ Namespace Global.MicoLibrary
         Private Sub ufrmSX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Me.Text = readValue("模块设置——", ShowTyp) & readValue(pubTempHash1("MODNAM"), "") & " (" & pubStrTmp1 & ")"
             Try
-                Using adp As New OleDbDataAdapter("select * from tbsysmenusub where 1=0", pubConn)
-                    adp.Fill(tabCols)
-                End Using
+                    Using adp As New OleDbDataAdapter("select * from tbsysmenusub where 1=0", pubConn)
+                        adp.Fill(tabCols)
+                    End Using
             Catch ex As Exception
                 MsgBox(readValue(ex.Message, ShowTyp))
             End Try
@@ -32,6 +32,7 @@ Namespace Global.MicoLibrary
             Dim sets As New List(Of String)
             Dim comm As New OleDbCommand("", pubConn)
             dgvData.EndEdit()
+            Try
             For Each row As DataGridViewRow In dgvData.Rows
                 Dim val As String = readValue(row.Cells(1).Value, "")
                 If row.ReadOnly Or val = CStr(row.Tag) Then Continue For
@@ -47,15 +48,14 @@ Namespace Global.MicoLibrary
                 parEvent.Value = CInt(Me.Tag)
                 comm.Parameters.Add(parEvent)
                 comm.CommandText = "update tbsysmenusub set " & String.Join(",", sets) & " where event=?"
-                Try
-                    If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-                    comm.ExecuteNonQuery()
-                Catch ex As Exception
-                    MsgBox(readValue(ex.Message, ShowTyp))
-                    Exit Sub
-                End Try
+                If pubConn.State <> ConnectionState.Open Then pubConn.Open()
+                comm.ExecuteNonQuery()
                 MsgBox(readValue("模块设置已保存，重新打开模块后生效！", ShowTyp))
             End If
+            Catch ex As Exception
+                MsgBox(readValue(ex.Message, ShowTyp))
+                Exit Sub
+            End Try
             Me.DialogResult = DialogResult.OK
         End Sub
 
