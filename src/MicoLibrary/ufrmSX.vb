@@ -33,25 +33,25 @@ Namespace Global.MicoLibrary
             Dim comm As New OleDbCommand("", pubConn)
             dgvData.EndEdit()
             Try
-            For Each row As DataGridViewRow In dgvData.Rows
-                Dim val As String = readValue(row.Cells(1).Value, "")
-                If row.ReadOnly Or val = CStr(row.Tag) Then Continue For
-                Dim col As DataColumn = tabCols.Columns(CStr(row.Cells(0).Value))
-                sets.Add(col.ColumnName & "=?")
-                Dim par As New OleDbParameter
-                par.Value = If(val = "" And col.DataType IsNot GetType(String), DBNull.Value, System.Convert.ChangeType(val, col.DataType))
-                comm.Parameters.Add(par)
-                pubTempHash1(row.Cells(0).Value) = val
-            Next
-            If sets.Count > 0 Then
-                Dim parEvent As New OleDbParameter
-                parEvent.Value = CInt(Me.Tag)
-                comm.Parameters.Add(parEvent)
-                comm.CommandText = "update tbsysmenusub set " & String.Join(",", sets) & " where event=?"
-                If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-                comm.ExecuteNonQuery()
-                MsgBox(readValue("模块设置已保存，重新打开模块后生效！", ShowTyp))
-            End If
+                For Each row As DataGridViewRow In dgvData.Rows
+                    Dim val As String = readValue(row.Cells(1).Value, "")
+                    If row.ReadOnly Or val = CStr(row.Tag) Then Continue For
+                    Dim col As DataColumn = tabCols.Columns(CStr(row.Cells(0).Value))
+                    sets.Add(col.ColumnName & "=?")
+                    Dim par As New OleDbParameter
+                    par.Value = If(val = "" And col.DataType IsNot GetType(String), DBNull.Value, System.Convert.ChangeType(val, col.DataType))
+                    comm.Parameters.Add(par)
+                    pubTempHash1(row.Cells(0).Value) = val
+                Next
+                If sets.Count > 0 Then
+                    Dim parEvent As New OleDbParameter
+                    parEvent.Value = CInt(Me.Tag)
+                    comm.Parameters.Add(parEvent)
+                    comm.CommandText = "update tbsysmenusub set " & String.Join(",", sets) & " where event=?"
+                    If pubConn.State <> ConnectionState.Open Then pubConn.Open()
+                    comm.ExecuteNonQuery()
+                    MsgBox(readValue("模块设置已保存，重新打开模块后生效！", ShowTyp))
+                End If
             Catch ex As Exception
                 MsgBox(readValue(ex.Message, ShowTyp))
                 Exit Sub
