@@ -81,8 +81,11 @@ Namespace Global.MicoLibrary
 
         Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
             Dim rows As New List(Of DataGridViewRow)
-            For Each row As DataGridViewRow In dgvData.SelectedRows : rows.Add(row) : Next
-            If rows.Count = 0 And dgvData.CurrentRow IsNot Nothing Then rows.Add(dgvData.CurrentRow)
+            If thisCheck Then
+                For Each row As DataGridViewRow In dgvData.SelectedRows : rows.Add(row) : Next
+            ElseIf dgvData.CurrentRow IsNot Nothing Then
+                rows.Add(dgvData.CurrentRow)
+            End If
             If rows.Count = 0 Then
                 MsgBox(readValue("请先选择资料!", ShowTyp))
                 Exit Sub
