@@ -26,7 +26,7 @@ Namespace Global.MicoLibrary
                 Exit Sub
             End If
             pubStrTmp1 = ParseBH(nod.Tag, True)
-            pubStrTmp2 = getFieldValue(strView, "typbh", "where sysid=0" & pubStrTmp1)
+            pubStrTmp2 = ParseBH(nod.Tag, False)
             pubStrTmp3 = nod.Text
             Me.DialogResult = DialogResult.OK
         End Sub
