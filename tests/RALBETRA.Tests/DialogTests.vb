@@ -2,6 +2,7 @@ Imports Microsoft.Reporting.WinForms
 
 ''' <summary>The library dialogs (pickers, list editor, tree, advanced query, module settings, print) through their own handlers.</summary>
 Public Class DialogTests
+    Private Const Db As String = "jterp1_test"
     Private Shared Function Shown(Of T As Form)(ByVal frm As T) As T
         frm.Show()
         Application.DoEvents()
@@ -10,13 +11,13 @@ Public Class DialogTests
 
     Private Shared Sub AddAssets()
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, typid, typbh, typnam, zcmc, sl, db) values " &
-                      "(11, 'A001', 3, '0101', '电脑', '电脑甲', 1, 0), (12, 'A002', 3, '0101', '电脑', '电脑乙', 3, 0), (13, 'B001', 5, '0201', '机床', '机床丙', 5, 0)")
+                      "(11, 'A001', 3, '0101', '电脑', '电脑甲', 1, 0), (12, 'A002', 3, '0101', '电脑', '电脑乙', 3, 0), (13, 'B001', 5, '0201', '机床', '机床丙', 5, 0)", Db)
     End Sub
 
     <Fact>
     Public Sub ShowtipImportPutsChosenRowInTempHash2WithAliasCells()
-        TestDb.Fresh()
-        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)")
+        TestDb.Fresh(Db)
+        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)", Db)
         pubTempHash2.Clear()
         Using frm = Shown(New ufrmShowtip With {.thisImport = True, .thisCondition = True,
             .thisSql = "員工編號 编号,員工姓名 姓名,DEPT 部门名称,部門 部门编号,isnull(PwdValidDays,0) 部门序号,sysbh" & Chr(tcSep) & "(部門<>'away')" & Chr(tcSep) & "order by 員工編號" & Chr(tcSep) & "employees"})
@@ -34,13 +35,14 @@ Public Class DialogTests
 
     <Fact>
     Public Sub ShowtipTreeNodeLimitsRowsToItsTypeAndChildren()
-        TestDb.Fresh()
+        TestDb.Fresh(Db)
         AddAssets()
         Dim pick As New ufrmShowtip With {.thisImport = True, .treeView = "vTbzctyp", .colTABLE = "vTbzclist", .colTYPID = "TYPID", .colSYSBH = "SYSBH"}
         pick.thisSql("ZCBH 资产编号,ZCMC 资产名称,SYSBH", "(DB=0)", "order by ZCBH") = "vtbzclist"
         Using frm = Shown(pick)
             Dim tree As TreeView = Ui.Field(frm, "tvData"), grid As DataGridView = Ui.Field(frm, "dgvData")
-            Assert.Equal(3, grid.Rows.Count)
+            tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Contains("生产设备"))
+            Assert.Equal({"机床丙"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("资产名称").Value)))
             tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Contains("办公设备"))
             Assert.Equal({"电脑甲", "电脑乙"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("资产名称").Value)))
         End Using
@@ -48,30 +50,30 @@ Public Class DialogTests
 
     <Fact>
     Public Sub TypeAddsChangesAndDeletesRowsOfItsKindOnly()
-        TestDb.Fresh()
-        Dim others As Object = TestDb.Scalar("select count(*) from tbsystyp where kind<>'存放位置'")
+        TestDb.Fresh(Db)
+        Dim others As Object = TestDb.Scalar("select count(*) from tbsystyp where kind<>'存放位置'", Db)
         Using boxes As New MsgBoxes, frm = Shown(New ufrmType With {.SQLF = "存放位置", .COL1 = "备注", .Tag = "100100"})
             Dim grid As DataGridView = Ui.Field(frm, "dgvData"), txtVAL As TextBox = Ui.Field(frm, "txtVAL")
             Assert.Equal(3, grid.Rows.Count)
             txtVAL.Text = "会议室"
             Ui.Invoke(frm, "btnAdd_Click", Nothing, EventArgs.Empty)
-            Assert.Equal(4L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置'"))
+            Assert.Equal(4L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置'", Db))
             grid.CurrentCell = grid.Rows(3).Cells("colVAL")
             txtVAL.Text = "会议室二"
             Ui.Invoke(frm, "btnMod_Click", Nothing, EventArgs.Empty)
-            Assert.Equal(1L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置' and val='会议室二'"))
+            Assert.Equal(1L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置' and val='会议室二'", Db))
             grid.CurrentCell = grid.Rows(3).Cells("colVAL")
             boxes.Answers.Enqueue(DialogResult.Yes)
             Ui.Invoke(frm, "btnDel_Click", Nothing, EventArgs.Empty)
-            Assert.Equal(3L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置'"))
-            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbsystyp where val like '会议室%'"))
-            Assert.Equal(others, TestDb.Scalar("select count(*) from tbsystyp where kind<>'存放位置'"))
+            Assert.Equal(3L, TestDb.Scalar("select count(*) from tbsystyp where kind='存放位置'", Db))
+            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbsystyp where val like '会议室%'", Db))
+            Assert.Equal(others, TestDb.Scalar("select count(*) from tbsystyp where kind<>'存放位置'", Db))
         End Using
     End Sub
 
     <Fact>
     Public Sub TreedlgRefusesNonLeafAndReturnsLeafIdCodeName()
-        TestDb.Fresh()
+        TestDb.Fresh(Db)
         pubStrTmp1 = "" : pubStrTmp2 = "" : pubStrTmp3 = "vTbzctyp"
         Using boxes As New MsgBoxes, frm = Shown(New ufrmTreedlg With {.lastNod = True})
             Dim tree As TreeView = Ui.Field(frm, "tvData")
@@ -89,7 +91,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub AdvanceBuildsWhereThatRuns()
-        TestDb.Fresh()
+        TestDb.Fresh(Db)
         AddAssets()
         pubStrTmp1 = "vTbzclist" : pubStrTmp2 = ""
         Using frm = Shown(New ufrmAdvance)
@@ -105,7 +107,7 @@ Public Class DialogTests
 
     <Fact>
     Public Sub SXSavesChangedKeyToMenusubRow()
-        TestDb.Fresh()
+        TestDb.Fresh(Db)
         pubTempHash1.Clear()
         pubTempHash1("MODNAM") = "资产登记" : pubTempHash1("ORDERPX") = " order by ZCBH" : pubTempHash1("T1") = "1"
         pubStrTmp1 = "vTbzclist"
@@ -116,9 +118,9 @@ Public Class DialogTests
             Ui.Invoke(frm, "btnSave_Click", Nothing, EventArgs.Empty)
             Assert.Single(boxes.Texts)
         End Using
-        Assert.Equal(" order by ZCMC", TestDb.Scalar("select orderpx from tbsysmenusub where event=210010"))
-        Assert.Equal("资产登记", TestDb.Scalar("select modnam from tbsysmenusub where event=210010"))
-        Assert.Equal(" order by ZCBH", TestDb.Scalar("select orderpx from tbsysmenusub where event=210020"))
+        Assert.Equal(" order by ZCMC", TestDb.Scalar("select orderpx from tbsysmenusub where event=210010", Db))
+        Assert.Equal("资产登记", TestDb.Scalar("select modnam from tbsysmenusub where event=210010", Db))
+        Assert.Equal(" order by ZCBH", TestDb.Scalar("select orderpx from tbsysmenusub where event=210020", Db))
     End Sub
 
     <Fact>
