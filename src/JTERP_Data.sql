@@ -259,7 +259,7 @@ declare
   v_base numeric := coalesce(p_yz,0) - coalesce(p_ycz,0);
   v_years integer;
   v_y integer; v_m integer; v_inyear integer;
-  v_year numeric; v_net numeric; v_done numeric := 0; v_tail integer; v_amt numeric;
+  v_year numeric; v_net numeric; v_done numeric := 0; v_ydone numeric; v_tail integer; v_amt numeric;
 begin
   if coalesce(p_months,0) <= 0 or v_base <= 0 then return; end if;
   v_years := ceil(p_months / 12.0);
@@ -278,15 +278,19 @@ begin
     else  -- 平均年限法 (straight line)
       v_year := v_base * v_inyear / p_months;
     end if;
+    v_ydone := 0;
     for v_m in 1 .. v_inyear loop
       n := 12 * (v_y - 1) + v_m;
       if n = p_months then
         v_amt := v_base - v_done;            -- the last month takes the rounding rest
+      elsif v_m = v_inyear then
+        v_amt := round(v_year, 2) - v_ydone; -- so does the last month of each year
       else
         v_amt := round(v_year / v_inyear, 2);
       end if;
       yzj := v_amt;
       v_done := v_done + v_amt;
+      v_ydone := v_ydone + v_amt;
       return next;
     end loop;
     v_net := v_net - v_year;
