@@ -365,6 +365,14 @@ begin
   where v.sysbh = l.sysbh and (coalesce(p_did, 0) = 0 or l.sysbh = p_did);
 end $$;
 
+-- used workload after a period: the period's workload added, at most the planned total
+create function zcgzl(p_gzl numeric, p_gzlall numeric, p_exp6 numeric, p_zjff varchar) returns numeric
+language sql immutable as $$
+  select case when p_zjff is distinct from '工作量法' then coalesce(p_gzl,0)
+              when coalesce(p_gzlall,0) > 0 then least(coalesce(p_gzl,0) + coalesce(p_exp6,0), p_gzlall)
+              else coalesce(p_gzl,0) + coalesce(p_exp6,0) end
+$$;
+
 -- spZccountjz(@NY 'yyyyMM'): posts the period. Each depreciating asset with an amount adds EXP4
 -- to ZJ, one month to YJTQJ (workload method: EXP6 to GZL), and gets a row in the history behind
 -- vTbzclistZJ; then tbcwparam moves to the next month and the new period is computed.
@@ -381,15 +389,14 @@ begin
     jtzj, yz, ycz, zj, zjqj, yjtqj, gzlall, gzl, exp4, exp5, exp6, crtdat)
   select v_ny, sysbh, db, zcbh, zcmc, ggxh, typid, typbh, typnam, jflb, exp3, exp2, zjff, zjff1,
     jtzj, yz, ycz, coalesce(zj,0) + coalesce(exp4,0), zjqj, coalesce(yjtqj,0) + 1, gzlall,
-    coalesce(gzl,0) + case when zjff = '工作量法' then coalesce(exp6,0) else 0 end,
-    exp4, exp5, exp6, to_char(now(), 'YYYY-MM-DD HH24:MI:SS')
+    zcgzl(gzl, gzlall, exp6, zjff), exp4, exp5, exp6, to_char(now(), 'YYYY-MM-DD HH24:MI:SS')
   from tbzclist
   where coalesce(jtzj, false) and coalesce(exp4, 0) <> 0
   order by zcbh;
   update tbzclist set
     zj = coalesce(zj,0) + coalesce(exp4,0),
     yjtqj = coalesce(yjtqj,0) + 1,
-    gzl = coalesce(gzl,0) + case when zjff = '工作量法' then coalesce(exp6,0) else 0 end
+    gzl = zcgzl(gzl, gzlall, exp6, zjff)
   where coalesce(jtzj, false) and coalesce(exp4, 0) <> 0;
   v_next := zcperiod(v_ny, 1);
   update tbcwparam set valstr = substr(v_next, 1, 4) where namstr = 'cknownian';
@@ -465,6 +472,9 @@ update tbsysmenusub set hj1_hjnam = '审核', hj1_cznam = '审核', hj1_cznam_f 
   hj1_xglimit = '(SHZT=''已审核'')', hj1_dellimit = '(SHZT=''已审核'')', hj1_qm = 'False'
 where event in (210010, 210020, 210021, 210022, 210023, 210024, 210026);
 update tbsysmenusub set hj1_insnamfied = 'SHNAN' where event = 210021;
+
+-- the card modules hand their depreciation plans to the printed card as detail tables
+update tbsysmenusub set dettab1 = 'TBZCLISTZJBZ', dettab2 = 'TBZCLISTZJBZ1' where event in (210010, 210020);
 
 -- SYS01 holds approval step A on every module with a step
 insert into tbsysfindyh (bh, gh, findnam)
