@@ -31,7 +31,7 @@ skpAllCls:
 skpNorlyOpn:
         Next
         '判断权限
-        ExecSQL("select modbh,show from tbsystrant where ( (( (((show=1) and (isgrp=0) and (trtid in (select grpid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ")))) and (grpusrid in (select yhid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ") and (isusrtrt=1))))    " & "or ((show=1) and (isgrp=1) and (grpusrid in (select grpid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ") and (isgrptrt=1))))) ))  ) order by modbh", True, pubRead1, True, pubComm1)
+        ExecSQL("select modbh,show from tbsystrant where ( (( (((show=1) and (isgrp=0) and (trtid in (select grpid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ")))) and (grpusrid in (select yhid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ") and (isusrtrt=1))))    " & "or ((show=1) and (isgrp=1) and (grpusrid in (select grpid from tbsysuser where (yhgh=" & AddYh(pubEmpNo, 3) & ") and (isgrptrt=1))))) ))   order by modbh", True, pubRead1, True, pubComm1)
         While pubRead1.Read()
             For Each ctrlFrm In tabMain.Controls
                 If ctrlFrm.name = "tabXT" Then
