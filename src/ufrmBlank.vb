@@ -1,3 +1,3 @@
 Public Class ufrmBlank
-    Inherits Form
+
 End Class
