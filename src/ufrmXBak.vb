@@ -24,10 +24,7 @@ Public Class ufrmXBak
             Dim cnBuild As New System.Data.Common.DbConnectionStringBuilder
             cnBuild.ConnectionString = pubConn.ConnectionString
             If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-            pubComm1 = New OleDbCommand("BACKUP DATABASE " & readValue(cnBuild("Initial Catalog"), "") & " TO DISK=?", pubConn)
-            Dim parFile As New OleDbParameter("DISK", OleDbType.VarChar, 255)
-            parFile.Value = txtFile.Text.Trim
-            pubComm1.Parameters.Add(parFile)
+            pubComm1 = New OleDbCommand("BACKUP DATABASE " & readValue(cnBuild("Initial Catalog"), "") & " TO DISK=N'" & Replace(txtFile.Text.Trim, "'", "''") & "'", pubConn)
             pubComm1.ExecuteNonQuery()
             MsgBox(readValue("数据备份成功！", ShowTyp) & vbCrLf & txtFile.Text.Trim, , readValue("提示", ShowTyp))
             Me.Close()

@@ -8,7 +8,7 @@ Public Class ufrmXCsh
         End If
         Try
             showCursor(Me)
-            For Each strTab As String In New String() {"TBZCLIST", "TBZCLISTZJBZ", "TBZCLISTZJBZ1", "TBZCJC", "TBZCWX", "TBZCBF", "TBZCDJ", "TBZCUPDATE", "TBZCLISTZJ"}
+            For Each strTab As String In New String() {"TBZCLIST", "TBZCLISTZJBZ", "TBZCLISTZJBZ1", "TBZCJC", "TBZCWX", "TBZCBF", "TBZCDJ", "TBZCUPDATE", "TBZCLISTZJLS"}
                 ExecSQL("delete from " & strTab, False, Nothing, True, Nothing)
             Next
             ExecSQL("delete from t_cusfiles where filesn='GDZC'", False, Nothing, True, Nothing)
