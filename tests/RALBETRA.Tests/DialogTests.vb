@@ -2,7 +2,7 @@ Imports Microsoft.Reporting.WinForms
 
 ''' <summary>The library dialogs (pickers, list editor, tree, advanced query, module settings, print) through their own handlers.</summary>
 Public Class DialogTests
-    Private Const Db As String = "jterp1_test"
+    Private Shared ReadOnly Db As String = TestDb.DefaultDb
     Private Shared Function Shown(Of T As Form)(ByVal frm As T) As T
         frm.Show()
         Application.DoEvents()

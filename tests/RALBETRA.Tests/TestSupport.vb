@@ -9,12 +9,16 @@ Public Module TestDb
         End Get
     End Property
 
+    ''' <summary>The test database: RALBETRA_TESTDB, or jterp1_test.</summary>
+    Public ReadOnly DefaultDb As String = If(Environment.GetEnvironmentVariable("RALBETRA_TESTDB"), "jterp1_test")
+
     Public Function AdminConnString(ByVal db As String) As String
         Return "Host=" & Host & ";Username=sa;Password=SA;Database=" & db & ";Pooling=false"
     End Function
 
     ''' <summary>Drops and re-creates the database from JTERP_Data.sql, then points pubConn at it.</summary>
-    Public Sub Fresh(Optional ByVal db As String = "jterp1_test")
+    Public Sub Fresh(Optional ByVal db As String = Nothing)
+        If db Is Nothing Then db = DefaultDb
         If pubConn.State <> ConnectionState.Closed Then pubConn.Close()
         NpgsqlConnection.ClearAllPools()
         Using conn As New NpgsqlConnection(AdminConnString("postgres"))
@@ -38,7 +42,8 @@ Public Module TestDb
     End Sub
 
     ''' <summary>First column of the first row of a query, run straight on the test database.</summary>
-    Public Function Scalar(ByVal sql As String, Optional ByVal db As String = "jterp1_test") As Object
+    Public Function Scalar(ByVal sql As String, Optional ByVal db As String = Nothing) As Object
+        If db Is Nothing Then db = DefaultDb
         Using conn As New NpgsqlConnection(AdminConnString(db))
             conn.Open()
             Using cmd As New NpgsqlCommand(sql, conn)
