@@ -224,7 +224,7 @@ Namespace Global.MicoLibrary
 
         ''' <summary>
         ''' Builds the grid's columns from the layout saved in tbsysgridfmt for (bh, strTab, strEmpNo); strCond, when it is
-        ''' a predicate "(…)", filters the saved rows. Without a saved layout a bound grid gets one column per data column
+        ''' a predicate "(…)", filters the saved rows; columns are added in their saved order (colidx). Without a saved layout a bound grid gets one column per data column
         ''' and an unbound one keeps its columns. blHideQT/blHideJG hide the quantity/price columns (BaomiKind).
         ''' </summary>
         Public Sub initGridColumns(ByVal bh As Long, ByVal strTab As String, ByVal grid As DataGridView, ByVal strEmpNo As String, ByVal blMulti As Boolean, ByVal strCond As String, ByVal blHideQT As Boolean, ByVal blHideJG As Boolean, ByVal blFlag As Boolean)
@@ -241,14 +241,12 @@ Namespace Global.MicoLibrary
                     grid.Columns.Add(col)
                 Next
                 For Each row As DataRow In tab.Rows
-                    grid.Columns(readValue(row("colnam"), "").Trim).DisplayIndex = Math.Min(CInt(row("colidx")), grid.Columns.Count - 1)
-                Next
-                For Each row As DataRow In tab.Rows
                     grid.Columns(readValue(row("colnam"), "").Trim).Frozen = readValue(row("frozen"), "") = "1"
                 Next
             ElseIf grid.Columns.Count = 0 Then
                 Dim dt As DataTable = If(TypeOf grid.DataSource Is DataSet, CType(grid.DataSource, DataSet).Tables(grid.DataMember), TryCast(grid.DataSource, DataTable))
                 If dt IsNot Nothing Then
+                    grid.AutoGenerateColumns = False
                     For Each dc As DataColumn In dt.Columns
                         col = New DataGridViewTextBoxColumn
                         col.Name = dc.ColumnName : col.DataPropertyName = dc.ColumnName : col.HeaderText = readValue(dc.ColumnName, ShowTyp)
