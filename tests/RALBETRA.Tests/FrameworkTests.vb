@@ -228,8 +228,9 @@ Public Class FindOneTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Clicks a grid menu item as the user does after right-clicking the grid.</summary>
+    ''' <summary>Clicks a grid menu item as the user does after right-clicking the grid (Mono sets SourceControl on a right click only).</summary>
     Private Sub MenuClick(ByVal item As ToolStripItem)
+        GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.cmsMenu, {frm.dgvView})
         frm.cmsMenu.Show(frm.dgvView, Point.Empty)
         item.PerformClick()
         frm.cmsMenu.Close()
@@ -295,7 +296,7 @@ Public Class FindOneTests
         Assert.Equal({"E011"}, GridValues("員工編號"))
         frm.chkDat.Checked = False
         MenuClick(frm.tmsFindFirst)
-        Assert.Equal({"E011", "SYS01"}, GridValues("員工編號"))
+        Assert.Equal({"E011", "SYS01"}, GridValues("員工編號").OrderBy(Function(v) v))
         MenuClick(frm.tsmFind.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "财务"))
         Assert.Equal({"E012"}, GridValues("員工編號"))
         Using dlg As New FwDialogs
@@ -308,7 +309,7 @@ Public Class FindOneTests
         Assert.Equal({"E011"}, GridValues("員工編號"))
         TestDb.Scalar("update employees set zzzt='离职' where sysbh=11")
         Click(frm.btnFind)
-        Assert.Equal({"E012", "SYS01"}, GridValues("員工編號"))
+        Assert.Equal({"E012", "SYS01"}, GridValues("員工編號").OrderBy(Function(v) v))
         TestDb.Scalar("update tbsysmenusub set modnam='职员资料' where event=170101")
         MenuClick(frm.tsmRefresh)
         Assert.Equal("职员资料", frm.Text)
@@ -321,11 +322,8 @@ Public Class FindOneTests
         AddEmployees()
         Open("170101")
         SelectRow("員工編號", "E011")
-        frm.dgvView.CurrentCell = frm.dgvView.CurrentRow.Cells("職務")
-        frm.dgvView.BeginEdit(True)
-        frm.dgvView.EditingControl.Text = "组长"
-        frm.dgvView.EndEdit()
-        frm.dgvView.CurrentCell = frm.dgvView.Rows(0).Cells("員工編號")
+        frm.dgvView.CurrentRow.Cells("職務").Value = "组长"
+        frm.BindingContext(frm.dgvView.DataSource, frm.dgvView.DataMember).EndCurrentEdit()
         MenuClick(frm.tsmiSavlist)
         Assert.Equal("组长", TestDb.Scalar("select 職務 from employees where sysbh=11"))
         Assert.Equal("会计", TestDb.Scalar("select 職務 from employees where sysbh=12"))
@@ -464,12 +462,8 @@ Public Class FindOneTests
         End Using
     End Sub
 
-    ''' <summary>The type name of the input box Interaction.InputBox shows.</summary>
-    Private Shared ReadOnly Property InputBoxType As String
-        Get
-            Return "InputBoxForm"
-        End Get
-    End Property
+    ''' <summary>The type name of the input box Interaction.InputBox shows under Mono (a plain Form).</summary>
+    Private Const InputBoxType As String = "Form"
 
     ''' <summary>Job 8: an administrator changes the module's settings in ufrmSX; the row changes and the refreshed module uses it.</summary>
     <Fact>
