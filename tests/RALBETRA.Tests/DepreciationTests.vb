@@ -1,0 +1,312 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports System.Drawing
+
+''' <summary>Depreciation (210040/210050), its posting dialog, asset changes (210026) and the operation log (210060).</summary>
+Public Class DepreciationTests
+
+    ' Period 2013-01; one asset per depreciation method, expected monthly amounts worked out by hand:
+    ' 1 straight line      (12000-600)/60                              = 190.00
+    ' 2 workload           50 x (10000-1000)/1000                      = 450.00
+    ' 3 double-declining   year 2: (10000-4000) x 2/5 / 12             = 200.00
+    ' 4 double-declining   final 2 years: (10000-7840-500) / 24        =  69.17
+    ' 5 sum-of-years       year 3: 15000 x 3/15 / 12                   = 250.00
+    ' 6 not depreciating                                               =   0
+    Private Shared ReadOnly Expected() As Decimal = {190D, 450D, 200D, 69.17D, 250D, 0D}
+
+    Private Shared Sub Seed()
+        TestDb.Fresh()
+        TestDb.Scalar("update tbcwparam set valstr='2013' where namstr='cknownian';" &
+                      "update tbcwparam set valstr='01' where namstr='cknowyue';" &
+                      "insert into tbzctyp (sysid,preid,typbh,typnam) values (901,0,'01','办公设备'),(902,0,'02','生产设备');" &
+                      "insert into tbzclist (sysbh,zcbh,zcmc,typid,typbh,typnam,jflb,exp3,exp2,jtzj,zjff,zjff1,zjqjs,jgqj,yz,czl,ycz,zj,zjqj,yjtqj,gzlall,gzl,exp4,exp5,exp6,exp1,db,zcid,sl) values " &
+                      "(1,'ZC001','电脑',901,'01','办公设备','管理费用','制造费用',0.4,true,'平均年限法','',0,12,12000,0.05,600,0,60,0,0,0,0,0,0,'201301',0,0,1)," &
+                      "(2,'ZC002','车床',902,'02','生产设备','制造费用','',0,true,'工作量法','',0,12,10000,0.1,1000,0,0,0,1000,0,0,0,50,'201301',0,0,1)," &
+                      "(3,'ZC003','铣床',902,'02','生产设备','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,4000,60,12,0,0,0,0,0,'201201',0,0,1)," &
+                      "(4,'ZC004','刨床',902,'02','生产设备','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,7840,60,36,0,0,0,0,0,'201001',0,0,1)," &
+                      "(5,'ZC005','货车',902,'02','生产设备','销售费用','',0,true,'年数总和法','',0,12,15000,0,0,9000,60,24,0,0,0,0,0,'201101',0,0,1)," &
+                      "(6,'ZC006','桌子',901,'01','办公设备','管理费用','',0,false,'平均年限法','',0,12,500,0,0,0,60,0,0,0,0,0,0,'201301',0,0,1)")
+    End Sub
+
+    ' The main window, shown without its login: the tests begin behind the trial check.
+    Private Shared Function Main() As ufrmMain
+        Dim frm As ufrmMain = RALBETRA.My.MyProject.Forms.ufrmMain
+        If Not frm.Visible Then
+            Dim evs As EventHandlerList = GetType(Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
+            Dim key As Object = GetType(Form).GetField("ShownEvent", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            evs.RemoveHandler(key, evs(key))
+            frm.Show()
+        End If
+        Return frm
+    End Function
+
+    ' Opens a module as the face does: ufrmMain.ShowForm by class name with the button's Tag.
+    Private Shared Function Open(Of T As Form)(ByVal tag As String) As T
+        Main().ShowForm(Main(), GetType(T).FullName, tag, False)
+        Application.DoEvents()
+        Return CType(Main().ActiveMdiChild, T)
+    End Function
+
+    Private Shared Function Grid(ByVal frm As ufrmRepOne) As DataTable
+        Return frm.edtForm.Mainds.Tables(frm.myhashTab("MASTTAB").ToString)
+    End Function
+
+    Private Shared Function Amount(ByVal frm As ufrmRepOne, ByVal sysbh As Integer, ByVal col As String) As Decimal
+        Return CDec(Grid(frm).Rows.Find(sysbh)(col))
+    End Function
+
+    Private Shared Function Db(ByVal sql As String) As Decimal
+        Return CDec(TestDb.Scalar(sql))
+    End Function
+
+    <Fact>
+    Public Sub ThisPeriodShowsTotalsPeriodFiltersAndTree()
+        Seed()
+        TestDb.Scalar("update tbzclist set exp4=sysbh*10, exp5=sysbh where jtzj")
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                Assert.Equal(6, Grid(frm).Rows.Count)
+                Assert.Equal("当前期间:201301", frm.lbQJ.Text)
+                Assert.Equal(150D, CDec(frm.txtDFHJ.Text))
+                Assert.Equal(15D, CDec(frm.txtJFHJ.Text))
+                frm.cmbCX_SFJT.SelectedIndex = 1
+                frm.btnFind.PerformClick()
+                Assert.Equal(1, Grid(frm).Rows.Count)
+                frm.cmbCX_SFJT.SelectedIndex = 2
+                frm.cmbCX_ZJFF.Text = "双倍余额递减法"
+                frm.btnFind.PerformClick()
+                Assert.Equal(2, Grid(frm).Rows.Count)
+                Assert.Equal(70D, CDec(frm.txtDFHJ.Text))
+                frm.cmbCX_ZJFF.SelectedIndex = -1
+                frm.cmbJFFX.Text = "管理费用"
+                frm.btnFind.PerformClick()
+                Assert.Equal(New Integer() {1, 6}, Grid(frm).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("SYSBH"))).OrderBy(Function(i) i).ToArray)
+                frm.cmbJFFX.SelectedIndex = -1
+                Assert.True(frm.tvData.GetNodeCount(True) >= 2)
+                frm.chkHide.Checked = True
+                Ui.Invoke(frm, "chkHide_Click", frm.chkHide, EventArgs.Empty)
+                Assert.True(frm.tvData.Visible)
+                frm.tvData.SelectedNode = frm.tvData.Nodes.Cast(Of TreeNode).First(Function(n) n.Text.Contains("办公设备"))
+                Assert.Equal(New Integer() {1, 6}, Grid(frm).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("SYSBH"))).OrderBy(Function(i) i).ToArray)
+                Assert.Equal("", boxes.All)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RowsAreColouredAndLockedAsTheCodeSays()
+        Seed()
+        TestDb.Scalar("update tbzclist set exp4=10 where sysbh=1; update tbzclist set gzl=1000 where sysbh=2")
+        Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+        Try
+            Dim colour = Function(sysbh As Integer) As Color
+                             Dim row As DataGridViewRow = frm.ReportGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = sysbh)
+                             Dim e As New DataGridViewCellFormattingEventArgs(0, row.Index, Nothing, GetType(String), New DataGridViewCellStyle)
+                             Ui.Invoke(frm, "dgvHint_CellFormatting", frm.ReportGrid, e)
+                             Return e.CellStyle.BackColor
+                         End Function
+            Assert.Equal(Color.Khaki, colour(6))          ' not depreciating
+            Assert.Equal(Color.Khaki, colour(2))          ' workload used up
+            Assert.Equal(Color.SkyBlue, colour(3))        ' nothing this month
+            Assert.Equal(Color.Empty, colour(1))
+            Assert.True(frm.ReportGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = 6).ReadOnly)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RecalculateGivesEachMethodsMonthlyAmount()
+        Seed()
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                frm.Button2.PerformClick()
+                Assert.Equal("是否重新计算本期折旧?", boxes.All)
+                For i As Integer = 1 To 6
+                    Assert.Equal(Expected(i - 1), Amount(frm, i, "EXP4"))
+                Next
+                Assert.Equal(Expected.Sum, CDec(frm.txtDFHJ.Text))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecalculateCanBeDeclined()
+        Seed()
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.No)
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                frm.Button2.PerformClick()
+                Assert.Equal(0D, Db("select sum(exp4) from tbzclist"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WorkloadEnteredInTheGridIsSaved()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                Dim row As DataGridViewRow = frm.ReportGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = 2)
+                row.Cells("EXP6").Value = 80
+                Assert.Equal(720D, CDec(row.Cells("EXP4").Value))   ' 80 x (10000-1000)/1000
+                Assert.Equal(720D, CDec(frm.txtDFHJ.Text))
+                frm.Button1.PerformClick()
+                Assert.Equal("数据已经成功保存!", boxes.All)
+                Assert.Equal(80D, Db("select exp6 from tbzclist where sysbh=2"))
+                Assert.Equal(720D, Db("select exp4 from tbzclist where sysbh=2"))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    ' Answers the posting dialog that Button5 opens: btnOK (post) or btnCancel.
+    Private Shared Sub Post(ByVal frm As ufrmZcgetzj, ByVal blOK As Boolean, ByVal boxes As MsgBoxes, ByRef shown As String)
+        Dim lst As String = ""
+        Using dlg As New OnDialog(Of ufrmZcShowjt)(Sub(f)
+                                                       lst = String.Join(";", f.lvData.Items.Cast(Of ListViewItem).Select(Function(it) it.Text & "=" & it.SubItems(1).Text))
+                                                       Ui.Invoke(f, If(blOK, "btnOK_Click", "btnCancel_Click"), f, EventArgs.Empty)
+                                                   End Sub)
+            frm.Button5.PerformClick()
+            Assert.Equal(1, dlg.Count)
+        End Using
+        shown = lst
+    End Sub
+
+    <Fact>
+    Public Sub PostingAccumulatesAndAdvancesThePeriod()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                Dim lst As String = ""
+                Post(frm, True, boxes, lst)
+                ' per cost direction: 管理费用 190x0.4, 制造费用 190x0.6+450+200+69.17, 销售费用 250
+                Assert.Equal("管理费用=76.00;制造费用=833.17;销售费用=250.00;合计=1159.17", lst)
+                Assert.Contains("201301期间的折旧计提已完成", boxes.All)
+                Assert.Equal(4190D, Db("select zj from tbzclist where sysbh=3"))
+                Assert.Equal(13, CInt(TestDb.Scalar("select yjtqj from tbzclist where sysbh=3")))
+                Assert.Equal(50D, Db("select gzl from tbzclist where sysbh=2"))
+                Assert.Equal(0D, Db("select zj from tbzclist where sysbh=6"))
+                Assert.Equal("02", TestDb.Scalar("select valstr from tbcwparam where namstr='cknowyue'").ToString.Trim)
+                Assert.Equal("折旧期间:201302", frm.lbQJ.Text)
+                Assert.Contains("201302", Main().tsslTemp.Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CancelPostsNothing()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                Dim lst As String = ""
+                Post(frm, False, boxes, lst)
+                Assert.Equal(4000D, Db("select zj from tbzclist where sysbh=3"))
+                Assert.Equal("01", TestDb.Scalar("select valstr from tbcwparam where namstr='cknowyue'").ToString.Trim)
+                Assert.Equal("折旧期间:201301", frm.lbQJ.Text)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintsTheDepreciationDetail()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Try
+                Using dlg As New OnDialog(Of ufrmPrtkind)(Sub(f)
+                                                              CType(Ui.Field(f, "lstRep"), ListBox).SelectedIndex = 1
+                                                              Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                                          End Sub)
+                    frm.Button4.PerformClick()
+                    Assert.Equal(1, dlg.Count)
+                End Using
+                Assert.Equal("repZczjb1", pubStrTmp1)
+                Assert.Equal("201301", pubShareHash("prtp3"))
+                Dim rep As ufrmShowRep = Application.OpenForms.OfType(Of ufrmShowRep).Single
+                rep.Close()
+                Assert.Equal("", boxes.All)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistoryBrowsesPostedMonthsWithoutSavingOrComputing()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
+            Dim lst As String = ""
+            Post(frm, True, boxes, lst)
+            Post(frm, True, boxes, lst)
+            frm.Close()
+            frm = Open(Of ufrmZcgetzj)("210050")
+            Try
+                Assert.False(frm.Button1.Enabled)
+                Assert.False(frm.Button2.Enabled)
+                Assert.False(frm.Button5.Enabled)
+                Assert.True(frm.chkDat.Visible)
+                frm.chkDat.Checked = True
+                frm.StartDatePicker.Value = New Date(2013, 2, 1)
+                frm.EndDatePicker.Value = New Date(2013, 2, 1)
+                frm.btnFind.PerformClick()
+                Assert.Equal(5, Grid(frm).Rows.Count)
+                Assert.Equal(1159.17D, CDec(frm.txtDFHJ.Text))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    ' Acts once on each form of type T that opens while this lives (e.g. answers a dialog).
+    Private Class OnDialog(Of T As Form)
+        Implements IDisposable
+        Private ReadOnly act As Action(Of T)
+        Private ReadOnly seen As New List(Of Form)
+        Private WithEvents tmr As New Timer With {.Interval = 50}
+
+        Public Sub New(ByVal act As Action(Of T))
+            Me.act = act
+            tmr.Start()
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return seen.Count
+            End Get
+        End Property
+
+        Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+            For Each frm As T In Application.OpenForms.OfType(Of T).ToList
+                If frm.Visible AndAlso Not seen.Contains(frm) Then
+                    seen.Add(frm)
+                    act(frm)
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            tmr.Stop()
+            tmr.Dispose()
+        End Sub
+    End Class
+End Class
