@@ -249,9 +249,10 @@ Namespace Global.MicoLibrary
             ElseIf grid.Columns.Count = 0 Then
                 Dim dt As DataTable = If(TypeOf grid.DataSource Is DataSet, CType(grid.DataSource, DataSet).Tables(grid.DataMember), TryCast(grid.DataSource, DataTable))
                 If dt IsNot Nothing Then
+                    grid.AutoGenerateColumns = False
                     For Each dc As DataColumn In dt.Columns
                         col = New DataGridViewTextBoxColumn
-                        col.Name = dc.ColumnName : col.DataPropertyName = dc.ColumnName : col.HeaderText = readValue(dc.ColumnName, ShowTyp)
+                        col.Name = dc.ColumnName.ToUpper : col.DataPropertyName = dc.ColumnName : col.HeaderText = readValue(dc.ColumnName, ShowTyp)
                         grid.Columns.Add(col)
                     Next
                 End If

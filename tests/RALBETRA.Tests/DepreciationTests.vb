@@ -18,14 +18,13 @@ Public Class DepreciationTests
         TestDb.Fresh()
         TestDb.Scalar("update tbcwparam set valstr='2013' where namstr='cknownian';" &
                       "update tbcwparam set valstr='01' where namstr='cknowyue';" &
-                      "insert into tbzctyp (sysid,preid,typbh,typnam) values (901,0,'01','办公设备'),(902,0,'02','生产设备');" &
                       "insert into tbzclist (sysbh,zcbh,zcmc,typid,typbh,typnam,jflb,exp3,exp2,jtzj,zjff,zjff1,zjqjs,jgqj,yz,czl,ycz,zj,zjqj,yjtqj,gzlall,gzl,exp4,exp5,exp6,exp1,db,zcid,sl) values " &
-                      "(1,'ZC001','电脑',901,'01','办公设备','管理费用','制造费用',0.4,true,'平均年限法','',0,12,12000,0.05,600,0,60,0,0,0,0,0,0,'201301',0,0,1)," &
-                      "(2,'ZC002','车床',902,'02','生产设备','制造费用','',0,true,'工作量法','',0,12,10000,0.1,1000,0,0,0,1000,0,0,0,50,'201301',0,0,1)," &
-                      "(3,'ZC003','铣床',902,'02','生产设备','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,4000,60,12,0,0,0,0,0,'201201',0,0,1)," &
-                      "(4,'ZC004','刨床',902,'02','生产设备','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,7840,60,36,0,0,0,0,0,'201001',0,0,1)," &
-                      "(5,'ZC005','货车',902,'02','生产设备','销售费用','',0,true,'年数总和法','',0,12,15000,0,0,9000,60,24,0,0,0,0,0,'201101',0,0,1)," &
-                      "(6,'ZC006','桌子',901,'01','办公设备','管理费用','',0,false,'平均年限法','',0,12,500,0,0,0,60,0,0,0,0,0,0,'201301',0,0,1)")
+                      "(1,'ZC001','电脑',3,'0101','电脑','管理费用','制造费用',0.4,true,'平均年限法','',0,12,12000,0.05,600,0,60,0,0,0,0,0,0,'201301',0,0,1)," &
+                      "(2,'ZC002','车床',5,'0201','机床','制造费用','',0,true,'工作量法','',0,12,10000,0.1,1000,0,0,0,1000,0,0,0,50,'201301',0,0,1)," &
+                      "(3,'ZC003','铣床',5,'0201','机床','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,4000,60,12,0,0,0,0,0,'201201',0,0,1)," &
+                      "(4,'ZC004','刨床',5,'0201','机床','制造费用','',0,true,'双倍余额递减法','平均年限法',2,12,10000,0.05,500,7840,60,36,0,0,0,0,0,'201001',0,0,1)," &
+                      "(5,'ZC005','货车',5,'0201','机床','销售费用','',0,true,'年数总和法','',0,12,15000,0,0,9000,60,24,0,0,0,0,0,'201101',0,0,1)," &
+                      "(6,'ZC006','桌子',1,'01','办公设备','管理费用','',0,false,'平均年限法','',0,12,500,0,0,0,60,0,0,0,0,0,0,'201301',0,0,1)")
     End Sub
 
     ' The main window, shown without its login: the tests begin behind the trial check.
@@ -78,11 +77,11 @@ Public Class DepreciationTests
                 frm.btnFind.PerformClick()
                 Assert.Equal(2, Grid(frm).Rows.Count)
                 Assert.Equal(70D, CDec(frm.txtDFHJ.Text))
-                frm.cmbCX_ZJFF.SelectedIndex = -1
+                frm.cmbCX_ZJFF.Text = ""
                 frm.cmbJFFX.Text = "管理费用"
                 frm.btnFind.PerformClick()
                 Assert.Equal(New Integer() {1, 6}, Grid(frm).Rows.Cast(Of DataRow).Select(Function(r) CInt(r("SYSBH"))).OrderBy(Function(i) i).ToArray)
-                frm.cmbJFFX.SelectedIndex = -1
+                frm.cmbJFFX.Text = ""
                 Assert.True(frm.tvData.GetNodeCount(True) >= 2)
                 frm.chkHide.Checked = True
                 Ui.Invoke(frm, "chkHide_Click", frm.chkHide, EventArgs.Empty)
@@ -159,7 +158,9 @@ Public Class DepreciationTests
             Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
             Try
                 Dim row As DataGridViewRow = frm.ReportGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = 2)
+                frm.ReportGrid.CurrentCell = row.Cells("EXP6")
                 row.Cells("EXP6").Value = 80
+                frm.ReportGrid.CurrentCell = frm.ReportGrid.Rows((row.Index + 1) Mod 6).Cells("EXP6")   ' the user moves on
                 Assert.Equal(720D, CDec(row.Cells("EXP4").Value))   ' 80 x (10000-1000)/1000
                 Assert.Equal(720D, CDec(frm.txtDFHJ.Text))
                 frm.Button1.PerformClick()
@@ -176,7 +177,7 @@ Public Class DepreciationTests
     Private Shared Sub Post(ByVal frm As ufrmZcgetzj, ByVal blOK As Boolean, ByVal boxes As MsgBoxes, ByRef shown As String)
         Dim lst As String = ""
         Using dlg As New OnDialog(Of ufrmZcShowjt)(Sub(f)
-                                                       lst = String.Join(";", f.lvData.Items.Cast(Of ListViewItem).Select(Function(it) it.Text & "=" & it.SubItems(1).Text))
+                                                       lst = String.Join(";", f.lvData.Items.Cast(Of ListViewItem).Select(Function(it) it.Text & "=" & it.SubItems(1).Text).OrderBy(Function(x) x))
                                                        Ui.Invoke(f, If(blOK, "btnOK_Click", "btnCancel_Click"), f, EventArgs.Empty)
                                                    End Sub)
             frm.Button5.PerformClick()
@@ -194,9 +195,9 @@ Public Class DepreciationTests
                 Dim lst As String = ""
                 Post(frm, True, boxes, lst)
                 ' per cost direction: 管理费用 190x0.4, 制造费用 190x0.6+450+200+69.17, 销售费用 250
-                Assert.Equal("管理费用=76.00;制造费用=833.17;销售费用=250.00;合计=1159.17", lst)
+                Assert.Equal("制造费用=833.17;合计=1159.17;管理费用=76.00;销售费用=250.00", lst)
                 Assert.Contains("201301期间的折旧计提已完成", boxes.All)
-                Assert.Equal(4190D, Db("select zj from tbzclist where sysbh=3"))
+                Assert.Equal(4200D, Db("select zj from tbzclist where sysbh=3"))
                 Assert.Equal(13, CInt(TestDb.Scalar("select yjtqj from tbzclist where sysbh=3")))
                 Assert.Equal(50D, Db("select gzl from tbzclist where sysbh=2"))
                 Assert.Equal(0D, Db("select zj from tbzclist where sysbh=6"))
@@ -269,8 +270,9 @@ Public Class DepreciationTests
                 frm.StartDatePicker.Value = New Date(2013, 2, 1)
                 frm.EndDatePicker.Value = New Date(2013, 2, 1)
                 frm.btnFind.PerformClick()
-                Assert.Equal(5, Grid(frm).Rows.Count)
-                Assert.Equal(1159.17D, CDec(frm.txtDFHJ.Text))
+                ' February: the workload asset had no workload entered
+                Assert.Equal(4, Grid(frm).Rows.Count)
+                Assert.Equal(709.17D, CDec(frm.txtDFHJ.Text))
             Finally
                 frm.Close()
             End Try
