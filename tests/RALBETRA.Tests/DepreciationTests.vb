@@ -279,15 +279,165 @@ Public Class DepreciationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AssetChangeIsRecordedWithBeforeAndAfterValues()
+        Seed()
+        Using boxes As New MsgBoxes
+            Dim frm As ufrmZcbd = Open(Of ufrmZcbd)("210026")
+            Try
+                frm.tcMain.SelectedIndex = 1
+                Using dlg As New OnDialog(Of ufrmType)(Sub(f)
+                                                           f.txtVAL.Text = "使用年限调整"
+                                                           Ui.Invoke(f, "btnAdd_Click", f, EventArgs.Empty)
+                                                           Ui.Invoke(f, "btnClose_Click", f, EventArgs.Empty)
+                                                       End Sub)
+                    frm.btnBDFS.PerformClick()
+                    Assert.Equal(1, dlg.Count)
+                End Using
+                Assert.Contains("使用年限调整", frm.cmbBDFS.Items.Cast(Of String))
+                frm.btnAdd.PerformClick()
+                Assert.Equal("0001", frm.txtBDBH.Text)
+                Assert.Equal("201301", frm.txtBD1.Text)
+                Assert.Equal("待审核", frm.txtSHZT.Text)
+                frm.Button1.PerformClick()
+                Assert.Equal("变动编号、资产名称、变动期间项必填！", boxes.All)
+                frm.txtZCMC.Text = "车床"
+                Using dlg As New OnDialog(Of ufrmShowtip)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+                    Ui.Invoke(frm, "txtZCMC_KeyDown", frm.txtZCMC, New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(1, dlg.Count)
+                End Using
+                Assert.Equal("ZC002", frm.txtZCBH.Text)
+                Assert.Equal(10000D, CDec(frm.txtYZ1.Text))
+                Assert.Equal(10000D, CDec(frm.txtYZ2.Text))
+                Assert.Equal(1000D, CDec(frm.txtGZLALL2.Text))
+                Assert.True(frm.chkJTZJ1.Checked And frm.chkJTZJ2.Checked)
+                frm.txtYZ2.Text = "12000"
+                frm.cmbBDFS.Text = "原值调整"
+                frm.txtBDYY.Text = "加装数控"
+                frm.Button1.PerformClick()
+                Assert.EndsWith("数据已经成功保存!", boxes.All)
+                Dim bh As Long = CLng(frm.lbSysbh.Text)
+                Assert.Equal("0001|ZC002|2|10000.0000|12000.0000|原值调整|201301", String.Join("|", TestDb.Scalar("select concat_ws('|',bdbh,zcbh,zcid,yz1,yz2,bdfs,trim(bd1)) from tbzcupdate where sysbh=" & bh)))
+                Assert.Equal(1, frm.Mainds.Tables("TBZCUPDATE").Rows.Count)
+                ' edit it again and save: the same record
+                frm.txtBDYY.Text = "加装数控系统"
+                frm.Button1.PerformClick()
+                Assert.Equal("加装数控系统", TestDb.Scalar("select bdyy from tbzcupdate where sysbh=" & bh))
+                Assert.Equal(1L, CLng(TestDb.Scalar("select count(*) from tbzcupdate")))
+                ' search
+                frm.tcMain.SelectedIndex = 0
+                frm.TextBox1.Text = "ZC002"
+                frm.btnFind.PerformClick()
+                Assert.Equal(1, frm.Mainds.Tables("TBZCUPDATE").Rows.Count)
+                frm.TextBox1.Text = "ZC009"
+                frm.btnFind.PerformClick()
+                Assert.Equal(0, frm.Mainds.Tables("TBZCUPDATE").Rows.Count)
+                frm.TextBox1.Text = ""
+                frm.btnFind.PerformClick()
+                ' open it from the list and delete it
+                frm.dgvView.CurrentCell = frm.dgvView.Rows(0).Cells("BDBH")
+                frm.dgvView_DoubleClick(frm.dgvView, EventArgs.Empty)
+                Assert.Equal(bh.ToString, frm.lbSysbh.Text)
+                boxes.Answers.Enqueue(DialogResult.Yes)
+                frm.Button2.PerformClick()
+                Assert.EndsWith("已经完成删除!", boxes.All)
+                Assert.Equal(0L, CLng(TestDb.Scalar("select count(*) from tbzcupdate")))
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    ' Approves the change record on screen through Button5's step A.
+    Private Shared Function Approve(ByVal frm As ufrmZcbd) As String
+        Using boxes As New MsgBoxes, dlg As New OnDialog(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+            frm.Button5.PerformClick()
+            Dim item As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = "A")
+            frm.cmsPop.Close()
+            Ui.Invoke(item, "OnClick", EventArgs.Empty)
+            Application.DoEvents()
+            Return boxes.All
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub OnlyChangesOfTheCurrentPeriodCanBeApproved()
+        Seed()
+        TestDb.Scalar("insert into tbzcupdate (sysbh,bdbh,zcbh,zcmc,zcid,bdrq,bdfs,bd1,yz1,yz2,shzt) values " &
+                      "(801,'0001','ZC001','电脑',1,'2012-12-20','原值调整','201212',12000,13000,'待审核')," &
+                      "(802,'0002','ZC001','电脑',1,'2013-01-20','原值调整','201301',12000,13000,'待审核')")
+        Dim frm As ufrmZcbd = Open(Of ufrmZcbd)("210026")
+        Try
+            For Each bh As Integer In {801, 802}
+                frm.dgvView.CurrentCell = frm.dgvView.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = bh).Cells("BDBH")
+                frm.dgvView_DoubleClick(frm.dgvView, EventArgs.Empty)
+                Assert.Equal(bh.ToString, frm.lbSysbh.Text)
+                Assert.Equal(If(bh = 801, "处理未能执行！", ""), Approve(frm))
+            Next
+            Assert.Equal("待审核", TestDb.Scalar("select shzt from tbzcupdate where sysbh=801"))
+            Assert.Equal("已审核", TestDb.Scalar("select shzt from tbzcupdate where sysbh=802"))
+            Assert.Equal("已审核", frm.txtSHZT.Text)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub OperationLogIsSearchedAndExported()
+        TestDb.Fresh()
+        TestDb.Scalar("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values " &
+                      "(210010,'[编辑->保存]','2013-01-05 9:00:00','SYS01','系统管理员','执行资料的更新保存操作',11)," &
+                      "(210010,'[编辑->删除]','2013-01-06 9:00:00','SYS01','系统管理员','执行资料的删除操作',12)," &
+                      "(210023,'[编辑->保存]','2013-02-01 9:00:00','E02','张三','执行资料的更新保存操作',13)")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath, "ralbetra_log.csv")
+        IO.File.Delete(file)
+        Using boxes As New MsgBoxes
+            Main().mnuLog.PerformClick()
+            Application.DoEvents()
+            Dim frm As ufrmsysLog = CType(Main().ActiveMdiChild, ufrmsysLog)
+            Try
+                Assert.Equal("操作日志", frm.Text)
+                Assert.Equal(3, Grid(frm).Rows.Count)
+                Assert.False(frm.Button1.Enabled Or frm.btnAdd.Enabled Or frm.Button4.Enabled Or frm.Button5.Enabled)
+                frm.TextBox1.Text = "删除"
+                frm.btnFind.PerformClick()
+                Assert.Equal(1, Grid(frm).Rows.Count)
+                frm.TextBox1.Text = "保存"
+                frm.chkDat.Checked = True
+                frm.StartDatePicker.Value = New Date(2013, 1, 1)
+                frm.EndDatePicker.Value = New Date(2013, 1, 31)
+                frm.btnFind.PerformClick()
+                Assert.Equal(11L, CLng(Grid(frm).Rows(0)("SYSBH")))
+                Assert.Equal(1, Grid(frm).Rows.Count)
+                Ui.Invoke(frm.cmsMenu, "SetSourceControl", frm.ReportGrid)   ' as a right click on the grid does
+                frm.cmsMenu.Show(frm.ReportGrid, New Point(5, 5))
+                Using dlg As New OnDialog(Of Form)(Sub(f)
+                                                       f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                       f.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                                   End Sub, "DialogForm")
+                    frm.tsmExcel.PerformClick()
+                    Assert.Equal(1, dlg.Count)
+                End Using
+                frm.cmsMenu.Close()
+                Assert.Contains("执行资料的更新保存操作", IO.File.ReadAllText(file))
+                Assert.Contains("已导出到", boxes.All)
+            Finally
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
     ' Acts once on each form of type T that opens while this lives (e.g. answers a dialog).
     Private Class OnDialog(Of T As Form)
         Implements IDisposable
         Private ReadOnly act As Action(Of T)
+        Private ReadOnly strName As String
         Private ReadOnly seen As New List(Of Form)
         Private WithEvents tmr As New Timer With {.Interval = 50}
 
-        Public Sub New(ByVal act As Action(Of T))
+        Public Sub New(ByVal act As Action(Of T), Optional ByVal strName As String = Nothing)
             Me.act = act
+            Me.strName = strName
             tmr.Start()
         End Sub
 
@@ -299,7 +449,7 @@ Public Class DepreciationTests
 
         Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
             For Each frm As T In Application.OpenForms.OfType(Of T).ToList
-                If frm.Visible AndAlso Not seen.Contains(frm) Then
+                If frm.Visible AndAlso Not seen.Contains(frm) AndAlso (strName Is Nothing OrElse frm.GetType.Name = strName) Then
                     seen.Add(frm)
                     act(frm)
                 End If
