@@ -264,7 +264,7 @@ begin
   if coalesce(p_months,0) <= 0 or v_base <= 0 then return; end if;
   v_years := ceil(p_months / 12.0);
   v_net := coalesce(p_yz,0);
-  v_tail := least(greatest(coalesce(p_zjqjs,0), case when p_zjff = '双倍余额递减法' then 2 else 0 end), v_years);
+  v_tail := least(case when p_zjff = '双倍余额递减法' then coalesce(nullif(p_zjqjs,0), 2) else 0 end, v_years);
   for v_y in 1 .. v_years loop
     v_inyear := least(12, p_months - 12 * (v_y - 1));
     if p_zjff = '年数总和法' then
@@ -273,7 +273,7 @@ begin
       if v_y > v_years - v_tail then
         v_year := (v_net - coalesce(p_ycz,0)) / (v_years - v_y + 1);
       else
-        v_year := least(v_net * 2 / v_years, v_net - coalesce(p_ycz,0));
+        v_year := least(v_net * 24 / p_months, v_net - coalesce(p_ycz,0));
       end if;
     else  -- 平均年限法 (straight line)
       v_year := v_base * v_inyear / p_months;
@@ -309,19 +309,28 @@ create function zcnowperiod() returns varchar language sql stable as $$
 $$;
 
 -- spcomputerZJ(@did asset SYSBH, @pno employee, @str ''): rebuilds the asset's month plan
--- (tbzclistzjbz: n, qj from EXP1 on, yzj, accumulated yjt) and year plan (tbzclistzjbz1).
+-- (tbzclistzjbz: n, qj, yzj, accumulated yjt) and year plan (tbzclistzjbz1) over the whole life:
+-- 平均年限法 (YZ-YCZ)/ZJQJ a month; 年数总和法 year y (YZ-YCZ)*(N-y+1)/(N(N+1)/2); 双倍余额递减法
+-- net value*2/N a year, the last ZJQJS years (default 2) share what is left above YCZ evenly; each
+-- year's amount is spread over its months (/12). 工作量法 plans the total workload GZLALL evenly
+-- over ZJQJ months (no plan without both). Month YJTQJ+1 at entry is the period EXP1: the YJTQJ
+-- months were taken before EXP1 (postings made here since then are not counted).
 create function spcomputerzj(p_did bigint, p_pno varchar default '', p_str varchar default '')
 returns void language plpgsql as $$
 declare
   r tbzclist%rowtype;
   v_start varchar(6);
+  v_before integer;
 begin
   select * into r from tbzclist where sysbh = p_did;
   if not found then raise exception '资产不存在: %', p_did; end if;
   delete from tbzclistzjbz where bh = p_did;
   delete from tbzclistzjbz1 where bh = p_did;
-  if not coalesce(r.jtzj, false) or coalesce(r.zjff, '') = '工作量法' then return; end if;
+  if not coalesce(r.jtzj, false) then return; end if;
+  if coalesce(r.zjff, '') = '工作量法' and coalesce(r.gzlall, 0) <= 0 then return; end if;
   v_start := case when coalesce(r.exp1, '') ~ '^[0-9]{6}$' then r.exp1 else zcnowperiod() end;
+  v_before := greatest(0, coalesce(r.yjtqj, 0) - (select count(*) from tbzclistzjls h where h.zcid = p_did));
+  v_start := zcperiod(v_start, -v_before);
   insert into tbzclistzjbz (bh, n, qj, qjy, qjn, yzj, yjt)
   select p_did, s.n, p.qj, substr(p.qj, 5, 2), substr(p.qj, 1, 4), s.yzj,
          sum(s.yzj) over (order by s.n)
