@@ -62,14 +62,18 @@ Public Class BatchInquiryTests
         End Using
     End Sub
 
-    ''' <summary>New, pick card A100 and buyer 张三, quantity and price, Save.</summary>
-    Private Shared Sub NewBatch(ByVal frm As ufrmZclist2, ByVal sl As String, ByVal dj As String)
+    ''' <summary>New, pick card A100 and buyer 张三, quantity and price, value and years of use, Save.</summary>
+    Private Shared Sub NewBatch(ByVal frm As ufrmZclist2, ByVal sl As String, ByVal dj As String, ByVal yz As String, ByVal ycz As String, ByVal years As String)
         Click(frm, "btnAdd")
         PickIn(frm, "btnCopy", "资产编号", "A100")
         PickIn(frm, "btnXcg", "員工姓名", "张三")
         Txt(frm, "txtSL").Text = sl
         Txt(frm, "txtDJ").Text = dj
         Ui.Invoke(frm, "leaveNumeric_Leave", Nothing, EventArgs.Empty)
+        Txt(frm, "txtYZ").Text = yz
+        Txt(frm, "txtYCZ").Text = ycz
+        Txt(frm, "txtJGQJ").Text = years
+        Ui.Invoke(frm, "txtSYNX_KeyUp", Nothing, Nothing)
         Click(frm, "Button1")
     End Sub
 
@@ -77,7 +81,7 @@ Public Class BatchInquiryTests
     Public Sub RecordPurchaseBatchOfCard()
         Fresh()
         Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
-            NewBatch(frm, "3", "4500")
+            NewBatch(frm, "3", "4500", "13500", "500", "3")
             Assert.Contains("数据已经成功保存", boxes.All)
             Assert.Equal("A100.001|笔记本电脑|1|11|张三|3|4500|13500.00",
                          TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1"))
