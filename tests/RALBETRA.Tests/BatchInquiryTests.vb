@@ -87,4 +87,31 @@ Public Class BatchInquiryTests
                          TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub InitialiseScheduleThenAdjustItByHand()
+        Fresh()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            NewBatch(frm, "3", "4500", "13500", "500", "3")
+            boxes.Texts.Clear()
+            Click(frm, "btnRecount")
+            Assert.Equal("", boxes.All)
+            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1")
+            Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh))
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            Dim grid As DataGridView = Ui.Field(frm, "DsDataGrid")
+            Assert.Equal(3, grid.Rows.Count)
+            grid.Rows(0).Cells("YZJ").Value = 4000D
+            Assert.Contains("差额为:-333.33", boxes.All)
+            boxes.Texts.Clear()
+            Click(frm, "Button1")
+            Assert.Equal("错误:计划计提折旧总额与资产原值扣减残值不相等，差额为:-333.33", boxes.All)
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            grid.Rows(1).Cells("YZJ").Value = 4666.66D
+            boxes.Texts.Clear()
+            Click(frm, "Button1")
+            Assert.Equal("数据已经成功保存!", boxes.All)
+            Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+        End Using
+    End Sub
 End Class
