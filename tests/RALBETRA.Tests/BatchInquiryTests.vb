@@ -1,5 +1,6 @@
 ''' <summary>Purchase batches (ufrmZclist2, face Tag 210020), asset inquiry (ufrmZclist1, 210025) and spcomputerZJ.</summary>
 Public Class BatchInquiryTests
+    Private Const Db As String = "jterp1_test"
     ''' <summary>While alive, runs an action on the first dialog of type T that opens (a picker shown with ShowDialog).</summary>
     Private Class OnDialog(Of T As Form)
         Implements IDisposable
@@ -28,10 +29,10 @@ Public Class BatchInquiryTests
 
     ''' <summary>An asset card A100 (SYSBH 11, type 电脑) and an employee 张三 to buy it.</summary>
     Private Shared Sub Fresh()
-        TestDb.Fresh()
+        TestDb.Fresh(Db)
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, typid, typbh, typnam, zcmc, ggxh, dw, sl, db, zcid, jtzj, zjff, jflb, jjyt) values " &
-                      "(11, 'A100', 3, '0101', '电脑', '笔记本电脑', 'i5/8G', '台', 1, 0, 0, true, '平均年限法', '制造费用', '经营用')")
-        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)")
+                      "(11, 'A100', 3, '0101', '电脑', '笔记本电脑', 'i5/8G', '台', 1, 0, 0, true, '平均年限法', '制造费用', '经营用')", Db)
+        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)", Db)
     End Sub
 
     Private Shared Function Open(Of T As ufrmTabOne)(ByVal frm As T, ByVal tag As String) As T
@@ -84,7 +85,7 @@ Public Class BatchInquiryTests
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             Assert.Contains("数据已经成功保存", boxes.All)
             Assert.Equal("A100.001|笔记本电脑|1|11|张三|3|4500|13500.00",
-                         TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1"))
+                         TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1", Db))
         End Using
     End Sub
 
@@ -96,9 +97,9 @@ Public Class BatchInquiryTests
             boxes.Texts.Clear()
             Click(frm, "btnRecount")
             Assert.Equal("", boxes.All)
-            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1")
-            Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh))
-            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1", Db)
+            Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh, Db))
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
             Dim grid As DataGridView = Ui.Field(frm, "DsDataGrid")
             Assert.Equal(3, grid.Rows.Count)
             grid.Rows(0).Cells("YZJ").Value = 4000D
@@ -106,12 +107,12 @@ Public Class BatchInquiryTests
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("错误:计划计提折旧总额与资产原值扣减残值不相等，差额为:-333.33", boxes.All)
-            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
             grid.Rows(1).Cells("YZJ").Value = 4666.66D
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("数据已经成功保存!", boxes.All)
-            Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
         End Using
     End Sub
 End Class
