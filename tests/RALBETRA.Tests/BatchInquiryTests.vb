@@ -51,6 +51,13 @@ Public Class BatchInquiryTests
         Ui.Invoke(Ui.Field(frm, button), "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>Types a value into a grid cell and moves on to the next row, which commits the edit.</summary>
+    Private Shared Sub EditCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal col As String, ByVal value As Object)
+        grid.CurrentCell = grid.Rows(row).Cells(col)
+        grid.CurrentCell.Value = value
+        grid.CurrentCell = grid.Rows((row + 1) Mod grid.Rows.Count).Cells(col)
+    End Sub
+
     ''' <summary>Picks the row whose column col is val in the picker that the handler opens.</summary>
     Private Shared Sub PickIn(ByVal frm As Form, ByVal button As String, ByVal col As String, ByVal val As String)
         Using pick As New OnDialog(Of ufrmShowtip)(Sub(dlg)
@@ -102,13 +109,13 @@ Public Class BatchInquiryTests
             Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
             Dim grid As DataGridView = Ui.Field(frm, "DsDataGrid")
             Assert.Equal(3, grid.Rows.Count)
-            grid.Rows(0).Cells("YZJ").Value = 4000D
+            EditCell(grid, 0, "YZJ", 4000D)
             Assert.Contains("差额为:-333.33", boxes.All)
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("错误:计划计提折旧总额与资产原值扣减残值不相等，差额为:-333.33", boxes.All)
             Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
-            grid.Rows(1).Cells("YZJ").Value = 4666.66D
+            EditCell(grid, 1, "YZJ", 4666.66D)
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("数据已经成功保存!", boxes.All)
