@@ -122,4 +122,175 @@ Public Class BatchInquiryTests
             Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
         End Using
     End Sub
+
+    Private Shared Function Codes(ByVal frm As Form) As String
+        Dim grid As DataGridView = Ui.Field(frm, "dgvView")
+        Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("ZCBH").Value)))
+    End Function
+
+    <Fact>
+    Public Sub EditAndDeleteBatch()
+        Fresh()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            NewBatch(frm, "3", "4500", "13500", "500", "3")
+            NewBatch(frm, "1", "4000", "4000", "0", "3")
+            Assert.Equal("A100.001,A100.002", Codes(frm))
+            Dim grid As DataGridView = Ui.Field(frm, "dgvView")
+            grid.CurrentCell = grid.Rows(0).Cells("ZCBH")
+            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal("A100.001", Txt(frm, "txtZCBH").Text)
+            Assert.Equal("3", Txt(frm, "txtSL").Text)
+            Txt(frm, "txtSL").Text = "4"
+            Txt(frm, "txtCD").Text = "李四"
+            boxes.Texts.Clear()
+            Click(frm, "Button1")
+            Assert.Equal("数据已经成功保存!", boxes.All)
+            Assert.Equal("4|李四|2", TestDb.Scalar("select sl||'|'||cd||'|'||(select count(*) from tbzclist where db=1) from tbzclist where zcbh='A100.001'", Db))
+            grid.CurrentCell = grid.Rows(1).Cells("ZCBH")
+            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Click(frm, "Button2")
+            Assert.Equal("A100.001", TestDb.Scalar("select string_agg(zcbh, ',') from tbzclist where db=1", Db))
+            Assert.Equal("A100.001", Codes(frm))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub QuickListsOfBatches()
+        Fresh()
+        Dim d As Func(Of Integer, String) = Function(n) "'" & Format(Today.AddDays(n), "yyyy-MM-dd") & "'"
+        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid, jtzj, zjqj, yjtqj, syrq, yztz, jtqj) values " &
+                      "(21, 'A100.001', 'x', 1, 1, 11, true, 36, 34, " & d(30) & ", 6, " & d(10) & ")," &
+                      "(22, 'A100.002', 'x', 1, 1, 11, true, 36, 10, " & d(5) & ", 3, " & d(2) & ")," &
+                      "(23, 'A100.003', 'x', 1, 1, 11, false, 0, 0, " & d(-1) & ", 3, " & d(-5) & ")", Db)
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            Assert.Equal("A100.001,A100.002,A100.003", Codes(frm))
+            Click(frm, "btn1BFQL")
+            Assert.Equal("A100.001", Codes(frm))
+            Click(frm, "btnLJBX")
+            Assert.Equal("A100.002", Codes(frm))
+            Click(frm, "btn3BY")
+            Assert.Equal("A100.002", Codes(frm))
+            Click(frm, "btnAllBY")
+            Assert.Equal("A100.001,A100.002", Codes(frm))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SettingButtonsMaintainTheirListsAndReloadTheCombo()
+        Fresh()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            For Each pair As String() In {({"btnCFDD", "存放位置", "cmbCFDD"}), ({"btnJJYT", "经济用途", "cmbJJYT"}), ({"btnJFFX", "计费方向", "cmbJFLB"}),
+                                          ({"btnBDFS", "变动方式", "cmbBDFS"}), ({"btnSYZT", "运行状态", "cmbSYZT"})}
+                Using dlg As New OnDialog(Of ufrmType)(Sub(typ)
+                                                           Assert.Equal(pair(1), typ.SQLF)
+                                                           CType(Ui.Field(typ, "txtVAL"), TextBox).Text = "新" & pair(1)
+                                                           Ui.Invoke(typ, "btnAdd_Click", Nothing, EventArgs.Empty)
+                                                       End Sub)
+                    Click(frm, pair(0))
+                    Assert.True(dlg.Done)
+                End Using
+                Assert.Equal(1L, TestDb.Scalar("select count(*) from tbsystyp where kind='" & pair(1) & "' and val='新" & pair(1) & "'", Db))
+                Assert.Contains("新" & pair(1), CType(Ui.Field(frm, pair(2)), ComboBox).Items.Cast(Of Object).Select(Function(o) CStr(o)))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintAssetCard()
+        Fresh()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            NewBatch(frm, "3", "4500", "13500", "500", "3")
+            Click(frm, "Button4")
+            Application.DoEvents()
+            Dim rep As Form = Application.OpenForms.OfType(Of ufrmShowRep).Single
+            Assert.Equal("repZccard", pubStrTmp1)
+            Assert.Equal("本公司", pubShareHash("prtp1"))
+            Dim src As Microsoft.Reporting.WinForms.ReportDataSource = pubTempHash1(1)
+            Assert.Equal("DataSet1", src.Name)
+            Assert.Equal("A100.001", CType(src.Value, DataTable).Rows(0)("ZCBH"))
+            rep.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Cards A100 (电脑, half lent), B200 (机床) and C300 (打印机, all scrapped); A100 has a batch and one of everything in its history.</summary>
+    Private Shared Sub Assets()
+        Fresh()
+        TestDb.Scalar("update tbzclist set sl=2, yz=9000, zj=3000, rzrq='2013-01-05' where sysbh=11;" &
+                      "insert into tbzclist (sysbh, zcbh, typid, typbh, typnam, zcmc, sl, db, zcid, yz, zj, rzrq) values " &
+                      "(12, 'B200', 5, '0201', '机床', '车床', 5, 0, 0, 50000, 0, '2013-01-06'), (13, 'C300', 4, '0102', '打印机', '激光打印机', 1, 0, 0, 2000, 2000, '2013-01-07')," &
+                      "(14, 'A100.001', 3, '0101', '电脑', '笔记本电脑', 3, 1, 11, 13500, 0, '2013-01-08');" &
+                      "insert into tbzcjc (sysbh, jhbh, zcid, zcbh, jysl, ghsl, jyrq) values (31, 'J01', 11, 'A100', 1, 0, '2013-01-10');" &
+                      "insert into tbzcwx (sysbh, wxbh, zcid, zcbh, wxsl, wxrq) values (32, 'W01', 11, 'A100', 1, '2013-01-11');" &
+                      "insert into tbzcbf (sysbh, bfbh, zcid, zcbh, bfsl, bfrq) values (33, 'F01', 13, 'C300', 1, '2013-01-12');" &
+                      "insert into tbzcdj (sysbh, djbh, zcid, zcbh, djsl, djrq) values (34, 'D01', 11, 'A100', 1, '2013-01-13');" &
+                      "insert into tbzclistzjls (yer, zcid, db, zcbh, zcmc, yz, zj, exp4) values ('201301', 11, 0, 'A100', '笔记本电脑', 9000, 3000, 250), ('201301', 14, 1, 'A100.001', '笔记本电脑', 13500, 375, 375)", Db)
+    End Sub
+
+    <Fact>
+    Public Sub FindAssetsByTreeStatusBorrowAndQuantity()
+        Assets()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+            Assert.Equal("A100,B200,C300", Codes(frm))
+            Dim tree As TreeView = Ui.Field(frm, "tvData")
+            tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "办公设备")
+            Assert.Equal("A100,C300", Codes(frm))
+            Dim status As ComboBox = Ui.Field(frm, "UsageStatusBox"), borrow As ComboBox = Ui.Field(frm, "ChangeMethodBox")
+            status.SelectedIndex = status.Items.IndexOf("报废完毕")
+            Click(frm, "btnFind")
+            Assert.Equal("C300", Codes(frm))
+            status.SelectedIndex = status.Items.Count - 1
+            borrow.SelectedIndex = borrow.Items.IndexOf("部分借出")
+            Click(frm, "btnFind")
+            Assert.Equal("A100", Codes(frm))
+            borrow.SelectedIndex = borrow.Items.Count - 1
+            CType(Ui.Field(frm, "ItemCountCombo"), ComboBox).Text = ">="
+            Txt(frm, "txt1SL").Text = "2"
+            Click(frm, "btnFind")
+            Assert.Equal("B200", Codes(frm))
+            Assert.Equal("50000", CDec(Txt(frm, "txt2YZ").Text).ToString("0"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OpenAssetShowsItsHistoryTabs()
+        Assets()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+            Dim grid As DataGridView = Ui.Field(frm, "dgvView")
+            grid.CurrentCell = grid.Rows(0).Cells("ZCBH")
+            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+            Assert.Equal("A100", Txt(frm, "AssetCodeBox").Text)
+            Dim tabs As TabControl = Ui.Field(frm, "tcDet")
+            Dim seen As New List(Of String)
+            For Each pair As String() In {({"tabD1", "DepreciationGrid", "ZCBH"}), ({"tabD2", "ChangeGrid", "ZCBH"}), ({"tabD3", "GridJh", "JHBH"}),
+                                          ({"tabD4", "GridWx", "WXBH"}), ({"tabD5", "DisposalGrid", "BFBH"}), ({"tabDJ", "CardGrid", "DJBH"})}
+                tabs.SelectedTab = Ui.Field(frm, pair(0))
+                Application.DoEvents()
+                Dim det As DataGridView = Ui.Field(frm, pair(1))
+                seen.Add(pair(0) & ":" & String.Join(",", det.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(pair(2)).Value))))
+            Next
+            Assert.Equal("tabD1:A100,A100.001|tabD2:A100,A100.001|tabD3:J01|tabD4:W01|tabD5:|tabDJ:D01", String.Join("|", seen))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintAssetListInChosenFormat()
+        Assets()
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+            Using dlg As New OnDialog(Of ufrmPrtkind)(Sub(prt)
+                                                          Dim lst As ListBox = Ui.Field(prt, "lstRep")
+                                                          Assert.Equal({"固定资产清单(格式一)", "固定资产清单(格式二)"}, lst.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+                                                          lst.SelectedIndex = 1
+                                                          Ui.Invoke(prt, "btnOK_Click", Nothing, EventArgs.Empty)
+                                                      End Sub)
+                Click(frm, "Button4")
+                Assert.True(dlg.Done)
+            End Using
+            Application.DoEvents()
+            Dim rep As Form = Application.OpenForms.OfType(Of ufrmShowRep).Single
+            Assert.Equal("repZcbzb1", pubStrTmp1)
+            Assert.Equal(3, CType(CType(pubTempHash1(1), Microsoft.Reporting.WinForms.ReportDataSource).Value, DataTable).Rows.Count)
+            rep.Close()
+        End Using
+    End Sub
 End Class
