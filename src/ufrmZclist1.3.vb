@@ -100,7 +100,7 @@ Partial Public Class ufrmZclist1
         Button1.Enabled = False
         Button2.Enabled = False
         Button3.Enabled = False
-        Button5.Enabled = False
+        MyBase.Button5.Enabled = False
         Button6.Enabled = False
 
         ' Docked controls at the back of the z-order are laid out first, so the tree and bottom
