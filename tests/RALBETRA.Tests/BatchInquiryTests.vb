@@ -293,4 +293,57 @@ Public Class BatchInquiryTests
             rep.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub BatchNumberFollowsHighestSuffixAndReopenedBatchKeepsItsNumber()
+        Fresh()
+        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid) values (21, 'A100.001', 'x', 1, 1, 11), (22, 'A100.007', 'x', 1, 1, 11)", Db)
+        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+            Click(frm, "btnAdd")
+            PickIn(frm, "btnCopy", "资产编号", "A100")
+            Assert.Equal("A100.008", Txt(frm, "txtZCBH").Text)
+            Assert.Equal("11", Txt(frm, "lbZCID").Text)
+            Assert.Equal("A100", Txt(frm, "txtSSCZ").Text)
+            TestDb.Scalar("update tbzclist set zcid=11, sscz='A100' where db=1", Db)
+            Click(frm, "btnFind")
+            Dim grid As DataGridView = Ui.Field(frm, "dgvView")
+            grid.CurrentCell = grid.Rows(0).Cells("ZCBH")
+            Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
+            PickIn(frm, "btnCopy", "资产编号", "A100")
+            Assert.Equal("A100.001", Txt(frm, "txtZCBH").Text)
+        End Using
+    End Sub
+
+    ''' <summary>Plans of YZ 10000, YCZ 400 over 5 years (60 months), figured by hand: base 9600.</summary>
+    <Fact>
+    Public Sub ScheduleOfEachDepreciationMethod()
+        Fresh()
+        Dim cases As String()() = {
+            ({"平均年限法", "0", "0", "1920.00|1920.00|1920.00|1920.00|1920.00", "160.00|160.00"}),
+            ({"年数总和法", "0", "0", "3200.00|2560.00|1920.00|1280.00|640.00", "266.67|266.63"}),
+            ({"双倍余额递减法", "2", "0", "4000.00|2400.00|1440.00|880.00|880.00", "333.33|333.37"}),
+            ({"双倍余额递减法", "1", "0", "4000.00|2400.00|1440.00|864.00|896.00", "333.33|333.37"}),
+            ({"工作量法", "0", "5000", "1920.00|1920.00|1920.00|1920.00|1920.00", "160.00|160.00"})}
+        For i As Integer = 0 To cases.Length - 1
+            Dim c As String() = cases(i), bh As Integer = 101 + i
+            TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, zjqjs, gzlall, exp1) values (" & bh & ", 'Z" & i & "', 0, true, 10000, 400, 60, '" & c(0) & "', " & c(1) & ", " & c(2) & ", '201301')", Db)
+            TestDb.Scalar("select spcomputerzj(" & bh & ", 'SYS01', '')", Db)
+            Assert.Equal(c(0) & ":" & c(3), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
+            Assert.Equal(c(0) & ":" & c(4), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz where bh=" & bh & " and n in (1,12)", Db))
+            Assert.Equal("60|9600.00|9600.00", TestDb.Scalar("select count(*)||'|'||to_char(sum(yzj),'FM99990.00')||'|'||to_char(max(yjt),'FM99990.00') from tbzclistzjbz where bh=" & bh, Db))
+        Next
+        TestDb.Scalar("update tbzclist set gzlall=0 where sysbh=105; select spcomputerzj(105, 'SYS01', '')", Db)
+        Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=105", Db))
+    End Sub
+
+    ''' <summary>YJTQJ months were taken before the start period EXP1, so month YJTQJ+1 falls on EXP1; postings made here since do not move it.</summary>
+    <Fact>
+    Public Sub ScheduleMonthYjtqjPlusOneIsTheStartPeriod()
+        Fresh()
+        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, exp1, yjtqj) values (101, 'Z1', 0, true, 3600, 0, 36, '平均年限法', '201301', 3)", Db)
+        TestDb.Scalar("select spcomputerzj(101, 'SYS01', '')", Db)
+        Assert.Equal("201210|201301|201512", TestDb.Scalar("select string_agg(qj, '|' order by n) from tbzclistzjbz where bh=101 and n in (1,4,36)", Db))
+        TestDb.Scalar("update tbzclist set yjtqj=5 where sysbh=101; insert into tbzclistzjls (yer, zcid) values ('201301', 101), ('201302', 101); select spcomputerzj(101, 'SYS01', '')", Db)
+        Assert.Equal("201301", TestDb.Scalar("select qj from tbzclistzjbz where bh=101 and n=4", Db))
+    End Sub
 End Class
