@@ -342,7 +342,7 @@ Public Class BatchInquiryTests
         Fresh()
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, exp1, yjtqj) values (101, 'Z1', 0, true, 3600, 0, 36, '平均年限法', '201301', 3)", Db)
         TestDb.Scalar("select spcomputerzj(101, 'SYS01', '')", Db)
-        Assert.Equal("201210|201301|201512", TestDb.Scalar("select string_agg(qj, '|' order by n) from tbzclistzjbz where bh=101 and n in (1,4,36)", Db))
+        Assert.Equal("201210|201301|201509", TestDb.Scalar("select string_agg(qj, '|' order by n) from tbzclistzjbz where bh=101 and n in (1,4,36)", Db))
         TestDb.Scalar("update tbzclist set yjtqj=5 where sysbh=101; insert into tbzclistzjls (yer, zcid) values ('201301', 101), ('201302', 101); select spcomputerzj(101, 'SYS01', '')", Db)
         Assert.Equal("201301", TestDb.Scalar("select qj from tbzclistzjbz where bh=101 and n=4", Db))
     End Sub
