@@ -1,6 +1,5 @@
 ''' <summary>Purchase batches (ufrmZclist2, face Tag 210020), asset inquiry (ufrmZclist1, 210025) and spcomputerZJ.</summary>
 Public Class BatchInquiryTests
-    Private Const Db As String = "jterp1_test"
     ''' <summary>While alive, runs an action on the first dialog of type T that opens (a picker shown with ShowDialog).</summary>
     Private Class OnDialog(Of T As Form)
         Implements IDisposable
@@ -29,10 +28,10 @@ Public Class BatchInquiryTests
 
     ''' <summary>An asset card A100 (SYSBH 11, type 电脑) and an employee 张三 to buy it.</summary>
     Private Shared Sub Fresh()
-        TestDb.Fresh(Db)
+        TestDb.Fresh()
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, typid, typbh, typnam, zcmc, ggxh, dw, sl, db, zcid, jtzj, zjff, jflb, jjyt) values " &
-                      "(11, 'A100', 3, '0101', '电脑', '笔记本电脑', 'i5/8G', '台', 1, 0, 0, true, '平均年限法', '制造费用', '经营用')", Db)
-        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)", Db)
+                      "(11, 'A100', 3, '0101', '电脑', '笔记本电脑', 'i5/8G', '台', 1, 0, 0, true, '平均年限法', '制造费用', '经营用')")
+        TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)")
     End Sub
 
     Private Shared Function Open(Of T As ufrmTabOne)(ByVal frm As T, ByVal tag As String) As T
@@ -92,7 +91,7 @@ Public Class BatchInquiryTests
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             Assert.Contains("数据已经成功保存", boxes.All)
             Assert.Equal("A100.001|笔记本电脑|1|11|张三|3|4500|13500.00",
-                         TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1", Db))
+                         TestDb.Scalar("select zcbh||'|'||zcmc||'|'||db||'|'||zcid||'|'||cd||'|'||sl||'|'||dj||'|'||to_char(je,'FM99990.00') from tbzclist where db=1"))
         End Using
     End Sub
 
@@ -104,9 +103,9 @@ Public Class BatchInquiryTests
             boxes.Texts.Clear()
             Click(frm, "btnRecount")
             Assert.Equal("", boxes.All)
-            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1", Db)
-            Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh, Db))
-            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
+            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1")
+            Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh))
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
             Dim grid As DataGridView = Ui.Field(frm, "DsDataGrid")
             Assert.Equal(3, grid.Rows.Count)
             EditCell(grid, 0, "YZJ", 4000D)
@@ -114,12 +113,12 @@ Public Class BatchInquiryTests
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("错误:计划计提折旧总额与资产原值扣减残值不相等，差额为:-333.33", boxes.All)
-            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
+            Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
             EditCell(grid, 1, "YZJ", 4666.66D)
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("数据已经成功保存!", boxes.All)
-            Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
+            Assert.Equal("4000.00|4666.66|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
         End Using
     End Sub
 
@@ -145,12 +144,12 @@ Public Class BatchInquiryTests
             boxes.Texts.Clear()
             Click(frm, "Button1")
             Assert.Equal("数据已经成功保存!", boxes.All)
-            Assert.Equal("4|李四|2", TestDb.Scalar("select sl||'|'||cd||'|'||(select count(*) from tbzclist where db=1) from tbzclist where zcbh='A100.001'", Db))
+            Assert.Equal("4|李四|2", TestDb.Scalar("select sl||'|'||cd||'|'||(select count(*) from tbzclist where db=1) from tbzclist where zcbh='A100.001'"))
             grid.CurrentCell = grid.Rows(1).Cells("ZCBH")
             Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
             boxes.Answers.Enqueue(DialogResult.Yes)
             Click(frm, "Button2")
-            Assert.Equal("A100.001", TestDb.Scalar("select string_agg(zcbh, ',') from tbzclist where db=1", Db))
+            Assert.Equal("A100.001", TestDb.Scalar("select string_agg(zcbh, ',') from tbzclist where db=1"))
             Assert.Equal("A100.001", Codes(frm))
         End Using
     End Sub
@@ -162,7 +161,7 @@ Public Class BatchInquiryTests
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid, jtzj, zjqj, yjtqj, syrq, yztz, jtqj) values " &
                       "(21, 'A100.001', 'x', 1, 1, 11, true, 36, 34, " & d(30) & ", 6, " & d(10) & ")," &
                       "(22, 'A100.002', 'x', 1, 1, 11, true, 36, 10, " & d(5) & ", 3, " & d(2) & ")," &
-                      "(23, 'A100.003', 'x', 1, 1, 11, false, 0, 0, " & d(-1) & ", 3, " & d(-5) & ")", Db)
+                      "(23, 'A100.003', 'x', 1, 1, 11, false, 0, 0, " & d(-1) & ", 3, " & d(-5) & ")")
         Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
             Assert.Equal("A100.001,A100.002,A100.003", Codes(frm))
             Click(frm, "btn1BFQL")
@@ -190,7 +189,7 @@ Public Class BatchInquiryTests
                     Click(frm, pair(0))
                     Assert.True(dlg.Done)
                 End Using
-                Assert.Equal(1L, TestDb.Scalar("select count(*) from tbsystyp where kind='" & pair(1) & "' and val='新" & pair(1) & "'", Db))
+                Assert.Equal(1L, TestDb.Scalar("select count(*) from tbsystyp where kind='" & pair(1) & "' and val='新" & pair(1) & "'"))
                 Assert.Contains("新" & pair(1), CType(Ui.Field(frm, pair(2)), ComboBox).Items.Cast(Of Object).Select(Function(o) CStr(o)))
             Next
         End Using
@@ -224,7 +223,7 @@ Public Class BatchInquiryTests
                       "insert into tbzcwx (sysbh, wxbh, zcid, zcbh, wxsl, wxrq) values (32, 'W01', 11, 'A100', 1, '2013-01-11');" &
                       "insert into tbzcbf (sysbh, bfbh, zcid, zcbh, bfsl, bfrq) values (33, 'F01', 13, 'C300', 1, '2013-01-12');" &
                       "insert into tbzcdj (sysbh, djbh, zcid, zcbh, djsl, djrq) values (34, 'D01', 11, 'A100', 1, '2013-01-13');" &
-                      "insert into tbzclistzjls (yer, zcid, db, zcbh, zcmc, yz, zj, exp4) values ('201301', 11, 0, 'A100', '笔记本电脑', 9000, 3000, 250), ('201301', 14, 1, 'A100.001', '笔记本电脑', 13500, 375, 375)", Db)
+                      "insert into tbzclistzjls (yer, zcid, db, zcbh, zcmc, yz, zj, exp4) values ('201301', 11, 0, 'A100', '笔记本电脑', 9000, 3000, 250), ('201301', 14, 1, 'A100.001', '笔记本电脑', 13500, 375, 375)")
     End Sub
 
     <Fact>
@@ -297,14 +296,14 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub BatchNumberFollowsHighestSuffixAndReopenedBatchKeepsItsNumber()
         Fresh()
-        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid) values (21, 'A100.001', 'x', 1, 1, 11), (22, 'A100.007', 'x', 1, 1, 11)", Db)
+        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid) values (21, 'A100.001', 'x', 1, 1, 11), (22, 'A100.007', 'x', 1, 1, 11)")
         Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
             Click(frm, "btnAdd")
             PickIn(frm, "btnCopy", "资产编号", "A100")
             Assert.Equal("A100.008", Txt(frm, "txtZCBH").Text)
             Assert.Equal("11", Txt(frm, "lbZCID").Text)
             Assert.Equal("A100", Txt(frm, "txtSSCZ").Text)
-            TestDb.Scalar("update tbzclist set zcid=11, sscz='A100' where db=1", Db)
+            TestDb.Scalar("update tbzclist set zcid=11, sscz='A100' where db=1")
             Click(frm, "btnFind")
             Dim grid As DataGridView = Ui.Field(frm, "dgvView")
             grid.CurrentCell = grid.Rows(0).Cells("ZCBH")
@@ -326,24 +325,24 @@ Public Class BatchInquiryTests
             ({"工作量法", "0", "5000", "1920.00|1920.00|1920.00|1920.00|1920.00", "160.00|160.00"})}
         For i As Integer = 0 To cases.Length - 1
             Dim c As String() = cases(i), bh As Integer = 101 + i
-            TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, zjqjs, gzlall, exp1) values (" & bh & ", 'Z" & i & "', 0, true, 10000, 400, 60, '" & c(0) & "', " & c(1) & ", " & c(2) & ", '201301')", Db)
-            TestDb.Scalar("select spcomputerzj(" & bh & ", 'SYS01', '')", Db)
-            Assert.Equal(c(0) & ":" & c(3), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh, Db))
-            Assert.Equal(c(0) & ":" & c(4), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz where bh=" & bh & " and n in (1,12)", Db))
-            Assert.Equal("60|9600.00|9600.00", TestDb.Scalar("select count(*)||'|'||to_char(sum(yzj),'FM99990.00')||'|'||to_char(max(yjt),'FM99990.00') from tbzclistzjbz where bh=" & bh, Db))
+            TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, zjqjs, gzlall, exp1) values (" & bh & ", 'Z" & i & "', 0, true, 10000, 400, 60, '" & c(0) & "', " & c(1) & ", " & c(2) & ", '201301')")
+            TestDb.Scalar("select spcomputerzj(" & bh & ", 'SYS01', '')")
+            Assert.Equal(c(0) & ":" & c(3), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
+            Assert.Equal(c(0) & ":" & c(4), c(0) & ":" & TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz where bh=" & bh & " and n in (1,12)"))
+            Assert.Equal("60|9600.00|9600.00", TestDb.Scalar("select count(*)||'|'||to_char(sum(yzj),'FM99990.00')||'|'||to_char(max(yjt),'FM99990.00') from tbzclistzjbz where bh=" & bh))
         Next
-        TestDb.Scalar("update tbzclist set gzlall=0 where sysbh=105; select spcomputerzj(105, 'SYS01', '')", Db)
-        Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=105", Db))
+        TestDb.Scalar("update tbzclist set gzlall=0 where sysbh=105; select spcomputerzj(105, 'SYS01', '')")
+        Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=105"))
     End Sub
 
     ''' <summary>YJTQJ months were taken before the start period EXP1, so month YJTQJ+1 falls on EXP1; postings made here since do not move it.</summary>
     <Fact>
     Public Sub ScheduleMonthYjtqjPlusOneIsTheStartPeriod()
         Fresh()
-        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, exp1, yjtqj) values (101, 'Z1', 0, true, 3600, 0, 36, '平均年限法', '201301', 3)", Db)
-        TestDb.Scalar("select spcomputerzj(101, 'SYS01', '')", Db)
-        Assert.Equal("201210|201301|201509", TestDb.Scalar("select string_agg(qj, '|' order by n) from tbzclistzjbz where bh=101 and n in (1,4,36)", Db))
-        TestDb.Scalar("update tbzclist set yjtqj=5 where sysbh=101; insert into tbzclistzjls (yer, zcid) values ('201301', 101), ('201302', 101); select spcomputerzj(101, 'SYS01', '')", Db)
-        Assert.Equal("201301", TestDb.Scalar("select qj from tbzclistzjbz where bh=101 and n=4", Db))
+        TestDb.Scalar("insert into tbzclist (sysbh, zcbh, db, jtzj, yz, ycz, zjqj, zjff, exp1, yjtqj) values (101, 'Z1', 0, true, 3600, 0, 36, '平均年限法', '201301', 3)")
+        TestDb.Scalar("select spcomputerzj(101, 'SYS01', '')")
+        Assert.Equal("201210|201301|201509", TestDb.Scalar("select string_agg(qj, '|' order by n) from tbzclistzjbz where bh=101 and n in (1,4,36)"))
+        TestDb.Scalar("update tbzclist set yjtqj=5 where sysbh=101; insert into tbzclistzjls (yer, zcid) values ('201301', 101), ('201302', 101); select spcomputerzj(101, 'SYS01', '')")
+        Assert.Equal("201301", TestDb.Scalar("select qj from tbzclistzjbz where bh=101 and n=4"))
     End Sub
 End Class
