@@ -101,9 +101,12 @@ Public Class BatchInquiryTests
         Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             boxes.Texts.Clear()
+            Txt(frm, "txtYJTQJ").Text = "12"
             Click(frm, "btnRecount")
             Assert.Equal("", boxes.All)
             Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1")
+            Assert.Equal("4333.33|9166.67", Txt(frm, "txtZJ").Text & "|" & Txt(frm, "txtZCJZ").Text)
+            Assert.Equal("4333.33", TestDb.Scalar("select to_char(zj,'FM99990.00') from tbzclist where sysbh=" & bh))
             Assert.Equal(36L, TestDb.Scalar("select count(*) from tbzclistzjbz where bh=" & bh))
             Assert.Equal("4333.33|4333.33|4333.34", TestDb.Scalar("select string_agg(to_char(yzj,'FM99990.00'),'|' order by n) from tbzclistzjbz1 where bh=" & bh))
             Dim grid As DataGridView = Ui.Field(frm, "DsDataGrid")
