@@ -4,18 +4,17 @@
 ''' answered from a timer while the form's handler waits on ShowDialog.
 ''' </summary>
 Public Class LoanRepairScrapTests
-    Private Const Db As String = "jterp1_test"
     Private Shared ReadOnly Today10 As String = Format(Today, "yyyy-MM-dd")
 
     ''' <summary>Assets A001 (5 台) and A002 (2 台); borrowers 张三 (行政部) and 李四 (leaving, 离职日期 set).</summary>
     Private Shared Sub Seed(Optional ByVal sql As String = "")
-        TestDb.Fresh(Db)
+        TestDb.Fresh()
         TestDb.Scalar("insert into departments (sysbh, 部門編號, 部門名稱, preid, avaid) values (2, '02', '行政部', 0, 'T');" &
                       "insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, zzzt, pwdvaliddays, 離職日期) values " &
                       "(2, 'E002', '张三', '02', '行政部', '在职', 2, null), (3, 'E003', '李四', '01', '总经办', '在职', 1, '2013-12-31');" &
                       "insert into tbzclist (sysbh, zcbh, zcmc, typid, typbh, typnam, dw, sl, dj, db, zcid, yztz, jtqj) values " &
                       "(101, 'A001', '笔记本电脑', 3, '0101', '电脑', '台', 5, 4000, 0, 0, 6, '2013-06-01'), " &
-                      "(102, 'A002', '激光打印机', 4, '0102', '打印机', '台', 2, 1500, 0, 0, 0, null);" & sql, Db)
+                      "(102, 'A002', '激光打印机', 4, '0102', '打印机', '台', 2, 1500, 0, 0, 0, null);" & sql)
     End Sub
 
     ''' <summary>A loan row as the form saves it (GHSL returned so far).</summary>
@@ -23,6 +22,19 @@ Public Class LoanRepairScrapTests
         Return String.Format("insert into tbzcjc (sysbh, jhbh, zcid, zcbh, zcmc, empid, empmc, bmmc, jysl, ghsl, jyrq, ghrq) select {0}, '00000{0}', sysbh, zcbh, zcmc, {2}, " &
                              "(select 員工姓名 from employees where sysbh={2}), (select dept from employees where sysbh={2}), {3}, {4}, '2013-01-05', '2023-01-05' from tbzclist where sysbh={1};",
                              id, zcid, emp, jysl, ghsl)
+    End Function
+
+    ''' <summary>Runs act once on the first T that opens (a dialog the handler under test shows modally); dispose to stop.</summary>
+    Private Shared Function Answer(Of T As Form)(ByVal act As Action(Of T)) As Timer
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, Sub()
+                                 Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
+                                 If frm Is Nothing Then Exit Sub
+                                 tmr.Stop()
+                                 act(frm)
+                             End Sub
+        tmr.Start()
+        Return tmr
     End Function
 
     Private Shared Function Open(Of T As {ufrmTabOne, New})(ByVal tag As String) As T
@@ -39,7 +51,7 @@ Public Class LoanRepairScrapTests
 
     ''' <summary>Runs a handler that opens ufrmShowtip and picks the row whose column has the value (no match: closes it).</summary>
     Private Shared Sub Pick(ByVal frm As Form, ByVal handler As String, ByVal col As String, ByVal value As String)
-        Using New OnDialog("ufrmShowtip", Sub(f)
+        Using Answer(Of ufrmShowtip)(Sub(f)
                                               Dim grid As DataGridView = Ui.Field(f, "dgvData")
                                               For Each row As DataGridViewRow In grid.Rows
                                                   If readValue(row.Cells(col).Value, "") = value Then
@@ -58,7 +70,7 @@ Public Class LoanRepairScrapTests
     ''' <summary>What the asset picker of btnCopy shows for an asset in a column (then cancelled).</summary>
     Private Shared Function AssetShows(ByVal frm As Form, ByVal zcbh As String, ByVal col As String) As String
         Dim strVal As String = Nothing
-        Using New OnDialog("ufrmShowtip", Sub(f)
+        Using Answer(Of ufrmShowtip)(Sub(f)
                                               For Each row As DataGridViewRow In CType(Ui.Field(f, "dgvData"), DataGridView).Rows
                                                   If readValue(row.Cells("资产编号").Value, "") = zcbh Then strVal = readValue(row.Cells(col).Value, "")
                                               Next
@@ -85,7 +97,7 @@ Public Class LoanRepairScrapTests
     ''' <summary>审核 → first step of the popup → ufrmAuditDlg 同意.</summary>
     Private Shared Sub Approve(ByVal frm As ufrmTabOne)
         frm.Button5.PerformClick()
-        Using New OnDialog("ufrmAuditDlg", Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+        Using Answer(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
             frm.cmsPop.Items(0).PerformClick()
         End Using
     End Sub
@@ -113,7 +125,7 @@ Public Class LoanRepairScrapTests
 
     ''' <summary>归还资产 on the current list row, entering the quantity in ufrmXCd (checked on leaving the box), then 归还.</summary>
     Private Shared Sub ReturnItems(ByVal frm As AssetInspectionForm2, ByVal qty As String)
-        Using New OnDialog("ufrmXCd", Sub(f)
+        Using Answer(Of ufrmXCd)(Sub(f)
                                           Box(f, "txtWGHSL").Text = qty
                                           Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
                                           CType(Ui.Field(f, "btnInit"), Button).PerformClick()
@@ -130,7 +142,7 @@ Public Class LoanRepairScrapTests
             Assert.Equal("资产借用与归还", frm.Text)
             NewLoan(frm, "A001", "张三", "3")
             Assert.Equal("数据已经成功保存!", boxes.All)
-            Assert.Equal("000001 101 张三 行政部 3.0000 0.0000 " & Today10, TestDb.Scalar("select jhbh||' '||zcid||' '||empmc||' '||bmmc||' '||jysl||' '||ghsl||' '||jyrq from tbzcjc", Db))
+            Assert.Equal("000001 101 张三 行政部 3.0000 0.0000 " & Today10, TestDb.Scalar("select jhbh||' '||zcid||' '||empmc||' '||bmmc||' '||jysl||' '||ghsl||' '||jyrq from tbzcjc"))
             Assert.Equal(1, frm.dgvView.Rows.Count)
             Assert.Equal("部分借出", AssetShows(frm, "A001", "借用状态"))
             Assert.Equal("3", AssetShows(frm, "A001", "借出数"))
@@ -146,7 +158,7 @@ Public Class LoanRepairScrapTests
             Dim frm = Open(Of AssetInspectionForm2)("210021")
             OpenRow(frm, "JHBH", "000001001")
             ReturnItems(frm, "3")
-            Assert.Equal("3.0000 系统管理员 " & Today10, TestDb.Scalar("select ghsl||' '||ghmc||' '||sjghrq from tbzcjc", Db))
+            Assert.Equal("3.0000 系统管理员 " & Today10, TestDb.Scalar("select ghsl||' '||ghmc||' '||sjghrq from tbzcjc"))
             Assert.Equal("0", readValue(frm.dgvView.CurrentRow.Cells("WGHSL").Value, ""))
             Assert.Equal("未借出", AssetShows(frm, "A001", "借用状态"))
             Assert.Equal("", boxes.All)
@@ -168,13 +180,13 @@ Public Class LoanRepairScrapTests
             Box(frm, "BorrowedCountBox").Text = "2"
             Save(frm)
             Approve(frm)
-            Assert.Equal("2.0000 已审核 系统管理员", TestDb.Scalar("select jysl||' '||shzt||' '||shnan from tbzcjc where sysbh=1002", Db))
+            Assert.Equal("2.0000 已审核 系统管理员", TestDb.Scalar("select jysl||' '||shzt||' '||shnan from tbzcjc where sysbh=1002"))
             Delete(frm, boxes)
             Ui.Invoke(frm, "btn1BFQL_Click", frm, EventArgs.Empty)
             OpenRow(frm, "JHBH", "000001001")
             Delete(frm, boxes)
             Assert.Equal("数据已经成功保存!||确定要删除？|未能完成删除操作!|确定要删除？|已经完成删除!", boxes.All)
-            Assert.Equal("1002,1003", TestDb.Scalar("select string_agg(sysbh::text, ',' order by sysbh) from tbzcjc", Db))
+            Assert.Equal("1002,1003", TestDb.Scalar("select string_agg(sysbh::text, ',' order by sysbh) from tbzcjc"))
             frm.Close()
         End Using
     End Sub
@@ -193,7 +205,7 @@ Public Class LoanRepairScrapTests
             Box(frm, "txtDJ").Text = "200"
             Ui.Invoke(frm, "leaveNumeric_Leave", frm, EventArgs.Empty)
             Save(frm)
-            Assert.Equal("000001 102 激光打印机 张三 行政部 维修公司 硒鼓 1.0000 200.0000 " & Today10, TestDb.Scalar("select wxbh||' '||zcid||' '||zcmc||' '||empmc||' '||bmmc||' '||wxgys||' '||ghpj||' '||wxsl||' '||dj||' '||wxrq from tbzcwx", Db))
+            Assert.Equal("000001 102 激光打印机 张三 行政部 维修公司 硒鼓 1.0000 200.0000 " & Today10, TestDb.Scalar("select wxbh||' '||zcid||' '||zcmc||' '||empmc||' '||bmmc||' '||wxgys||' '||ghpj||' '||wxsl||' '||dj||' '||wxrq from tbzcwx"))
             frm.tcMain.SelectedTab = frm.tabPage1
             CType(Ui.Field(frm, "cmb1BM"), ComboBox).SelectedItem = "行政部"
             CType(Ui.Field(frm, "cmb1FHJE"), ComboBox).SelectedItem = ">"
@@ -208,11 +220,11 @@ Public Class LoanRepairScrapTests
             Box(frm, "txtGHPJ").Text = "定影器"
             Save(frm)
             Approve(frm)
-            Assert.Equal("定影器 已审核 系统管理员", TestDb.Scalar("select ghpj||' '||shzt||' '||shnam from tbzcwx", Db))
+            Assert.Equal("定影器 已审核 系统管理员", TestDb.Scalar("select ghpj||' '||shzt||' '||shnam from tbzcwx"))
             Delete(frm, boxes)
             Unapprove(frm)
             Delete(frm, boxes)
-            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzcwx", Db))
+            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzcwx"))
             Assert.Equal("数据已经成功保存!|数据已经成功保存!||确定要删除？|未能完成删除操作!||确定要删除？|已经完成删除!", boxes.All)
             frm.Close()
         End Using
@@ -230,8 +242,8 @@ Public Class LoanRepairScrapTests
             Box(frm, "ScrapQtyBox").Text = "2"
             Box(frm, "ScrapReasonBox").Text = "损坏"
             Save(frm)
-            Assert.Equal("000001 101 101 张三 2.0000 5.0000 损坏", TestDb.Scalar("select bfbh||' '||zcid||' '||zcpcid||' '||empmc||' '||bfsl||' '||sjrq||' '||bfjg from tbzcbf", Db))
-            Assert.Equal("部分报废 2 3", TestDb.Scalar("select syzt||' '||bfsl||' '||kcsl from vtbzclist1 where zcbh='A001'", Db))
+            Assert.Equal("000001 101 101 张三 2.0000 5.0000 损坏", TestDb.Scalar("select bfbh||' '||zcid||' '||zcpcid||' '||empmc||' '||bfsl||' '||sjrq||' '||bfjg from tbzcbf"))
+            Assert.Equal("部分报废 2 3", TestDb.Scalar("select syzt||' '||bfsl||' '||kcsl from vtbzclist1 where zcbh='A001'"))
             frm.tcMain.SelectedTab = frm.tabPage1
             CType(Ui.Field(frm, "FilterQtyOpCombo"), ComboBox).SelectedItem = ">="
             Box(frm, "txt1SL").Text = "3"
@@ -242,12 +254,12 @@ Public Class LoanRepairScrapTests
             OpenRow(frm, "BFBH", "000001")
             Box(frm, "ScrapQtyBox").Text = "5"
             Save(frm)
-            Assert.Equal("报废完毕", TestDb.Scalar("select syzt from vtbzclist1 where zcbh='A001'", Db))
+            Assert.Equal("报废完毕", TestDb.Scalar("select syzt from vtbzclist1 where zcbh='A001'"))
             Approve(frm)
-            Assert.Equal("已审核", TestDb.Scalar("select shzt from tbzcbf", Db))
+            Assert.Equal("已审核", TestDb.Scalar("select shzt from tbzcbf"))
             Unapprove(frm)
             Delete(frm, boxes)
-            Assert.Equal("可用状态", TestDb.Scalar("select syzt from vtbzclist1 where zcbh='A001'", Db))
+            Assert.Equal("可用状态", TestDb.Scalar("select syzt from vtbzclist1 where zcbh='A001'"))
             Assert.Equal("数据已经成功保存!|数据已经成功保存!|||确定要删除？|已经完成删除!", boxes.All)
             frm.Close()
         End Using
@@ -259,7 +271,7 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of AssetInspectionForm)("210024")
             Dim cmbDJFF As ComboBox = Ui.Field(frm, "cmbDJFF")
-            Using New OnDialog("ufrmType", Sub(f)
+            Using Answer(Of ufrmType)(Sub(f)
                                                Box(f, "txtVAL").Text = "年度大修"
                                                Ui.Invoke(f, "btnAdd_Click", f, EventArgs.Empty)
                                                f.Close()
@@ -273,7 +285,7 @@ Public Class LoanRepairScrapTests
             cmbDJFF.SelectedItem = "年度大修"
             Box(frm, "txtGHPJ").Text = "正常"
             Save(frm)
-            Assert.Equal("000001 101 101 张三 5.0000 年度大修 正常 设备工程部 2013-06-01 " & Today10, TestDb.Scalar("select djbh||' '||zcid||' '||pcid||' '||empmc||' '||djsl||' '||djff||' '||ghpj||' '||djgys||' '||sjrq||' '||djrq from tbzcdj", Db))
+            Assert.Equal("000001 101 101 张三 5.0000 年度大修 正常 设备工程部 2013-06-01 " & Today10, TestDb.Scalar("select djbh||' '||zcid||' '||pcid||' '||empmc||' '||djsl||' '||djff||' '||ghpj||' '||djgys||' '||sjrq||' '||djrq from tbzcdj"))
             frm.tcMain.SelectedTab = frm.tabPage1
             CType(Ui.Field(frm, "cmb1BM"), ComboBox).SelectedItem = "总经办"
             frm.btnFind.PerformClick()
@@ -285,10 +297,10 @@ Public Class LoanRepairScrapTests
             Box(frm, "txtGHPJ").Text = "需更换风扇"
             Save(frm)
             Approve(frm)
-            Assert.Equal("需更换风扇 已审核", TestDb.Scalar("select ghpj||' '||shzt from tbzcdj", Db))
+            Assert.Equal("需更换风扇 已审核", TestDb.Scalar("select ghpj||' '||shzt from tbzcdj"))
             Unapprove(frm)
             Delete(frm, boxes)
-            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzcdj", Db))
+            Assert.Equal(0L, TestDb.Scalar("select count(*) from tbzcdj"))
             frm.Close()
         End Using
     End Sub
@@ -308,7 +320,7 @@ Public Class LoanRepairScrapTests
             Box(frm, "BorrowedCountBox").Text = "1"
             Save(frm)
             Assert.Equal("借用人不能为空！|借用数量不能超出库存!|借用数量不能为0！|借用数量不能低于已归还数量！", boxes.All)
-            Assert.Equal("1001 2.0000", TestDb.Scalar("select string_agg(sysbh||' '||jysl, ',') from tbzcjc", Db))
+            Assert.Equal("1001 2.0000", TestDb.Scalar("select string_agg(sysbh||' '||jysl, ',') from tbzcjc"))
             frm.Close()
         End Using
     End Sub
@@ -320,7 +332,7 @@ Public Class LoanRepairScrapTests
             Dim frm = Open(Of AssetInspectionForm2)("210021")
             OpenRow(frm, "JHBH", "000001001")
             Dim strShown As String = Nothing
-            Using New OnDialog("ufrmXCd", Sub(f)
+            Using Answer(Of ufrmXCd)(Sub(f)
                                               Dim txt As TextBox = Box(f, "txtWGHSL")
                                               txt.Text = "5"
                                               Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
@@ -331,7 +343,7 @@ Public Class LoanRepairScrapTests
             End Using
             Assert.Equal("2", strShown)
             Assert.Equal("归还数量不能大于借出去的数量", boxes.All)
-            Assert.Equal("3.0000", CStr(TestDb.Scalar("select ghsl from tbzcjc", Db)))
+            Assert.Equal("3.0000", CStr(TestDb.Scalar("select ghsl from tbzcjc")))
             frm.Close()
         End Using
     End Sub
@@ -339,14 +351,14 @@ Public Class LoanRepairScrapTests
     <Fact>
     Public Sub BorrowAndScrapStatusFollowTheRecords()
         Seed()
-        Dim status = Function() TestDb.Scalar("select bdfs||' '||syzt from vtbzclist1 where zcbh='A001'", Db)
+        Dim status = Function() TestDb.Scalar("select bdfs||' '||syzt from vtbzclist1 where zcbh='A001'")
         Assert.Equal("未借出 可用状态", status())
         For Each c In {({LoanSql(1001, 101, 2, 2, 0), "部分借出 可用状态"}),
                        ({LoanSql(1002, 101, 3, 3, 0), "借出完毕 可用状态"}),
                        ({"update tbzcjc set ghsl=jysl where sysbh=1002; insert into tbzcbf (sysbh, zcid, zcpcid, bfsl) values (1, 101, 0, 2);", "部分借出 部分报废"}),
                        ({"update tbzcbf set bfsl=3", "借出完毕 部分报废"}),
                        ({"update tbzcjc set ghsl=jysl; update tbzcbf set bfsl=5", "未借出 报废完毕"})}
-            TestDb.Scalar(c(0), Db)
+            TestDb.Scalar(c(0))
             Assert.Equal(c(1), status())
         Next
     End Sub
@@ -368,36 +380,8 @@ Public Class LoanRepairScrapTests
             Box(frm, "ScrapQtyBox").Text = "2"
             Save(frm)
             Assert.Equal("报废人不能为空！|报废数量不能超出库存!|报废数量不能为0！|报废数量不能高于库存数量！", boxes.All)
-            Assert.Equal(1L, TestDb.Scalar("select count(*) from tbzcbf", Db))
+            Assert.Equal(1L, TestDb.Scalar("select count(*) from tbzcbf"))
             frm.Close()
         End Using
-    End Sub
-End Class
-
-''' <summary>While alive, runs an action once on the first visible open form of the given type (a dialog shown modally by the code).</summary>
-Friend Class OnDialog
-    Implements IDisposable
-    Private ReadOnly strType As String
-    Private ReadOnly act As Action(Of Form)
-    Private WithEvents tmr As New Timer With {.Interval = 50}
-    Private blDone As Boolean
-
-    Public Sub New(ByVal typeName As String, ByVal action As Action(Of Form))
-        strType = typeName
-        act = action
-        tmr.Start()
-    End Sub
-
-    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-        If blDone Then Exit Sub
-        Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = strType AndAlso f.Visible)
-        If frm Is Nothing Then Exit Sub
-        blDone = True
-        act(frm)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        tmr.Stop()
-        tmr.Dispose()
     End Sub
 End Class
