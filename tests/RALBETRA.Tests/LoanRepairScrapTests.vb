@@ -49,8 +49,19 @@ Public Class LoanRepairScrapTests
         Return CType(Ui.Field(frm, name), TextBox)
     End Function
 
-    ''' <summary>Runs a handler that opens ufrmShowtip and picks the row whose column has the value (no match: closes it).</summary>
-    Private Shared Sub Pick(ByVal frm As Form, ByVal handler As String, ByVal col As String, ByVal value As String)
+    ''' <summary>Clicks the form's button, on the tab page that holds it.</summary>
+    Private Shared Sub Click(ByVal frm As ufrmTabOne, ByVal button As String)
+        Dim btn As Button = Ui.Field(frm, button)
+        Dim ctr As Control = btn
+        Do Until TypeOf ctr Is TabPage
+            ctr = ctr.Parent
+        Loop
+        frm.tcMain.SelectedTab = ctr
+        btn.PerformClick()
+    End Sub
+
+    ''' <summary>Clicks a button that opens ufrmShowtip and picks the row whose column has the value (no match: closes it).</summary>
+    Private Shared Sub Pick(ByVal frm As ufrmTabOne, ByVal button As String, ByVal col As String, ByVal value As String)
         Using Answer(Of ufrmShowtip)(Sub(f)
                                               Dim grid As DataGridView = Ui.Field(f, "dgvData")
                                               For Each row As DataGridViewRow In grid.Rows
@@ -63,12 +74,12 @@ Public Class LoanRepairScrapTests
                                               Next
                                               f.Close()
                                           End Sub)
-            Ui.Invoke(frm, handler, frm, EventArgs.Empty)
+            Click(frm, button)
         End Using
     End Sub
 
     ''' <summary>What the asset picker of btnCopy shows for an asset in a column (then cancelled).</summary>
-    Private Shared Function AssetShows(ByVal frm As Form, ByVal zcbh As String, ByVal col As String) As String
+    Private Shared Function AssetShows(ByVal frm As ufrmTabOne, ByVal zcbh As String, ByVal col As String) As String
         Dim strVal As String = Nothing
         Using Answer(Of ufrmShowtip)(Sub(f)
                                               For Each row As DataGridViewRow In CType(Ui.Field(f, "dgvData"), DataGridView).Rows
@@ -76,7 +87,7 @@ Public Class LoanRepairScrapTests
                                               Next
                                               f.Close()
                                           End Sub)
-            Ui.Invoke(frm, "btnCopy_Click", frm, EventArgs.Empty)
+            Click(frm, "btnCopy")
         End Using
         Return strVal
     End Function
@@ -116,8 +127,8 @@ Public Class LoanRepairScrapTests
     ''' <summary>New loan: asset and borrower from the pickers, quantity (checked on leaving the box), Save.</summary>
     Private Shared Sub NewLoan(ByVal frm As AssetInspectionForm2, ByVal zcbh As String, ByVal emp As String, ByVal qty As String)
         frm.btnAdd.PerformClick()
-        Pick(frm, "btnCopy_Click", "资产编号", zcbh)
-        If emp <> "" Then Pick(frm, "btnXcg_Click", "姓名", emp)
+        Pick(frm, "btnCopy", "资产编号", zcbh)
+        If emp <> "" Then Pick(frm, "ReturnButton", "姓名", emp)
         Box(frm, "BorrowedCountBox").Text = qty
         Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
         Save(frm)
@@ -130,7 +141,7 @@ Public Class LoanRepairScrapTests
                                           Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
                                           CType(Ui.Field(f, "btnInit"), Button).PerformClick()
                                       End Sub)
-            Ui.Invoke(frm, "Button3_Click", frm, EventArgs.Empty)
+            Click(frm, "Button3")
         End Using
     End Sub
 
@@ -172,9 +183,9 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of AssetInspectionForm2)("210021")
             Assert.Equal(3, frm.dgvView.Rows.Count)
-            Ui.Invoke(frm, "btn1BFQL_Click", frm, EventArgs.Empty)
+            Click(frm, "btn1BFQL")
             Assert.Equal(2, frm.dgvView.Rows.Count)
-            Ui.Invoke(frm, "btnLJBX_Click", frm, EventArgs.Empty)
+            Click(frm, "AccumulateButton")
             Assert.Equal("李四", readValue(frm.dgvView.Rows.Cast(Of DataGridViewRow).Single.Cells("EMPMC").Value, ""))
             OpenRow(frm, "JHBH", "000001002")
             Box(frm, "BorrowedCountBox").Text = "2"
@@ -182,7 +193,7 @@ Public Class LoanRepairScrapTests
             Approve(frm)
             Assert.Equal("2.0000 已审核 系统管理员", TestDb.Scalar("select jysl||' '||shzt||' '||shnan from tbzcjc where sysbh=1002"))
             Delete(frm, boxes)
-            Ui.Invoke(frm, "btn1BFQL_Click", frm, EventArgs.Empty)
+            Click(frm, "btn1BFQL")
             OpenRow(frm, "JHBH", "000001001")
             Delete(frm, boxes)
             Assert.Equal("数据已经成功保存!||确定要删除？|未能完成删除操作!|确定要删除？|已经完成删除!", boxes.All)
@@ -197,8 +208,8 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of AssetRepairForm)("210022")
             frm.btnAdd.PerformClick()
-            Pick(frm, "btnCopy_Click", "资产编号", "A002")
-            Pick(frm, "btnXcg_Click", "姓名", "张三")
+            Pick(frm, "btnCopy", "资产编号", "A002")
+            Pick(frm, "btnXcg", "姓名", "张三")
             Box(frm, "txtWXGYS").Text = "维修公司"
             Box(frm, "txtGHPJ").Text = "硒鼓"
             Box(frm, "txtWXSL").Text = "1"
@@ -236,8 +247,8 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of ScrapAssetForm)("210023")
             frm.btnAdd.PerformClick()
-            Pick(frm, "btnCopy_Click", "资产编号", "A001")
-            Pick(frm, "SelectScrapperButton_Click", "姓名", "张三")
+            Pick(frm, "btnCopy", "资产编号", "A001")
+            Pick(frm, "SelectScrapperButton", "姓名", "张三")
             Assert.Equal("5 未折旧", Box(frm, "RemainingQtyBox").Text & " " & Box(frm, "txtEXP1").Text)
             Box(frm, "ScrapQtyBox").Text = "2"
             Box(frm, "ScrapReasonBox").Text = "损坏"
@@ -276,12 +287,12 @@ Public Class LoanRepairScrapTests
                                                Ui.Invoke(f, "btnAdd_Click", f, EventArgs.Empty)
                                                f.Close()
                                            End Sub)
-                Ui.Invoke(frm, "Button7_Click", frm, EventArgs.Empty)
+                Click(frm, "Button7")
             End Using
             Assert.Equal({"日常点检", "定期检修", "年度大修"}, cmbDJFF.Items.Cast(Of String).ToArray)
             frm.btnAdd.PerformClick()
-            Pick(frm, "btnCopy_Click", "资产编号", "A001")
-            Pick(frm, "btnXcg_Click", "姓名", "张三")
+            Pick(frm, "btnCopy", "资产编号", "A001")
+            Pick(frm, "btnXcg", "姓名", "张三")
             cmbDJFF.SelectedItem = "年度大修"
             Box(frm, "txtGHPJ").Text = "正常"
             Save(frm)
@@ -311,7 +322,7 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of AssetInspectionForm2)("210021")
             NewLoan(frm, "A001", "", "2")
-            Pick(frm, "btnXcg_Click", "姓名", "张三")
+            Pick(frm, "ReturnButton", "姓名", "张三")
             Box(frm, "BorrowedCountBox").Text = "6"
             Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
             Assert.Equal("0", Box(frm, "BorrowedCountBox").Text)
@@ -339,7 +350,7 @@ Public Class LoanRepairScrapTests
                                               strShown = txt.Text
                                               CType(Ui.Field(f, "btnInit"), Button).PerformClick()
                                           End Sub)
-                Ui.Invoke(frm, "Button3_Click", frm, EventArgs.Empty)
+                Click(frm, "Button3")
             End Using
             Assert.Equal("2", strShown)
             Assert.Equal("归还数量不能大于借出去的数量", boxes.All)
@@ -369,11 +380,11 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Open(Of ScrapAssetForm)("210023")
             frm.btnAdd.PerformClick()
-            Pick(frm, "btnCopy_Click", "资产编号", "A001")
+            Pick(frm, "btnCopy", "资产编号", "A001")
             Assert.Equal("1", Box(frm, "RemainingQtyBox").Text)
             Box(frm, "ScrapQtyBox").Text = "1"
             Save(frm)
-            Pick(frm, "SelectScrapperButton_Click", "姓名", "张三")
+            Pick(frm, "SelectScrapperButton", "姓名", "张三")
             Box(frm, "ScrapQtyBox").Text = "2"
             Ui.Invoke(frm, "ScrapQtyBox_Leave", frm, EventArgs.Empty)
             Save(frm)
