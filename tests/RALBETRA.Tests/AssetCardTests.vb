@@ -1,0 +1,238 @@
+Imports System.Reflection
+
+''' <summary>Answers the program's own modal dialogs (not message boxes) by form type name while alive.</summary>
+Friend Class DialogAnswers
+    Implements IDisposable
+    Private ReadOnly acts As New Dictionary(Of String, Action(Of Form))
+    Public ReadOnly Seen As New List(Of String)
+    Private WithEvents tmr As New Timer With {.Interval = 100}
+
+    Public Sub New()
+        tmr.Start()
+    End Sub
+
+    Public Sub Answer(ByVal typeName As String, ByVal act As Action(Of Form))
+        acts(typeName) = act
+    End Sub
+
+    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            Dim act As Action(Of Form) = Nothing
+            If frm.Visible AndAlso acts.TryGetValue(frm.GetType.Name, act) Then
+                Seen.Add(frm.GetType.Name)
+                act(frm)
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Stop()
+        tmr.Dispose()
+    End Sub
+End Class
+
+''' <summary>The asset card register (ufrmZclist on ufrmTabOne), opened as the face opens it.</summary>
+Public Class AssetCardTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Db As String = If(Environment.GetEnvironmentVariable("RALBETRA_TEST_DB"), "jterp1_test")
+    Private frm As ufrmZclist
+
+    Private Shared Function Q(ByVal sql As String) As Object
+        Return TestDb.Scalar(sql, Db)
+    End Function
+
+    Public Sub New()
+        TestDb.Fresh(Db)
+        ' the schedule grids show the columns of a remembered layout (记忆表格格式)
+        Q("insert into tbsysgridfmt (bh,tabnam,empno,colnam,coltitle,colwidth,colidx) values " &
+          "('210010','TBZCLISTZJBZ','SYS01','N','期数',60,0),('210010','TBZCLISTZJBZ','SYS01','QJ','期间',80,1)," &
+          "('210010','TBZCLISTZJBZ','SYS01','YZJ','月折旧',90,2),('210010','TBZCLISTZJBZ1','SYS01','N','年',60,0)," &
+          "('210010','TBZCLISTZJBZ1','SYS01','YZJ','年折旧',90,1)")
+        frm = Open()
+    End Sub
+
+    Private Shared Function Open() As ufrmZclist
+        Dim f As New ufrmZclist With {.Tag = "210010"}
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        frm.Dispose()
+    End Sub
+
+    Private Shared Sub Click(ByVal ctl As Control)
+        Ui.Invoke(ctl, "OnClick", EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    Private ReadOnly Property Cards As DataTable
+        Get
+            Return frm.DsMain.Tables("TBZCLIST")
+        End Get
+    End Property
+
+    Private Function Codes() As String
+        Return String.Join(",", Cards.Rows.Cast(Of DataRow).Select(Function(r) r("ZCBH").ToString).OrderBy(Function(c) c))
+    End Function
+
+    Private Shared Function Sysbh(ByVal code As String) As Long
+        Return CLng(Q("select sysbh from tbzclist where zcbh='" & code & "'"))
+    End Function
+
+    ''' <summary>New card: type 电脑 (sysid 3), 2 × 1500, depreciating over 5 years with residual 150.</summary>
+    Private Sub FillCard(ByVal code As String, ByVal name As String)
+        Click(frm.btnAdd)
+        With frm
+            .txtTYPID.Text = "3" : .txtTYPBH.Text = "0101" : .txtTYPNAM.Text = "电脑"
+            .AssetCodeBox.Text = code : .AssetNameBox.Text = name : .SpecModelBox.Text = "T480" : .UnitBox.Text = "台"
+            .txtSL.Text = "2" : .UnitPriceTextBox.Text = "1500"
+            Ui.Invoke(frm, "edtNumeric_KeyUp", .txtSL, Nothing)
+            .UsageDateBox.Text = Format(Today.AddDays(10), "yyyy-MM-dd")
+            .JointDepreciationCheckBox.Checked = True
+            Ui.Invoke(frm, "chkJTZJ_Click", .JointDepreciationCheckBox, EventArgs.Empty)
+            .txtYZ.Text = "3000" : .PriorValueTextBox.Text = "150" : .PriceRangeTextBox.Text = "5"
+            Ui.Invoke(frm, "txtSYNX_KeyUp", .PriceRangeTextBox, Nothing)
+        End With
+    End Sub
+
+    Private Function SaveCard() As String
+        Using boxes As New MsgBoxes
+            Click(frm.Button1)
+            Return boxes.All
+        End Using
+    End Function
+
+    ''' <summary>Double-clicks the list row of the card with this code.</summary>
+    Private Sub OpenRow(ByVal code As String)
+        For Each row As DataGridViewRow In frm.dgvView.Rows
+            If CType(row.DataBoundItem, DataRowView)("ZCBH").ToString = code Then
+                frm.dgvView.CurrentCell = row.Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                Ui.Invoke(frm.dgvView, "OnDoubleClick", EventArgs.Empty)
+                Application.DoEvents()
+                Exit Sub
+            End If
+        Next
+        Throw New InvalidOperationException("no row " & code)
+    End Sub
+
+    <Fact>
+    Public Sub OpenRegisterShowsCardsTreeAndTotals()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Q("insert into tbzclist (sysbh, zcbh, zcmc, db, yz) values (900, 'B001', '采购批次', 1, 99)")
+        frm.Dispose()
+        frm = Open()
+        Assert.Equal("资产登记", frm.Text)
+        Assert.Equal("A001", Codes())
+        Assert.Equal(2, frm.tvData.Nodes.Count)
+        Assert.Equal(3000, CDbl(frm.txt2YZ.Text))
+    End Sub
+
+    <Fact>
+    Public Sub RegisterNewCardWithLeafTypeAndSchedule()
+        Click(frm.btnAdd)
+        Using dlg As New DialogAnswers, boxes As New MsgBoxes
+            Dim picks As New Queue(Of String)({"办公设备", "电脑"})
+            dlg.Answer("ufrmTreedlg", Sub(f)
+                                          Dim tv As TreeView = CType(Ui.Field(f, "tvData"), TreeView)
+                                          Dim pick As String = picks.Dequeue()
+                                          tv.SelectedNode = tv.Nodes.Find("", True).Concat(Flatten(tv.Nodes)).First(Function(n) n.Text = pick)
+                                          Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                          If picks.Count = 0 Then f.Close()
+                                      End Sub)
+            Ui.Invoke(frm, "txtTYPNAM_DoubleClick", frm.txtTYPNAM, EventArgs.Empty)
+            Assert.Contains("只能选择最末级的类别!", boxes.All)
+        End Using
+        Assert.Equal("电脑", frm.txtTYPNAM.Text)
+        Assert.Equal("3", frm.txtTYPID.Text)
+        FillCard("A001", "笔记本电脑")
+        Assert.Equal("3000.00", frm.txtJE.Text)
+        Assert.Equal("60", frm.DepreciationPeriodTextBox.Text)
+        Assert.Equal("数据已经成功保存!", SaveCard())
+        Dim bh As Long = Sysbh("A001")
+        Assert.Equal(CStr(bh), frm.lbSysbh.Text)
+        Assert.Equal(3000D, CDec(Q("select je from tbzclist where sysbh=" & bh)))
+        Assert.Equal(0, CInt(Q("select db from tbzclist where sysbh=" & bh)))
+        Using boxes As New MsgBoxes
+            Click(frm.btnRecount)
+            Assert.Equal("", boxes.All)
+        End Using
+        Assert.Equal(60L, CLng(Q("select count(*) from tbzclistzjbz where bh=" & bh)))
+        Assert.Equal(5L, CLng(Q("select count(*) from tbzclistzjbz1 where bh=" & bh)))
+        Assert.Equal(60, frm.ContactGrid.Rows.Count)
+    End Sub
+
+    Private Shared Function Flatten(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flatten(n.Nodes)))
+    End Function
+
+    <Fact>
+    Public Sub SaveRulesRefuseWithTheirMessages()
+        Dim cases As New List(Of Tuple(Of Action, String)) From {
+            Tuple.Create(Of Action, String)(Sub() frm.txtTYPNAM.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
+            Tuple.Create(Of Action, String)(Sub() frm.AssetCodeBox.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
+            Tuple.Create(Of Action, String)(Sub() frm.AssetNameBox.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
+            Tuple.Create(Of Action, String)(Sub() frm.PriorValueTextBox.Text = "3500", "错误:残值不能大于原值"),
+            Tuple.Create(Of Action, String)(Sub() frm.DepreciationTextBox.Text = "2900", "错误:已折旧额不能超出应折扣总额"),
+            Tuple.Create(Of Action, String)(Sub() frm.ExpectedLifeRangeTextBox.Text = "61", "错误:计划折旧月数不能小于已经计提折旧的月数！"),
+            Tuple.Create(Of Action, String)(Sub() frm.AssetCodeBox.Text = "A001", "此编号现在已被占用，请手动将编号上调之后再保存！")}
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        For Each c In cases
+            FillCard("A002", "打印机")
+            c.Item1.Invoke()
+            Assert.Equal(c.Item2, SaveCard())
+            Assert.Equal("0", frm.lbSysbh.Text)
+        Next
+        Assert.Equal(1L, CLng(Q("select count(*) from tbzclist")))
+    End Sub
+
+    <Fact>
+    Public Sub EditThenDeleteCardWithItsSchedule()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Using boxes As New MsgBoxes
+            Click(frm.btnRecount)
+        End Using
+        Dim bh As Long = Sysbh("A001")
+        Click(frm.btnAdd)
+        frm.tcMain.SelectedIndex = 0
+        OpenRow("A001")
+        Assert.Same(frm.TabPage2, frm.tcMain.SelectedTab)
+        Assert.Equal("笔记本电脑", frm.AssetNameBox.Text)
+        Assert.Equal(60, frm.ContactGrid.Rows.Count)
+        Assert.Equal("0", frm.DepreciationTextBox.Text)
+        ' three months already accrued: 3 × (3000 - 150) / 60 written off
+        Q("update tbzclist set yjtqj=3")
+        Click(frm.btnFind)
+        OpenRow("A001")
+        Assert.Equal("142.50", frm.DepreciationTextBox.Text)
+        Assert.Equal("2857.50", frm.AssetValueTextBox.Text)
+        frm.AssetNameBox.Text = "台式电脑"
+        Assert.Equal("数据已经成功保存!", SaveCard())
+        Assert.Equal("台式电脑", Q("select zcmc from tbzclist where sysbh=" & bh))
+        Assert.Equal(1L, CLng(Q("select count(*) from tbzclist")))
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Click(frm.Button2)
+            Assert.Equal("确定要删除？|已经完成删除!", boxes.All)
+        End Using
+        Assert.Equal(0L, CLng(Q("select count(*) from tbzclist")))
+        Assert.Equal(0L, CLng(Q("select count(*) from tbzclistzjbz where bh=" & bh)) + CLng(Q("select count(*) from tbzclistzjbz1 where bh=" & bh)))
+        Assert.Equal("0", frm.lbSysbh.Text)
+    End Sub
+
+    <Fact>
+    Public Sub CopyAsNewCardTakesNextCode()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Click(frm.btnCopy)
+        Assert.Equal("0", frm.lbSysbh.Text)
+        Assert.NotEqual("A001", frm.AssetCodeBox.Text)
+        Assert.Equal("数据已经成功保存!", SaveCard())
+        Assert.Equal(2L, CLng(Q("select count(*) from tbzclist where zcmc='笔记本电脑'")))
+    End Sub
+End Class
