@@ -235,4 +235,192 @@ Public Class AssetCardTests
         Assert.Equal("数据已经成功保存!", SaveCard())
         Assert.Equal(2L, CLng(Q("select count(*) from tbzclist where zcmc='笔记本电脑'")))
     End Sub
+
+    ''' <summary>A card written straight into the table (DB=0), then listed again.</summary>
+    Private Shared Sub AddCard(ByVal bh As Integer, ByVal code As String, ByVal typid As Integer, ByVal sets As String)
+        Q("insert into tbzclist (sysbh,zcbh,zcmc,typid,db,sl) values (" & bh & ",'" & code & "','资产" & code & "'," & typid & ",0,1)")
+        If sets <> "" Then Q("update tbzclist set " & sets & " where sysbh=" & bh)
+    End Sub
+
+    Private Function Find() As String
+        Click(frm.btnFind)
+        Return Codes()
+    End Function
+
+    <Fact>
+    Public Sub PhotoIsStoredShownAndCleared()
+        Dim png As String = IO.Path.Combine(IO.Path.GetTempPath(), "tabone_photo.png")
+        Using bmp As New Drawing.Bitmap(8, 8)
+            bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        FillCard("A001", "笔记本电脑")
+        Using dlg As New DialogAnswers
+            dlg.Answer("DialogForm", Sub(f)
+                                         frm.ofdForm.FileName = png
+                                         f.DialogResult = DialogResult.Cancel
+                                     End Sub)
+            Click(frm.btnPic)
+        End Using
+        Assert.NotNull(frm.picPhoto.Image)
+        SaveCard()
+        Dim bh As Long = Sysbh("A001")
+        Assert.Equal(1L, CLng(Q("select count(*) from t_cusfiles where filesn='GDZC' and cus='" & bh & "'")))
+        frm.Dispose()
+        frm = Open()
+        OpenRow("A001")
+        Assert.NotNull(frm.picPhoto.Image)
+        Using boxes As New MsgBoxes
+            Click(frm.Button3)
+            Assert.Equal("[存储]以后清除才生效", boxes.All)
+        End Using
+        Assert.Null(frm.picPhoto.Image)
+        SaveCard()
+        Assert.Equal(0L, CLng(Q("select count(*) from t_cusfiles where cus='" & bh & "'")))
+    End Sub
+
+    <Fact>
+    Public Sub FiltersNarrowTheList()
+        AddCard(901, "A001", 3, "cfdd='办公室',jjyt='经营用',jtzj=true,zjff='平均年限法',sl=2,rzrq='2013-01-05',yz=100")
+        AddCard(902, "A002", 4, "cfdd='仓库',jjyt='非经营用',sl=5,zcmc='激光打印机',rzrq='2012-05-01',yz=200")
+        AddCard(903, "A003", 5, "cfdd='车间',jjyt='经营用',sl=1,rzrq='2013-02-01',yz=400")
+        Assert.Equal("A001,A002,A003", Find())
+        frm.DepreciationRateCombo.SelectedIndex = 1
+        Assert.Equal("A001", Find())
+        frm.DepreciationRateCombo.SelectedIndex = 2
+        Assert.Equal("A002,A003", Find())
+        frm.DepreciationRateCombo.SelectedIndex = 0
+        frm.DepreciationMethodCombo.SelectedItem = "平均年限法"
+        Assert.Equal("A001", Find())
+        frm.DepreciationMethodCombo.SelectedIndex = frm.DepreciationMethodCombo.Items.Count - 1
+        frm.CfddCombo.SelectedItem = "仓库"
+        Assert.Equal("A002", Find())
+        frm.CfddCombo.SelectedIndex = frm.CfddCombo.Items.Count - 1
+        frm.ZcytCombo.SelectedItem = "经营用"
+        Assert.Equal("A001,A003", Find())
+        frm.ZcytCombo.SelectedIndex = frm.ZcytCombo.Items.Count - 1
+        frm.FhslCombo.SelectedItem = ">"
+        frm.txt1SL.Text = "1"
+        Assert.Equal("A001,A002", Find())
+        frm.FhslCombo.SelectedItem = ""
+        frm.TextBox1.Text = "打印"
+        Assert.Equal("A002", Find())
+        frm.TextBox1.Text = ""
+        frm.chkDat.Checked = True
+        frm.dat1.Value = New Date(2013, 1, 1) : frm.dat2.Value = New Date(2013, 1, 31)
+        Assert.Equal("A001", Find())
+        frm.chkDat.Checked = False
+        frm.tvData.SelectedNode = frm.tvData.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "办公设备")
+        Application.DoEvents()
+        Assert.Equal("A001,A002", Codes())
+        Assert.Equal(300, CDbl(frm.txt2YZ.Text))
+    End Sub
+
+    <Fact>
+    Public Sub QuickListsLookupListsAndDateButtons()
+        Dim d As Func(Of Integer, String) = Function(n) "'" & Format(Today.AddDays(n), "yyyy-MM-dd") & "'"
+        AddCard(901, "A001", 3, "jtzj=true,zjqj=60,yjtqj=58")
+        AddCard(902, "A002", 3, "yztz=3,jtqj=" & d(2))
+        AddCard(903, "A003", 3, "yztz=3,jtqj=" & d(10) & ",syrq=" & d(5))
+        Click(frm.btn1BFQL)
+        Assert.Equal("A001", Codes())
+        Click(frm.btn3BY)
+        Assert.Equal("A002", Codes())
+        Click(frm.btnAllBY)
+        Assert.Equal("A002,A003", Codes())
+        Click(frm.LjbxButton)
+        Assert.Equal("A003", Codes())
+        frm.StorageLocationCombo.SelectedItem = "仓库"
+        Using dlg As New DialogAnswers
+            dlg.Answer("ufrmType", Sub(f)
+                                       Q("insert into tbsystyp (kind,val) values ('存放位置','机房')")
+                                       f.Close()
+                                   End Sub)
+            Click(frm.StorageButton)
+            Assert.Contains("ufrmType", dlg.Seen)
+        End Using
+        Assert.Contains("机房", frm.StorageLocationCombo.Items.Cast(Of String))
+        Assert.Equal("仓库", frm.StorageLocationCombo.Text)
+        frm.tcMain.SelectedTab = frm.TabPage2
+        Click(frm.EntryDateButton)
+        Assert.True(frm.dat.Visible)
+        frm.dat.SetDate(New Date(2013, 3, 9))
+        Ui.Invoke(frm, "dat_DateSelected", frm.dat, New DateRangeEventArgs(New Date(2013, 3, 9), New Date(2013, 3, 9)))
+        Assert.Equal("2013-03-09", frm.EntryDateBox.Text)
+        Assert.False(frm.dat.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PrintCardReport()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Click(frm.Button4)
+        Dim rep As Form = Application.OpenForms.Cast(Of Form).First(Function(f) TypeOf f Is ufrmShowRep)
+        Assert.Equal("repZccard", pubStrTmp1)
+        Dim src As Microsoft.Reporting.WinForms.ReportDataSource = pubTempHash1(1)
+        Assert.Equal("DataSet1", src.Name)
+        Assert.Equal(1, CType(src.Value, DataTable).Rows.Count)
+        Assert.Equal("受控", pubShareHash("prtp3"))
+        rep.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ApprovedCardRefusesChangeUntilUnapproved()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Dim bh As Long = Sysbh("A001")
+        Using dlg As New DialogAnswers, boxes As New MsgBoxes
+            dlg.Answer("ufrmAuditDlg", Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+            Click(CType(frm, ufrmTabOne).Button5)
+            Dim item As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = "A")
+            Assert.True(item.Visible)
+            frm.cmsPop.Close()
+            Ui.Invoke(item, "OnClick", EventArgs.Empty)
+            Application.DoEvents()
+        End Using
+        Assert.Equal("已审核", Q("select shzt from tbzclist where sysbh=" & bh))
+        Assert.Equal("已审核", frm.ReviewStatusBox.Text)
+        Assert.Equal("SYS01", Q("select shgh from tbzclist where sysbh=" & bh))
+        Assert.Equal("操作失败,本笔资料不允许被修改和存储！", SaveCard())
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Click(frm.Button2)
+            Assert.Equal("确定要删除？|未能完成删除操作!", boxes.All)
+        End Using
+        Using boxes As New MsgBoxes
+            Click(frm.Button6)
+            Dim undo As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = "E")
+            frm.cmsPop.Close()
+            Ui.Invoke(undo, "OnClick", EventArgs.Empty)
+            Application.DoEvents()
+        End Using
+        Assert.Equal("待审核", Q("select shzt from tbzclist where sysbh=" & bh))
+        Assert.Equal(2L, CLng(Q("select count(*) from tbsysevent where sysbh=" & bh & " and shtyp like '%审核%'")))
+        Assert.Equal("数据已经成功保存!", SaveCard())
+    End Sub
+
+    <Fact>
+    Public Sub AdvancedSearchTrailAndGridMenu()
+        AddCard(901, "A001", 3, "")
+        AddCard(902, "A002", 3, "")
+        Using dlg As New DialogAnswers
+            dlg.Answer("ufrmAdvance", Sub(f)
+                                          CType(Ui.Field(f, "dgvCond"), DataGridView).Rows.Add("zcbh", "=", "A002")
+                                          Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                      End Sub)
+            dlg.Answer("ufrmShowtip", Sub(f) f.Close())
+            Click(frm.btnAdvance)
+            Assert.Equal("A002", Codes())
+            OpenRow("A002")
+            Click(frm.btnLook)
+            Assert.Contains("ufrmShowtip", dlg.Seen)
+        End Using
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Ui.Invoke(frm.tsmFormat, "OnClick", EventArgs.Empty)
+            Assert.Equal("要記住當前的表格格式？|表格格式已被記憶！", boxes.All)
+        End Using
+        Assert.True(CLng(Q("select count(*) from tbsysgridfmt where bh='210010' and tabnam='vTbzclist'")) > 0)
+        Ui.Invoke(frm.tmsFindFirst, "OnClick", EventArgs.Empty)
+        Assert.Equal("A001,A002", Codes())
+    End Sub
 End Class
