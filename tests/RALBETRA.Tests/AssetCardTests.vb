@@ -35,15 +35,14 @@ End Class
 Public Class AssetCardTests
     Implements IDisposable
 
-    Private Shared ReadOnly Db As String = If(Environment.GetEnvironmentVariable("RALBETRA_TEST_DB"), "jterp1_test")
     Private frm As ufrmZclist
 
     Private Shared Function Q(ByVal sql As String) As Object
-        Return TestDb.Scalar(sql, Db)
+        Return TestDb.Scalar(sql)
     End Function
 
     Public Sub New()
-        TestDb.Fresh(Db)
+        TestDb.Fresh()
         ' the schedule grids show the columns of a remembered layout (记忆表格格式)
         Q("insert into tbsysgridfmt (bh,tabnam,empno,colnam,coltitle,colwidth,colidx) values " &
           "('210010','TBZCLISTZJBZ','SYS01','N','期数',60,0),('210010','TBZCLISTZJBZ','SYS01','QJ','期间',80,1)," &
