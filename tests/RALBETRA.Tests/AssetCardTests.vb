@@ -118,14 +118,26 @@ Public Class AssetCardTests
     End Sub
 
     <Fact>
-    Public Sub OpenRegisterShowsCardsTreeAndTotals()
+    Public Sub OpenRegisterFromTheFaceShowsCardsTreeAndTotals()
         FillCard("A001", "笔记本电脑")
         SaveCard()
         Q("insert into tbzclist (sysbh, zcbh, zcmc, db, yz) values (900, 'B001', '采购批次', 1, 99)")
         frm.Dispose()
-        frm = Open()
+        ' the face's button 210010 names its form in tbsysmenusub; the main window opens it as an MDI child
+        ' (the face's own click needs Form.ActiveForm, which Xvfb without a window manager never sets)
+        Dim main As ufrmMain = Global.RALBETRA.My.MyProject.Forms.ufrmMain
+        Dim shown As Reflection.MethodInfo = GetType(ufrmMain).GetMethod("ufrmMain_Shown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If Not main.Visible Then GetType(Form).GetEvent("Shown").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, shown))
+        main.IsMdiContainer = True
+        main.Show()
+        Dim strTag As String = New ufrmsysFace().btn21_BM.Tag
+        main.ShowForm(main, "RALBETRA." & Q("select frmnam from tbsysmenusub where event=" & strTag).ToString, strTag, False)
+        Application.DoEvents()
+        frm = main.MdiChildren.OfType(Of ufrmZclist).Single
+        Assert.Equal("210010", frm.Tag)
         Assert.Equal("资产登记", frm.Text)
         Assert.Equal("A001", Codes())
+        Assert.Equal(1, frm.dgvView.Rows.Count)
         Assert.Equal(2, frm.tvData.Nodes.Count)
         Assert.Equal(3000, CDbl(frm.txt2YZ.Text))
     End Sub
