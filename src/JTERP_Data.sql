@@ -203,11 +203,17 @@ create view vtbzclist1 as select * from vtbzclist;
 -- an asset with its purchase batches (DB=1 rows whose ZCID is the card)
 create view vtbzclist2 as select * from vtbzclist;
 -- depreciation worksheet of the current period (ufrmZcgetzj, Tag 210040)
-create view vtbzclistz as select * from vtbzclist;
+-- (the grid merges JFLB and TYPNAM and tests JTZJ, so these are never null)
+create view vtbzclistz as
+select v.sysbh, coalesce(v.jflb, '')::varchar(50) as jflb, coalesce(v.typnam, '')::varchar(30) as typnam, v.typid,
+  v.typbh, v.zcbh, v.zcmc, v.ggxh, v.exp3, v.exp2, coalesce(v.jtzj, false) as jtzj, v.zjff, v.zjff1, v.zjqjs, v.zjqj,
+  v.yjtqj, v.yz, v.czl, v.ycz, v.zj, v.zcjz, v.gzlall, v.gzl, v.exp1, v.exp5, v.exp6, v.exp4, v.sl, v.bfsl, v.db, v.zcid
+from vtbzclist v;
 
 create view vtbzclistzj as
-select h.id as sysbh, h.yer, h.zcid, h.db, h.zcbh, h.zcmc, h.ggxh, h.typid, h.typbh, h.typnam, h.jflb, h.exp3,
-  h.exp2, h.zjff, h.zjff1, h.jtzj, h.yz, h.ycz, h.zj, coalesce(h.yz,0) - coalesce(h.zj,0) as zcjz, h.zjqj, h.yjtqj,
+select h.id as sysbh, h.yer, h.zcid, h.db, h.zcbh, h.zcmc, h.ggxh, h.typid, h.typbh,
+  coalesce(h.typnam, '')::varchar(30) as typnam, coalesce(h.jflb, '')::varchar(50) as jflb, h.exp3,
+  h.exp2, h.zjff, h.zjff1, coalesce(h.jtzj, false) as jtzj, h.yz, h.ycz, h.zj, coalesce(h.yz,0) - coalesce(h.zj,0) as zcjz, h.zjqj, h.yjtqj,
   h.gzlall, h.gzl, h.exp4, h.exp5, h.exp6, h.crtdat
 from tbzclistzjls h;
 

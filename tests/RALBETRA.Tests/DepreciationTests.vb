@@ -98,7 +98,7 @@ Public Class DepreciationTests
     <Fact>
     Public Sub RowsAreColouredAndLockedAsTheCodeSays()
         Seed()
-        TestDb.Scalar("update tbzclist set exp4=10 where sysbh=1; update tbzclist set gzl=1000 where sysbh=2")
+        TestDb.Scalar("update tbzclist set exp4=10 where sysbh=1; update tbzclist set gzl=1000 where sysbh=2; update tbzclist set jflb=null, typnam=null where sysbh=6")
         Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
         Try
             Dim colour = Function(sysbh As Integer) As Color
@@ -112,6 +112,11 @@ Public Class DepreciationTests
             Assert.Equal(Color.SkyBlue, colour(3))        ' nothing this month
             Assert.Equal(Color.Empty, colour(1))
             Assert.True(frm.ReportGrid.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = 6).ReadOnly)
+            ' rows are merged by cost direction and type; a card without them still paints
+            Assert.Equal({"JFLB", "TYPNAM"}, frm.ReportGrid.MergeColumnNames)
+            Using bmp As New Bitmap(frm.ReportGrid.Width, frm.ReportGrid.Height)
+                frm.ReportGrid.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+            End Using
         Finally
             frm.Close()
         End Try
