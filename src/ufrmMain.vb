@@ -33,7 +33,6 @@ Public Class ufrmMain
         tsslTemp.Text = readValue(" 折旧期间: " & getFieldValue("tbcwparam", "valstr", " where namstr='cknownian'") & getFieldValue("tbcwparam", "valstr", " where namstr='cknowyue'"), ShowTyp)
         Dim frmFace As New ufrmsysFace
         frmFace.MdiParent = Me
-        frmFace.WindowState = FormWindowState.Maximized
         frmFace.Show()
     End Sub
 
