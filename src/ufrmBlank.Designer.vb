@@ -23,11 +23,9 @@ Partial Class ufrmBlank
         '
         'ufrmBlank
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
         Me.ClientSize = New System.Drawing.Size(792, 566)
         Me.Name = "ufrmBlank"
-        Me.Text = "ufrmBlank"
         Me.ResumeLayout(False)
 
     End Sub
