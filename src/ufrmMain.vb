@@ -24,6 +24,7 @@ Public Class ufrmMain
     End Sub
 
     Private Sub mnuFace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFace.Click
+        If pubEmpNo = "" Then Exit Sub
         Dim commTmp As New OleDbCommand("select count(*) from tbsysuser where isadmin=1 and yhgh=?", pubConn)
         Dim parTmp As New OleDbParameter("yhgh", OleDbType.VarChar, 20)
         parTmp.Value = pubEmpNo
@@ -37,6 +38,7 @@ Public Class ufrmMain
     End Sub
 
     Private Sub mnuLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLog.Click
+        If pubEmpNo = "" Then Exit Sub
         ShowForm(Me, "RALBETRA.ufrmsysLog", "210060", False)
     End Sub
 

@@ -128,6 +128,7 @@ Public Class StartTests
         TestDb.Fresh()
         TestDb.Scalar("update employees set username='admin' where 員工編號='SYS01'")
         Dim main As New ufrmMain
+        Dim boxes As New MsgBoxes
         Dim n As Integer = 0
         For Each strUser As String In {"系统管理员", "SYS01", "admin"}
             pubEmpTrant = "" : pubEmpNo = "" : pubShareHash.Clear()
@@ -142,6 +143,8 @@ Public Class StartTests
             Assert.Equal(n, main.MdiChildren.OfType(Of ufrmsysFace).Count)
         Next
         Assert.Equal(" 折旧期间: 201301", main.tsslTemp.Text)
+        Assert.Empty(boxes.Texts)
+        boxes.Dispose()
         main.Dispose()
     End Sub
 
