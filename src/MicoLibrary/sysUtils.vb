@@ -248,6 +248,7 @@ Namespace Global.MicoLibrary
                 Next
             ElseIf grid.Columns.Count = 0 Then
                 Dim dt As DataTable = If(TypeOf grid.DataSource Is DataSet, CType(grid.DataSource, DataSet).Tables(grid.DataMember), TryCast(grid.DataSource, DataTable))
+                If dt Is Nothing Then grid.AutoGenerateColumns = True
                 If dt IsNot Nothing Then
                     grid.AutoGenerateColumns = False
                     For Each dc As DataColumn In dt.Columns
