@@ -235,13 +235,13 @@ Namespace Global.MicoLibrary
                 grid.Columns.Clear()
                 For Each row As DataRow In tab.Rows
                     col = New DataGridViewTextBoxColumn
-                    col.Name = readValue(row("colnam"), "").Trim : col.DataPropertyName = col.Name
+                    col.DataPropertyName = readValue(row("colnam"), "").Trim : col.Name = col.DataPropertyName.ToUpper
                     col.HeaderText = readValue(row("coltitle"), ShowTyp).Trim
                     col.Width = CInt(row("colwidth")) : col.Visible = readValue(row("isshow"), "") = "1"
                     grid.Columns.Add(col)
                 Next
                 For Each row As DataRow In tab.Rows
-                    grid.Columns(readValue(row("colnam"), "").Trim).Frozen = readValue(row("frozen"), "") = "1"
+                    grid.Columns(readValue(row("colnam"), "").Trim.ToUpper).Frozen = readValue(row("frozen"), "") = "1"
                 Next
             ElseIf grid.Columns.Count = 0 Then
                 Dim dt As DataTable = If(TypeOf grid.DataSource Is DataSet, CType(grid.DataSource, DataSet).Tables(grid.DataMember), TryCast(grid.DataSource, DataTable))
