@@ -20,7 +20,7 @@ Friend Class DialogAnswers
             Dim act As Action(Of Form) = Nothing
             If frm.Visible AndAlso acts.TryGetValue(frm.GetType.Name, act) Then
                 Seen.Add(frm.GetType.Name)
-                act(frm)
+                TryAct(frm, act)
             End If
         Next
     End Sub

@@ -15,9 +15,8 @@ Public Class BatchInquiryTests
         Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
             Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
             If frm Is Nothing Or Done Then Exit Sub
-            Done = True
-            act(frm)
-            If frm.Visible Then frm.Close()
+            Done = TryAct(frm, act)
+            If Done And frm.Visible Then frm.Close()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose

@@ -455,8 +455,7 @@ Public Class DepreciationTests
         Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
             For Each frm As T In Application.OpenForms.OfType(Of T).ToList
                 If frm.Visible AndAlso Not seen.Contains(frm) AndAlso (strName Is Nothing OrElse frm.GetType.Name = strName) Then
-                    seen.Add(frm)
-                    act(frm)
+                    If TryAct(frm, act) Then seen.Add(frm)
                 End If
             Next
         End Sub

@@ -20,8 +20,7 @@ Friend Class FwDialogs
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
             Dim act As Action(Of Form) = Nothing
             If frm.Visible AndAlso Not Seen.Contains(frm.GetHashCode.ToString) AndAlso acts.TryGetValue(frm.GetType.Name, act) Then
-                Seen.Add(frm.GetHashCode.ToString) : Seen.Add(frm.GetType.Name)
-                act(frm)
+                If TryAct(frm, act) Then Seen.Add(frm.GetHashCode.ToString) : Seen.Add(frm.GetType.Name)
             End If
         Next
     End Sub

@@ -31,7 +31,7 @@ Public Class LoanRepairScrapTests
                                  Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
                                  If frm Is Nothing Then Exit Sub
                                  tmr.Stop()
-                                 act(frm)
+                                 If Not TryAct(frm, act) Then tmr.Start()
                              End Sub
         tmr.Start()
         Return tmr

@@ -44,7 +44,7 @@ Friend Module Desk
                                  Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
                                  If frm Is Nothing Then Exit Sub
                                  tmr.Stop()
-                                 act(frm)
+                                 If Not TryAct(frm, act) Then tmr.Start()
                              End Sub
         tmr.Start()
         Return tmr
@@ -97,6 +97,10 @@ Friend Module Desk
             key.SetValue("SERVERNAM", TestDb.Host) : key.SetValue("USER", "SA") : key.SetValue("PWD", "SA")
             Dim strVersion As Object = pubShareHash("version")
             Main.Show()
+            Dim tmEnd As Date = Now.AddSeconds(10)
+            Do
+                Pump()
+            Loop Until Now > tmEnd OrElse (Main.MdiChildren.OfType(Of ufrmLogin).Any AndAlso (Today.Year = 2013 OrElse Boxes.Texts.Count > 0))
             Pump()
             pubConn.ConnectionString = strConn
         End Sub

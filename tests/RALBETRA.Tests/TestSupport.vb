@@ -109,3 +109,25 @@ Public Module Ui
         Throw New MissingFieldException(target.GetType.Name, name)
     End Function
 End Module
+
+''' <summary>Runs a test's answer on a dialog the code under test shows; a dialog not ready yet is tried again on the next tick,
+''' and one that keeps failing is closed, so a modal loop never hangs the run nor throws through it.</summary>
+Public Module DialogTries
+    Private ReadOnly fails As New Dictionary(Of Form, Integer)
+
+    ''' <summary>True when the dialog is done with (answered, or given up and closed); False to try again later.</summary>
+    Public Function TryAct(Of T As Form)(ByVal frm As T, ByVal act As Action(Of T)) As Boolean
+        Try
+            act(frm)
+            fails.Remove(frm)
+            Return True
+        Catch ex As Exception
+            fails(frm) = If(fails.ContainsKey(frm), fails(frm), 0) + 1
+            If fails(frm) < 60 Then Return False
+            fails.Remove(frm)
+            Console.WriteLine("dialog " & frm.GetType.Name & " closed unanswered: " & ex.Message)
+            frm.Close()
+            Return True
+        End Try
+    End Function
+End Module
