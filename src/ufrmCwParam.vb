@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports MicoLibrary.sysUtils
 
 Public Class ufrmCwParam
@@ -11,28 +10,12 @@ Public Class ufrmCwParam
         txtCompany.Text = getFieldValue("tbsystyp", "val", " where kind=N'公司名称'")
     End Sub
 
-    ''' <summary>Sets the value column of the row whose key column is strKey; adds the row when there is none.</summary>
-    Private Sub SaveValue(ByVal strTab As String, ByVal strKeyCol As String, ByVal strValCol As String, ByVal strKey As String, ByVal strVal As String)
-        pubComm1 = New OleDbCommand("update " & strTab & " set " & strValCol & "=? where " & strKeyCol & "=?", pubConn)
-        Dim parVal As New OleDbParameter("val", OleDbType.VarChar, 200)
-        parVal.Value = strVal
-        pubComm1.Parameters.Add(parVal)
-        Dim parKey As New OleDbParameter("key", OleDbType.VarChar, 50)
-        parKey.Value = strKey
-        pubComm1.Parameters.Add(parKey)
-        If pubComm1.ExecuteNonQuery() = 0 Then
-            pubComm1.CommandText = "insert into " & strTab & " (" & strValCol & "," & strKeyCol & ") values (?,?)"
-            pubComm1.ExecuteNonQuery()
-        End If
-    End Sub
-
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Try
             showCursor(Me)
-            If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-            SaveValue("tbcwparam", "namstr", "valstr", "cknownian", nudYear.Value.ToString("0000"))
-            SaveValue("tbcwparam", "namstr", "valstr", "cknowyue", nudMonth.Value.ToString("00"))
-            SaveValue("tbsystyp", "kind", "val", "公司名称", txtCompany.Text.Trim)
+            SqlTable("update tbcwparam set valstr=? where namstr='cknownian'", nudYear.Value.ToString("0000"))
+            SqlTable("update tbcwparam set valstr=? where namstr='cknowyue'", nudMonth.Value.ToString("00"))
+            SqlTable("update tbsystyp set val=? where kind='公司名称'", txtCompany.Text.Trim)
             MsgBox(readValue("操作已经成功！", ShowTyp), MsgBoxStyle.OkOnly)
             Me.Close()
         Catch ex As Exception

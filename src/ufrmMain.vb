@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports MicoLibrary.sysUtils
 
 Public Class ufrmMain
@@ -25,12 +24,7 @@ Public Class ufrmMain
 
     Private Sub mnuFace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFace.Click
         If pubEmpNo = "" Then Exit Sub
-        Dim commTmp As New OleDbCommand("select count(*) from tbsysuser where isadmin=1 and yhgh=?", pubConn)
-        Dim parTmp As New OleDbParameter("yhgh", OleDbType.VarChar, 20)
-        parTmp.Value = pubEmpNo
-        commTmp.Parameters.Add(parTmp)
-        If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-        pubEmpTrant = returnStr(CInt(commTmp.ExecuteScalar()) > 0, "1", "0")
+        pubEmpTrant = returnStr(SqlTable("select yhgh from tbsysuser where isadmin=1 and yhgh=?", pubEmpNo).Rows.Count > 0, "1", "0")
         tsslTemp.Text = readValue(" 折旧期间: " & getFieldValue("tbcwparam", "valstr", " where namstr='cknownian'") & getFieldValue("tbcwparam", "valstr", " where namstr='cknowyue'"), ShowTyp)
         Dim frmFace As New ufrmsysFace
         frmFace.MdiParent = Me

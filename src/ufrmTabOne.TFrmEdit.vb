@@ -63,7 +63,7 @@ Partial Public Class ufrmTabOne
                 If frm.Hash("HJ" & i & "_" & strKind) <> "" Then strCond &= returnStr(strCond = "", "", " or ") & "(" & frm.Hash("HJ" & i & "_" & strKind) & ")"
             Next
             If strCond = "" Then Return False
-            Return frm.SqlTable("select " & frm.Hash("MASTKEY") & " from " & frm.Hash("MASTTAB") & " where " & frm.Hash("MASTKEY") & "=? and (" & strCond & ")", intBH).Rows.Count > 0
+            Return SqlTable("select " & frm.Hash("MASTKEY") & " from " & frm.Hash("MASTTAB") & " where " & frm.Hash("MASTKEY") & "=? and (" & strCond & ")", intBH).Rows.Count > 0
         End Function
 
         ''' <summary>Save: refused for a locked record; a new record gets its key from getNumber, then oSavData.</summary>
@@ -155,17 +155,8 @@ Partial Public Class ufrmTabOne
         ''' Proc getNumber: blNum 0 gives a new key (MASTKEY); otherwise a new code (MAXKEY within MAXCON).
         ''' </summary>
         Friend Function GetNewNO(ByVal blNum As Integer) As String
-            Dim pars(4) As OleDbParameter
-            Dim vals() As Object = {frm.Hash("MASTTAB"), frm.Hash(If(blNum = 0, "MASTKEY", "MAXKEY")), blNum, If(blNum = 0, "(1=1)", frm.Hash("MAXCON")), ""}
-            For i As Integer = 0 To 4
-                pars(i) = New OleDbParameter
-                pars(i).ParameterName = "@P" & (i + 1)
-                pars(i).OleDbType = If(i = 2, OleDbType.Integer, OleDbType.VarChar)
-                pars(i).Size = If(i = 3, 500, 20)
-                pars(i).Direction = If(i = 4, ParameterDirection.Output, ParameterDirection.Input)
-                pars(i).Value = vals(i)
-            Next
-            exeProc("getNumber", False, pars)
+            Dim parOut As New OleDbParameter With {.ParameterName = "@P5", .OleDbType = OleDbType.VarChar, .Direction = ParameterDirection.Output}
+            exeProc("getNumber", False, NewPar(frm.Hash("MASTTAB")), NewPar(frm.Hash(If(blNum = 0, "MASTKEY", "MAXKEY"))), NewPar(blNum), NewPar(If(blNum = 0, "(1=1)", frm.Hash("MAXCON"))), parOut)
             Return readValue(pubComm1.Parameters("@P5").Value, "")
         End Function
     End Class

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports MicoLibrary.sysUtils
 
 ''' <summary>
@@ -15,23 +14,9 @@ Public Class ufrmType
         LoadData()
     End Sub
 
-    Private Function NewComm(ByVal strSQL As String, ByVal ParamArray vals() As Object) As OleDbCommand
-        Dim comm As New OleDbCommand(strSQL, pubConn)
-        For Each val As Object In vals
-            Dim par As New OleDbParameter
-            par.Value = val
-            comm.Parameters.Add(par)
-        Next
-        Return comm
-    End Function
-
     Private Sub LoadData()
-        Dim tab As New DataTable
-        Dim adp As New OleDbDataAdapter
-        adp.SelectCommand = NewComm("select bh,val,memo from tbsystyp where kind=? order by bh", SQLF)
-        adp.Fill(tab)
         dgvData.AutoGenerateColumns = False
-        dgvData.DataSource = tab
+        dgvData.DataSource = SqlTable("select bh,val,memo from tbsystyp where kind=? order by bh", SQLF)
         colVAL.HeaderText = SQLF
         colMEMO.HeaderText = COL1
     End Sub
@@ -45,8 +30,7 @@ Public Class ufrmType
     ' Runs one statement on the rows of this kind, then shows the list again.
     Private Sub ExecData(ByVal strSQL As String, ByVal ParamArray vals() As Object)
         Try
-            If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-            NewComm(strSQL, vals).ExecuteNonQuery()
+            SqlTable(strSQL, vals)
         Catch ex As Exception
             MsgBox(readValue(ex.Message, ShowTyp))
         End Try

@@ -21,10 +21,8 @@ Public Class ufrmXBak
         End If
         Try
             showCursor(Me)
-            Dim cnBuild As New System.Data.Common.DbConnectionStringBuilder
-            cnBuild.ConnectionString = pubConn.ConnectionString
             If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-            pubComm1 = New OleDbCommand("BACKUP DATABASE " & readValue(cnBuild("Initial Catalog"), "") & " TO DISK=N'" & Replace(txtFile.Text.Trim, "'", "''") & "'", pubConn)
+            pubComm1 = New OleDbCommand("BACKUP DATABASE " & pubConn.Database & " TO DISK=N'" & Replace(txtFile.Text.Trim, "'", "''") & "'", pubConn)
             pubComm1.ExecuteNonQuery()
             MsgBox(readValue("数据备份成功！", ShowTyp) & vbCrLf & txtFile.Text.Trim, , readValue("提示", ShowTyp))
             Me.Close()

@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports MicoLibrary.sysUtils
 
 Public Class ufrmXPwd
@@ -18,15 +17,7 @@ Public Class ufrmXPwd
         End If
         Try
             showCursor(Me)
-            If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-            pubComm1 = New OleDbCommand("update employees set password=? where 員工編號=?", pubConn)
-            Dim parPwd As New OleDbParameter("password", OleDbType.VarChar, 50)
-            parPwd.Value = txtNew1.Text.Trim
-            pubComm1.Parameters.Add(parPwd)
-            Dim parNo As New OleDbParameter("empno", OleDbType.VarChar, 20)
-            parNo.Value = pubEmpNo
-            pubComm1.Parameters.Add(parNo)
-            pubComm1.ExecuteNonQuery()
+            SqlTable("update employees set password=? where 員工編號=?", txtNew1.Text.Trim, pubEmpNo)
             pubEmpPwd = txtNew1.Text.Trim
             MsgBox(readValue("密码修改成功！", ShowTyp), , readValue("提示", ShowTyp))
             Me.Close()

@@ -69,16 +69,7 @@ Partial Public Class ufrmZclist
         Try
             edtForm.FormKind = 999
             Button1_Click(Button1, e)
-            Dim pars(2) As System.Data.OleDb.OleDbParameter
-            Dim vals() As Object = {CInt(Val(lbSysbh.Text)), pubEmpNo, ""}
-            For i As Integer = 0 To 2
-                pars(i) = New System.Data.OleDb.OleDbParameter
-                pars(i).ParameterName = {"@did", "@pno", "@str"}(i)
-                pars(i).OleDbType = If(i = 0, System.Data.OleDb.OleDbType.Integer, System.Data.OleDb.OleDbType.VarChar)
-                pars(i).Size = 10
-                pars(i).Value = vals(i)
-            Next
-            exeProc("spcomputerZJ", False, pars)
+            exeProc("spcomputerZJ", False, NewPar(CInt(Val(lbSysbh.Text))), NewPar(pubEmpNo), NewPar(""))
             SysbhClick(lbSysbh, Nothing)
             Button1_Click(Button1, e)
         Catch ex As Exception

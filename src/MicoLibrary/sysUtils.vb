@@ -117,11 +117,7 @@ Namespace Global.MicoLibrary
             For Each par As OleDbParameter In pars
                 pubComm1.Parameters.Add(par)
             Next
-            If blRead Then
-                pubRead1 = pubComm1.ExecuteReader()
-            Else
-                pubComm1.ExecuteNonQuery()
-            End If
+            pubComm1.ExecuteNonQuery()
         End Sub
 
         Public Sub showCursor(ByVal frm As Form)
@@ -135,20 +131,26 @@ Namespace Global.MicoLibrary
         End Sub
 
         ''' <summary>A parameter for new SQL, bound by position to its "?".</summary>
-        Private Function NewPar(ByVal value As Object) As OleDbParameter
+        Friend Function NewPar(ByVal value As Object) As OleDbParameter
             Dim par As New OleDbParameter
             par.OleDbType = If(TypeOf value Is Integer, OleDbType.Integer, OleDbType.VarChar)
             par.Value = value
             Return par
         End Function
 
-        Private Function GetTable(ByVal strSQL As String, ByVal ParamArray values() As Object) As DataTable
+        ''' <summary>Runs new SQL with ? parameters; returns the rows when it is a query.</summary>
+        Friend Function SqlTable(ByVal strSQL As String, ByVal ParamArray values() As Object) As DataTable
             Dim tab As New DataTable
             Using adp As New OleDbDataAdapter(strSQL, pubConn)
                 For Each v As Object In values
                     adp.SelectCommand.Parameters.Add(NewPar(v))
                 Next
-                adp.Fill(tab)
+                If strSQL.TrimStart.StartsWith("select", StringComparison.OrdinalIgnoreCase) Then
+                    adp.Fill(tab)
+                Else
+                    OpenConn()
+                    adp.SelectCommand.ExecuteNonQuery()
+                End If
             End Using
             Return tab
         End Function
@@ -159,7 +161,7 @@ Namespace Global.MicoLibrary
         ''' </summary>
         Friend Function TableAdapter(ByVal strTab As String, ByVal strKey As String) As OleDbDataAdapter
             Dim adp As New OleDbDataAdapter("select * from " & strTab, pubConn)
-            Dim cols() As String = GetTable("select * from " & strTab & " where (1=2)").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray
+            Dim cols() As String = SqlTable("select * from " & strTab & " where (1=2)").Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray
             adp.InsertCommand = TableCommand("insert into " & strTab & " (" & String.Join(",", cols) & ") values (" & String.Join(",", cols.Select(Function(c) "?")) & ")", cols, "")
             adp.UpdateCommand = TableCommand("update " & strTab & " set " & String.Join(",", cols.Select(Function(c) c & "=?")) & " where " & strKey & "=?", cols, strKey)
             adp.DeleteCommand = TableCommand("delete from " & strTab & " where " & strKey & "=?", {}, strKey)
@@ -183,12 +185,12 @@ Namespace Global.MicoLibrary
 
         ''' <summary>Adds the nodes of a tree view (columns SYSID, PREID, TYPBH code, TYPNAM name) whose PREID is intPre.</summary>
         Public Sub ReadNode(ByVal nodes As TreeNodeCollection, ByVal intPre As Integer, ByVal strView As String, ByVal strWhere As String)
-            AddNodes(nodes, GetTable("select * from " & strView & " where (preid=?)" & returnStr(strWhere.Trim = "", "", " and " & strWhere) & " order by typbh", intPre), 0)
+            AddNodes(nodes, SqlTable("select * from " & strView & " where (preid=?)" & returnStr(strWhere.Trim = "", "", " and " & strWhere) & " order by typbh", intPre), 0)
         End Sub
 
         ''' <summary>Loads every level of the tree under the nodes already there.</summary>
         Public Sub ReadChild(ByVal nodes As TreeNodeCollection, ByVal intPre As Integer, ByVal strView As String)
-            AddChildren(nodes, GetTable("select * from " & strView & " order by typbh"))
+            AddChildren(nodes, SqlTable("select * from " & strView & " order by typbh"))
         End Sub
 
         Private Sub AddChildren(ByVal nodes As TreeNodeCollection, ByVal tab As DataTable)
@@ -208,7 +210,7 @@ Namespace Global.MicoLibrary
 
         ''' <summary>Shows the image stored in strTable.strField of the row whose strKey is strValue; no row or no bytes clears it.</summary>
         Public Sub showPicout(ByVal pic As PictureBox, ByVal strTable As String, ByVal strField As String, ByVal strKey As String, ByVal strValue As String)
-            Dim tab As DataTable = GetTable("select " & strField & " from " & strTable & " where cast(" & strKey & " as varchar(50))=?", readValue(strValue, "").Trim)
+            Dim tab As DataTable = SqlTable("select " & strField & " from " & strTable & " where cast(" & strKey & " as varchar(50))=?", readValue(strValue, "").Trim)
             pic.Image = Nothing
             If tab.Rows.Count = 0 OrElse IsDBNull(tab.Rows(0)(0)) Then Exit Sub
             pic.Image = Image.FromStream(New IO.MemoryStream(CType(tab.Rows(0)(0), Byte())))
@@ -228,7 +230,7 @@ Namespace Global.MicoLibrary
         ''' and an unbound one keeps its columns. blHideQT/blHideJG hide the quantity/price columns (BaomiKind).
         ''' </summary>
         Public Sub initGridColumns(ByVal bh As Long, ByVal strTab As String, ByVal grid As DataGridView, ByVal strEmpNo As String, ByVal blMulti As Boolean, ByVal strCond As String, ByVal blHideQT As Boolean, ByVal blHideJG As Boolean, ByVal blFlag As Boolean)
-            Dim tab As DataTable = GetTable("select * from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)" & returnStr(readValue(strCond, "").Trim.StartsWith("("), " and " & strCond, "") & " order by colidx", bh.ToString, readValue(strTab, "").Trim, strEmpNo)
+            Dim tab As DataTable = SqlTable("select * from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)" & returnStr(readValue(strCond, "").Trim.StartsWith("("), " and " & strCond, "") & " order by colidx", bh.ToString, readValue(strTab, "").Trim, strEmpNo)
             Dim col As DataGridViewColumn
             If tab.Rows.Count > 0 Then
                 grid.AutoGenerateColumns = False
@@ -262,31 +264,23 @@ Namespace Global.MicoLibrary
 
         ''' <summary>Saves the grid's column layout (title, width, order, frozen, shown) for initGridColumns, or deletes it when blDel.</summary>
         Public Sub saveGridFormat(ByVal strBH As String, ByVal strTab As String, ByVal strEmpNo As String, ByVal strGrid As String, ByVal cols As DataGridViewColumnCollection, ByVal blDel As Boolean)
-            OpenConn()
-            Dim comm As New OleDbCommand("delete from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)", pubConn)
-            For Each v As Object In {strBH.Trim, strTab.Trim, strEmpNo}
-                comm.Parameters.Add(NewPar(v))
-            Next
-            comm.ExecuteNonQuery()
+            SqlTable("delete from tbsysgridfmt where (bh=?) and (tabnam=?) and (empno=?)", strBH.Trim, strTab.Trim, strEmpNo)
             If blDel Then Exit Sub
             For Each col As DataGridViewColumn In cols
-                comm = New OleDbCommand("insert into tbsysgridfmt (bh,tabnam,empno,colnam,coltitle,colwidth,colidx,frozen,isshow) values (?,?,?,?,?,?,?,?,?)", pubConn)
-                For Each v As Object In {strBH.Trim, strTab.Trim, strEmpNo, returnStr(col.DataPropertyName = "", col.Name, col.DataPropertyName), col.HeaderText, col.Width, col.DisplayIndex, If(col.Frozen, 1, 0), If(col.Visible, 1, 0)}
-                    comm.Parameters.Add(NewPar(v))
-                Next
-                comm.ExecuteNonQuery()
+                SqlTable("insert into tbsysgridfmt (bh,tabnam,empno,colnam,coltitle,colwidth,colidx,frozen,isshow) values (?,?,?,?,?,?,?,?,?)",
+                         strBH.Trim, strTab.Trim, strEmpNo, returnStr(col.DataPropertyName = "", col.Name, col.DataPropertyName), col.HeaderText, col.Width, col.DisplayIndex, If(col.Frozen, 1, 0), If(col.Visible, 1, 0))
             Next
         End Sub
 
         ''' <summary>Loads the module's configuration row (tbsysmenusub, event = strBH) and the user's rights T1..T22.</summary>
         Public Sub ModInit(ByVal strBH As String, ByRef hashMod As Hashtable)
             hashMod = New Hashtable
-            Dim tab As DataTable = GetTable("select * from tbsysmenusub where (event=?)", CInt(strBH))
+            Dim tab As DataTable = SqlTable("select * from tbsysmenusub where (event=?)", CInt(strBH))
             For Each dc As DataColumn In tab.Columns
                 hashMod(dc.ColumnName.ToUpper) = If(tab.Rows.Count = 0, "", readValue(tab.Rows(0)(dc), "").Trim)
             Next
             hashMod("BH") = strBH.Trim
-            tab = GetTable("select * from tbsystrant where (modbh=?) and (show=1) and ((((isgrp=0) and (trtid in (select grpid from tbsysuser where (yhgh=?))))" & _
+            tab = SqlTable("select * from tbsystrant where (modbh=?) and (show=1) and ((((isgrp=0) and (trtid in (select grpid from tbsysuser where (yhgh=?))))" & _
                 " and (grpusrid in (select yhid from tbsysuser where (yhgh=?) and (isusrtrt=1)))) or ((isgrp=1) and (grpusrid in (select grpid from tbsysuser where (yhgh=?) and (isgrptrt=1)))))", _
                 CInt(strBH), pubEmpNo, pubEmpNo, pubEmpNo)
             For i As Integer = 1 To 22
@@ -297,17 +291,8 @@ Namespace Global.MicoLibrary
             Next
         End Sub
 
-        ''' <summary>Makes sure every configuration key the forms read exists ("" when the row has none; DEFWHERE "(1=1)", HJn_QM "False").</summary>
+        ''' <summary>The defaults of the configuration keys that may not stay empty: DEFWHERE "(1=1)", HJn_QM "False".</summary>
         Public Sub iniShowform(ByVal hashMod As Hashtable)
-            Dim keys As New List(Of String)("AUTOBH CANPRT CODENAM DEFWHERE DGRDDET1 DGRDDET2 ISBILL MASTDAT MASTKEY MASTKEYSTR MASTTAB MAXCON MAXKEY MGRDTAB MODBH MODNAM ORDERPX SEARCHTABNAM SHOWDETWHE1 SHOWDETWHE2 ZD1 ZD2 ZD3 ZD4 ZD5 DETTAB1 DETTAB2 DETTAB3 DETTAB4 DETTAB5".Split(" "c))
-            For n As Integer = 1 To 4
-                For Each k As String In "COND COND_F CZNAM CZNAM_F DELLIMIT FDZT HJNAM INSDATFIED INSGHFIED INSNAMFIED INSSTAFIED JSZT KSZT PIC PIC_F PROC PROC_F QM XGLIMIT".Split(" "c)
-                    keys.Add("HJ" & n & "_" & k)
-                Next
-            Next
-            For Each k As String In keys
-                If hashMod(k) Is Nothing Then hashMod(k) = ""
-            Next
             If hashMod("DEFWHERE") = "" Then hashMod("DEFWHERE") = "(1=1)"
             For n As Integer = 1 To 4
                 If hashMod("HJ" & n & "_QM") = "" Then hashMod("HJ" & n & "_QM") = "False"
@@ -383,7 +368,7 @@ Namespace Global.MicoLibrary
         ''' <summary>Runs the approval-step function strProc(sysbh, bh, other) and returns its message ("" without a procedure).</summary>
         Public Function ExeCheck(ByVal strProc As String, ByVal strSysbh As String, ByVal strBH As String, ByVal strOther As String) As String
             If readValue(strProc, "").Trim = "" Then Return ""
-            Dim tab As DataTable = GetTable("select * from " & strProc.Trim & "(?,?,?)", strSysbh, strBH, strOther)
+            Dim tab As DataTable = SqlTable("select * from " & strProc.Trim & "(?,?,?)", strSysbh, strBH, strOther)
             Return If(tab.Rows.Count = 0, "", readValue(tab.Rows(0)(0), ""))
         End Function
     End Module

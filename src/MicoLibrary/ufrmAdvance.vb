@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Namespace Global.MicoLibrary
     ''' <summary>
     ''' Advanced query over the columns of view pubStrTmp1 (MGRDTAB): each row is column, operator, value;
@@ -10,9 +8,7 @@ Namespace Global.MicoLibrary
 
         Private Sub ufrmAdvance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Try
-                Using adp As New OleDbDataAdapter("select * from " & pubStrTmp1 & " where 1=0", pubConn)
-                    adp.Fill(tabCols)
-                End Using
+                tabCols = SqlTable("select * from " & pubStrTmp1 & " where 1=0")
             Catch ex As Exception
                 MsgBox(readValue(ex.Message, ShowTyp))
             End Try

@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Namespace Global.MicoLibrary
     ''' <summary>
     ''' Module settings: shows the module's configuration (pubTempHash1, a copy of its myhashTab) as
@@ -12,9 +10,7 @@ Namespace Global.MicoLibrary
         Private Sub ufrmSX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             Me.Text = readValue("模块设置——", ShowTyp) & readValue(pubTempHash1("MODNAM"), "") & " (" & pubStrTmp1 & ")"
             Try
-                    Using adp As New OleDbDataAdapter("select * from tbsysmenusub where 1=0", pubConn)
-                        adp.Fill(tabCols)
-                    End Using
+                tabCols = SqlTable("select * from tbsysmenusub where 1=0")
             Catch ex As Exception
                 MsgBox(readValue(ex.Message, ShowTyp))
             End Try
@@ -29,27 +25,19 @@ Namespace Global.MicoLibrary
         End Sub
 
         Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-            Dim sets As New List(Of String)
-            Dim comm As New OleDbCommand("", pubConn)
+            Dim sets As New List(Of String), vals As New List(Of Object)
             dgvData.EndEdit()
             Try
                 For Each row As DataGridViewRow In dgvData.Rows
                     Dim val As String = readValue(row.Cells(1).Value, "")
                     If row.ReadOnly Or val = CStr(row.Tag) Then Continue For
-                    Dim col As DataColumn = tabCols.Columns(CStr(row.Cells(0).Value))
-                    sets.Add(col.ColumnName & "=?")
-                    Dim par As New OleDbParameter
-                    par.Value = If(val = "" And col.DataType IsNot GetType(String), DBNull.Value, System.Convert.ChangeType(val, col.DataType))
-                    comm.Parameters.Add(par)
+                    sets.Add(CStr(row.Cells(0).Value) & "=?")
+                    vals.Add(val)
                     pubTempHash1(row.Cells(0).Value) = val
                 Next
                 If sets.Count > 0 Then
-                    Dim parEvent As New OleDbParameter
-                    parEvent.Value = CInt(Me.Tag)
-                    comm.Parameters.Add(parEvent)
-                    comm.CommandText = "update tbsysmenusub set " & String.Join(",", sets) & " where event=?"
-                    If pubConn.State <> ConnectionState.Open Then pubConn.Open()
-                    comm.ExecuteNonQuery()
+                    vals.Add(CInt(Me.Tag))
+                    SqlTable("update tbsysmenusub set " & String.Join(",", sets) & " where event=?", vals.ToArray)
                     MsgBox(readValue("模块设置已保存，重新打开模块后生效！", ShowTyp))
                 End If
             Catch ex As Exception

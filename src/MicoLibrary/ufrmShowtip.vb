@@ -80,21 +80,12 @@ Namespace Global.MicoLibrary
         End Sub
 
         Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-            Dim rows As New List(Of DataGridViewRow)
-            If thisCheck Then
-                For Each row As DataGridViewRow In dgvData.SelectedRows : rows.Add(row) : Next
-            ElseIf dgvData.CurrentRow IsNot Nothing Then
-                rows.Add(dgvData.CurrentRow)
-            End If
-            If rows.Count = 0 Then
+            If dgvData.CurrentRow Is Nothing Then
                 MsgBox(readValue("请先选择资料!", ShowTyp))
                 Exit Sub
             End If
-            rows.Sort(Function(a, b) a.Index.CompareTo(b.Index))
             pubTempHash2.Clear()
-            For i As Integer = 1 To rows.Count
-                pubTempHash2.Add(i, rows(i - 1))
-            Next
+            pubTempHash2.Add(1, dgvData.CurrentRow)
             Me.DialogResult = DialogResult.OK
         End Sub
 

@@ -7,11 +7,6 @@ Namespace Global.Microsoft.Reporting.WinForms
     Public Class ReportDataSource
         Public Property Name As String
         Public Property Value As Object
-        Public Sub New()
-        End Sub
-        Public Sub New(name As String, value As Object)
-            Me.Name = name : Me.Value = value
-        End Sub
     End Class
 
     ''' <summary>A report parameter: its name and value.</summary>
@@ -30,10 +25,7 @@ Namespace Global.Microsoft.Reporting.WinForms
         Public ReadOnly Property DataSources As New List(Of ReportDataSource)
         Friend ReadOnly Parameters As New List(Of ReportParameter)
         Public Sub SetParameters(parameters As IEnumerable(Of ReportParameter))
-            For Each par As ReportParameter In parameters
-                Me.Parameters.RemoveAll(Function(p) p.Name = par.Name)
-                Me.Parameters.Add(par)
-            Next
+            Me.Parameters.AddRange(parameters)
         End Sub
     End Class
 
