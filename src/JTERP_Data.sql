@@ -30,7 +30,7 @@ create sequence sysbh_seq start with 1001;
 create table tbsysparam (pnam varchar(50) primary key, pval varchar(200));
 create table tbcwparam  (namstr varchar(50) primary key, valstr varchar(200));
 create table tbsystyp   (bh serial primary key, kind varchar(30), val varchar(100),
-                         memo varchar(200), memo1 varchar(200));
+                         memo varchar(200));
 
 create table tbsysmenusub (
   event integer primary key, frmnam varchar(100) default '',
@@ -46,12 +46,6 @@ create table tbsysmenusub (
   searchtabnam varchar(100) default '', codenam varchar(50) default '',
   maxkey varchar(50) default '', maxcon text default '(1=1)',
   autobh varchar(10) default '0', isbill varchar(10) default '', canprt varchar(10) default 'Y',
-  t1 varchar(1) default '1', t2 varchar(1) default '1', t3 varchar(1) default '1', t4 varchar(1) default '1',
-  t5 varchar(1) default '1', t6 varchar(1) default '1', t7 varchar(1) default '1', t8 varchar(1) default '1',
-  t9 varchar(1) default '1', t10 varchar(1) default '1', t11 varchar(1) default '1', t12 varchar(1) default '1',
-  t13 varchar(1) default '1', t14 varchar(1) default '1', t15 varchar(1) default '1', t16 varchar(1) default '1',
-  t17 varchar(1) default '1', t18 varchar(1) default '1', t19 varchar(1) default '1', t20 varchar(1) default '1',
-  t21 varchar(1) default '1', t22 varchar(1) default '1',
   hj1_hjnam varchar(50) default '', hj1_cznam varchar(50) default '', hj1_cznam_f varchar(50) default '',
   hj1_kszt varchar(20) default '', hj1_jszt varchar(20) default '', hj1_fdzt varchar(20) default '',
   hj1_insstafied varchar(50) default '', hj1_insnamfied varchar(50) default '', hj1_insghfied varchar(50) default '',
@@ -191,8 +185,7 @@ select l.sysbh, l.zcbh, l.typid, l.typbh, l.typnam, l.zcmc, l.ggxh, l.gysmc, l.z
   l.shgh, l.shnam, l.shdat, l.shzt, l.db, l.zcid, l.dj, l.je, l.zjyl, l.sscz,
   coalesce(l.yz,0) - coalesce(l.zj,0) as zcjz,
   coalesce(l.yz,0) - coalesce(l.zj,0) - coalesce(l.yztz,0) as zcje,
-  q.jcsl, q.bfsl, coalesce(l.sl,0) - q.jcsl - q.bfsl as kcsl,
-  l.bdfs as bdfs0, l.syzt as syzt0
+  q.jcsl, q.bfsl, coalesce(l.sl,0) - q.jcsl - q.bfsl as kcsl
 from tbzclist l
 cross join lateral (select
   coalesce((select sum(coalesce(c.jysl,0) - coalesce(c.ghsl,0)) from tbzcjc c where c.zcid = l.sysbh), 0)::double precision as jcsl,
@@ -233,9 +226,7 @@ create view vtbzcdj as
 select d.*, coalesce(d.dj,0) * coalesce(d.djsl,0) as je, 0::numeric as jysl, 0::numeric as ghsl,
   l.typid, l.typbh, l.typnam
 from tbzcdj d left join tbzclist l on l.sysbh = coalesce(nullif(d.pcid,0), d.zcid);
-create view vtbzcupdate as
-select u.*, u.crtgh as cjr, u.crtnam as cjrnam, u.crtdat as cjrq, l.typid, l.typbh, l.typnam
-from tbzcupdate u left join tbzclist l on l.sysbh = u.zcid;
+create view vtbzcupdate as select u.*, u.crtgh as cjr, u.crtnam as cjrnam, u.crtdat as cjrq from tbzcupdate u;
 
 -- ---------------------------------------------------------------------------------------------
 -- 5. Stored procedures
@@ -447,44 +438,45 @@ insert into tbzctyp (sysid, preid, typbh, typnam) values
   (3, 1, '0101', '电脑'), (4, 1, '0102', '打印机'), (5, 2, '0201', '机床');
 
 -- module configuration: one row per face button Tag (event) and per BH a form opens
-insert into tbsysmenusub (event, frmnam, bh, modnam, modbh, mgrdtab, masttab, mastkey, mastkeystr, dgrddet1, dgrddet2,
-  defwhere, orderpx, mastdat, zd1, zd2, zd3, zd4, searchtabnam, codenam, maxkey, maxcon, autobh)
+insert into tbsysmenusub (event, frmnam, modnam, modbh, mgrdtab, masttab, mastkey, mastkeystr, dgrddet1, dgrddet2,
+  defwhere, orderpx, mastdat, zd1, zd2, zd3, zd4, maxkey, autobh)
 values
-  (210010, 'ufrmZclist', '210010', '资产登记', '1', 'vTbzclist', 'TBZCLIST', 'SYSBH', 'ZCBH', 'TBZCLISTZJBZ', 'TBZCLISTZJBZ1',
-   '(DB=0)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'TYPNAM', 'vTbzclist', 'SYSBH', 'ZCBH', '(1=1)', '1'),
-  (210020, 'ufrmZclist2', '210020', '资产采购', '1', 'vTbzclist', 'TBZCLIST', 'SYSBH', 'ZCBH', 'TBZCLISTZJBZ', 'TBZCLISTZJBZ1',
-   '(DB=1)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'SSCZ', 'vTbzclist', 'SYSBH', 'ZCBH', '(1=1)', '0'),
-  (210021, 'AssetInspectionForm2', '210021', '资产借用与归还', '1', 'vTbzcjc', 'TBZCJC', 'SYSBH', 'JHBH', '', '',
-   '(1=1)', ' order by JHBH', 'JYRQ', 'JHBH', 'ZCBH', 'ZCMC', 'EMPMC', 'vTbzcjc', 'SYSBH', 'JHBH', '(1=1)', '1'),
-  (210022, 'AssetRepairForm', '210022', '资产维修', '1', 'vTbzcwx', 'TBZCWX', 'SYSBH', 'WXBH', '', '',
-   '(1=1)', ' order by WXBH', 'WXRQ', 'WXBH', 'ZCBH', 'ZCMC', 'WXGYS', 'vTbzcwx', 'SYSBH', 'WXBH', '(1=1)', '1'),
-  (210023, 'ScrapAssetForm', '210023', '资产报废', '1', 'vTbzcbf', 'TBZCBF', 'SYSBH', 'BFBH', '', '',
-   '(1=1)', ' order by BFBH', 'BFRQ', 'BFBH', 'ZCBH', 'ZCMC', 'BFJG', 'vTbzcbf', 'SYSBH', 'BFBH', '(1=1)', '1'),
-  (210024, 'AssetInspectionForm', '210024', '资产定检', '1', 'vTbzcdj', 'TBZCDJ', 'SYSBH', 'DJBH', '', '',
-   '(1=1)', ' order by DJBH', 'DJRQ', 'DJBH', 'ZCBH', 'ZCMC', 'DJGYS', 'vTbzcdj', 'SYSBH', 'DJBH', '(1=1)', '1'),
-  (210025, 'ufrmZclist1', '210025', '资产查询', '1', 'vTbzclist1', 'TBZCLIST', 'SYSBH', 'ZCBH', '', '',
-   '(DB=0)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'TYPNAM', 'vTbzclist1', 'SYSBH', 'ZCBH', '(1=1)', '0'),
-  (210026, 'ufrmZcbd', '210026', '资产异动', '1', 'vTbzcupdate', 'TBZCUPDATE', 'SYSBH', 'BDBH', '', '',
-   '(1=1)', ' order by BDBH', 'BDRQ', 'BDBH', 'ZCBH', 'ZCMC', 'BDFS', 'vTbzcupdate', 'SYSBH', 'BDBH', '(1=1)', '1'),
-  (210040, 'ufrmZcgetzj', '210040', '计提折旧', '1', 'vTbzclistz', 'TBZCLIST', 'SYSBH', 'ZCBH', '', '',
-   '(1=1)', ' order by JFLB,TYPNAM,ZCBH', '', 'ZCBH', 'ZCMC', 'TYPNAM', '', 'vTbzclistz', 'SYSBH', '', '(1=1)', '0'),
-  (210050, 'ufrmZcgetzj', '210050', '折旧明细', '1', 'vTbzclistZJ', 'TBZCLISTZJLS', 'SYSBH', 'ZCBH', '', '',
-   '(1=1)', ' order by YER,JFLB,TYPNAM,ZCBH', 'YER', 'ZCBH', 'ZCMC', 'TYPNAM', '', 'vTbzclistZJ', 'SYSBH', '', '(1=1)', '0'),
-  (210060, 'ufrmsysLog', '210060', '操作日志', '1', 'tbsysevent', 'tbsysevent', 'ID', '', '', '',
-   '(1=1)', ' order by id desc', 'DAT', 'EMPNAM', 'SHTYP', 'EVENTSTR', 'EMPNO', 'tbsysevent', 'ID', '', '(1=1)', '0'),
-  (170100, 'ufrmFindOne', '170100', '部门资料', '1', 'departments', 'departments', 'SYSBH', '部門編號', '', '',
-   '(1=1)', ' order by 部門編號', '', '部門編號', '部門名稱', '', '', 'departments', 'SYSBH', '部門編號', '(1=1)', '0'),
-  (170101, 'ufrmFindOne', '170101', '员工资料', '1', 'employees', 'employees', 'SYSBH', '員工編號', '', '',
-   '(1=1)', ' order by 員工編號', '就職日期', '員工編號', '員工姓名', 'DEPT', '職務', 'employees', 'SYSBH', '員工編號', '(1=1)', '0'),
-  (100100, 'ufrmType', '100100', '基础资料', '1', 'tbsystyp', 'tbsystyp', 'BH', '', '', '',
-   '(1=1)', ' order by bh', '', 'KIND', 'VAL', 'MEMO', '', 'tbsystyp', 'BH', '', '(1=1)', '0');
+  (210010, 'ufrmZclist', '资产登记', '1', 'vTbzclist', 'TBZCLIST', 'SYSBH', 'ZCBH', 'TBZCLISTZJBZ', 'TBZCLISTZJBZ1',
+   '(DB=0)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'TYPNAM', 'ZCBH', '1'),
+  (210020, 'ufrmZclist2', '资产采购', '1', 'vTbzclist', 'TBZCLIST', 'SYSBH', 'ZCBH', 'TBZCLISTZJBZ', 'TBZCLISTZJBZ1',
+   '(DB=1)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'SSCZ', 'ZCBH', '0'),
+  (210021, 'AssetInspectionForm2', '资产借用与归还', '1', 'vTbzcjc', 'TBZCJC', 'SYSBH', 'JHBH', '', '',
+   '(1=1)', ' order by JHBH', 'JYRQ', 'JHBH', 'ZCBH', 'ZCMC', 'EMPMC', 'JHBH', '1'),
+  (210022, 'AssetRepairForm', '资产维修', '1', 'vTbzcwx', 'TBZCWX', 'SYSBH', 'WXBH', '', '',
+   '(1=1)', ' order by WXBH', 'WXRQ', 'WXBH', 'ZCBH', 'ZCMC', 'WXGYS', 'WXBH', '1'),
+  (210023, 'ScrapAssetForm', '资产报废', '1', 'vTbzcbf', 'TBZCBF', 'SYSBH', 'BFBH', '', '',
+   '(1=1)', ' order by BFBH', 'BFRQ', 'BFBH', 'ZCBH', 'ZCMC', 'BFJG', 'BFBH', '1'),
+  (210024, 'AssetInspectionForm', '资产定检', '1', 'vTbzcdj', 'TBZCDJ', 'SYSBH', 'DJBH', '', '',
+   '(1=1)', ' order by DJBH', 'DJRQ', 'DJBH', 'ZCBH', 'ZCMC', 'DJGYS', 'DJBH', '1'),
+  (210025, 'ufrmZclist1', '资产查询', '1', 'vTbzclist1', 'TBZCLIST', 'SYSBH', 'ZCBH', '', '',
+   '(DB=0)', ' order by ZCBH', 'RZRQ', 'ZCBH', 'ZCMC', 'GGXH', 'TYPNAM', 'ZCBH', '0'),
+  (210026, 'ufrmZcbd', '资产异动', '1', 'vTbzcupdate', 'TBZCUPDATE', 'SYSBH', 'BDBH', '', '',
+   '(1=1)', ' order by BDBH', 'BDRQ', 'BDBH', 'ZCBH', 'ZCMC', 'BDFS', 'BDBH', '1'),
+  (210040, 'ufrmZcgetzj', '计提折旧', '1', 'vTbzclistz', 'TBZCLIST', 'SYSBH', 'ZCBH', '', '',
+   '(1=1)', ' order by JFLB,TYPNAM,ZCBH', '', 'ZCBH', 'ZCMC', 'TYPNAM', '', '', '0'),
+  (210050, 'ufrmZcgetzj', '折旧明细', '1', 'vTbzclistZJ', 'TBZCLISTZJLS', 'SYSBH', 'ZCBH', '', '',
+   '(1=1)', ' order by YER,JFLB,TYPNAM,ZCBH', 'YER', 'ZCBH', 'ZCMC', 'TYPNAM', '', '', '0'),
+  (210060, 'ufrmsysLog', '操作日志', '1', 'tbsysevent', 'tbsysevent', 'ID', '', '', '',
+   '(1=1)', ' order by id desc', 'DAT', 'EMPNAM', 'SHTYP', 'EVENTSTR', 'EMPNO', '', '0'),
+  (170100, 'ufrmFindOne', '部门资料', '1', 'departments', 'departments', 'SYSBH', '部門編號', '', '',
+   '(1=1)', ' order by 部門編號', '', '部門編號', '部門名稱', '', '', '部門編號', '0'),
+  (170101, 'ufrmFindOne', '员工资料', '1', 'employees', 'employees', 'SYSBH', '員工編號', '', '',
+   '(1=1)', ' order by 員工編號', '就職日期', '員工編號', '員工姓名', 'DEPT', '職務', '員工編號', '0'),
+  (100100, 'ufrmType', '基础资料', '1', 'tbsystyp', 'tbsystyp', 'BH', '', '', '',
+   '(1=1)', ' order by bh', '', 'KIND', 'VAL', 'MEMO', '', '', '0');
+update tbsysmenusub set searchtabnam = mgrdtab, codenam = mastkey;
 
 -- approval step 1 (审核) on the six record modules; approved records can be neither saved nor deleted
 update tbsysmenusub set hj1_hjnam = '审核', hj1_cznam = '审核', hj1_cznam_f = '反审核',
   hj1_kszt = '待审核', hj1_jszt = '已审核', hj1_fdzt = '未通过',
   hj1_insstafied = 'SHZT', hj1_insnamfied = 'SHNAM', hj1_insghfied = 'SHGH', hj1_insdatfied = 'SHDAT',
   hj1_cond = '(isnull(SHZT,'''')<>''已审核'')', hj1_cond_f = '(isnull(SHZT,'''') in (''已审核'',''未通过''))',
-  hj1_xglimit = '(SHZT=''已审核'')', hj1_dellimit = '(SHZT=''已审核'')', hj1_qm = 'False'
+  hj1_xglimit = '(SHZT=''已审核'')', hj1_dellimit = '(SHZT=''已审核'')'
 where event in (210010, 210020, 210021, 210022, 210023, 210024, 210026);
 update tbsysmenusub set hj1_insnamfied = 'SHNAN' where event = 210021;
 

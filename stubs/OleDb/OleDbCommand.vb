@@ -29,15 +29,6 @@ Namespace Global.System.Data.OleDb
         Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.None
         Protected Overrides Property DbTransaction As DbTransaction
 
-        Public Shadows Property Connection As OleDbConnection
-            Get
-                Return pConn
-            End Get
-            Set(ByVal value As OleDbConnection)
-                pConn = value
-            End Set
-        End Property
-
         Protected Overrides Property DbConnection As DbConnection
             Get
                 Return pConn
@@ -80,10 +71,6 @@ Namespace Global.System.Data.OleDb
                 If rd.FieldCount > 0 AndAlso rd.Read() Then Return rd.GetValue(0)
                 Return Nothing
             End Using
-        End Function
-
-        Public Shadows Function ExecuteReader() As OleDbDataReader
-            Return Run()
         End Function
 
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader

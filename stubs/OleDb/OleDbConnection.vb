@@ -12,13 +12,6 @@ Namespace Global.System.Data.OleDb
         Private pConnStr As String = ""
         Friend Npg As NpgsqlConnection
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal connStr As String)
-            pConnStr = connStr
-        End Sub
-
         Public Overrides Property ConnectionString As String
             Get
                 Return pConnStr

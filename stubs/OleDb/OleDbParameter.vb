@@ -10,26 +10,20 @@ Namespace Global.System.Data.OleDb
     Public Enum OleDbType
         [Integer] = 3
         [Currency] = 6
-        [Date] = 7
         [Boolean] = 11
         [BigInt] = 20
         [Double] = 5
-        [Binary] = 128
         [Char] = 129
-        [WChar] = 130
         [Numeric] = 131
         [VarChar] = 200
         [VarWChar] = 202
         [LongVarWChar] = 203
-        [VarBinary] = 204
-        [LongVarBinary] = 205
     End Enum
 
     Public NotInheritable Class OleDbParameter
         Inherits DbParameter
         Private pType As OleDbType = OleDbType.VarWChar
         Private blTyped As Boolean
-        Private pDbType As DbType = DbType.String
 
         Public Sub New()
         End Sub
@@ -53,14 +47,7 @@ Namespace Global.System.Data.OleDb
             End Set
         End Property
 
-        Public Overrides Property DbType As DbType
-            Get
-                Return pDbType
-            End Get
-            Set(ByVal value As DbType)
-                pDbType = value
-            End Set
-        End Property
+        Public Overrides Property DbType As DbType = DbType.String
 
         Public Overrides Sub ResetDbType()
             blTyped = False
@@ -87,8 +74,6 @@ Namespace Global.System.Data.OleDb
                     Case OleDbType.Double : p.NpgsqlDbType = NpgsqlDbType.Double : t = GetType(Double)
                     Case OleDbType.Currency, OleDbType.Numeric : p.NpgsqlDbType = NpgsqlDbType.Numeric : t = GetType(Decimal)
                     Case OleDbType.Boolean : p.NpgsqlDbType = NpgsqlDbType.Boolean : t = GetType(Boolean)
-                    Case OleDbType.Date : p.NpgsqlDbType = NpgsqlDbType.Timestamp : t = GetType(DateTime)
-                    Case OleDbType.Binary, OleDbType.VarBinary, OleDbType.LongVarBinary : p.NpgsqlDbType = NpgsqlDbType.Bytea : t = GetType(Byte())
                     Case Else : p.NpgsqlDbType = NpgsqlDbType.Unknown : t = GetType(String)
                 End Select
                 If Not IsDBNull(v) AndAlso Not t.IsInstanceOfType(v) Then v = Convert.ChangeType(v, t)
@@ -121,24 +106,6 @@ Namespace Global.System.Data.OleDb
                 lst.Add(p)
             Next
         End Sub
-
-        Default Public Shadows Property Item(ByVal index As Integer) As OleDbParameter
-            Get
-                Return lst(index)
-            End Get
-            Set(ByVal value As OleDbParameter)
-                lst(index) = value
-            End Set
-        End Property
-
-        Default Public Shadows Property Item(ByVal name As String) As OleDbParameter
-            Get
-                Return lst(IndexOf(name))
-            End Get
-            Set(ByVal value As OleDbParameter)
-                lst(IndexOf(name)) = value
-            End Set
-        End Property
 
         Public Overrides ReadOnly Property Count As Integer
             Get
@@ -201,7 +168,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Protected Overrides Function GetParameter(ByVal parameterName As String) As DbParameter
-            Return Item(parameterName)
+            Return lst(IndexOf(parameterName))
         End Function
 
         Protected Overrides Sub SetParameter(ByVal index As Integer, ByVal value As DbParameter)
@@ -209,7 +176,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Protected Overrides Sub SetParameter(ByVal parameterName As String, ByVal value As DbParameter)
-            Item(parameterName) = CType(value, OleDbParameter)
+            lst(IndexOf(parameterName)) = CType(value, OleDbParameter)
         End Sub
     End Class
 End Namespace
