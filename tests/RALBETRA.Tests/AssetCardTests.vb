@@ -1,36 +1,3 @@
-Imports System.Reflection
-
-''' <summary>Answers the program's own modal dialogs (not message boxes) by form type name while alive.</summary>
-Friend Class DialogAnswers
-    Implements IDisposable
-    Private ReadOnly acts As New Dictionary(Of String, Action(Of Form))
-    Public ReadOnly Seen As New List(Of String)
-    Private WithEvents tmr As New Timer With {.Interval = 100}
-
-    Public Sub New()
-        tmr.Start()
-    End Sub
-
-    Public Sub Answer(ByVal typeName As String, ByVal act As Action(Of Form))
-        acts(typeName) = act
-    End Sub
-
-    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            Dim act As Action(Of Form) = Nothing
-            If frm.Visible AndAlso acts.TryGetValue(frm.GetType.Name, act) Then
-                Seen.Add(frm.GetType.Name)
-                TryAct(frm, act)
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        tmr.Stop()
-        tmr.Dispose()
-    End Sub
-End Class
-
 ''' <summary>The asset card register (ufrmZclist on ufrmTabOne), opened as the face opens it.</summary>
 Public Class AssetCardTests
     Implements IDisposable
@@ -48,23 +15,11 @@ Public Class AssetCardTests
           "('210010','TBZCLISTZJBZ','SYS01','N','期数',60,0),('210010','TBZCLISTZJBZ','SYS01','QJ','期间',80,1)," &
           "('210010','TBZCLISTZJBZ','SYS01','YZJ','月折旧',90,2),('210010','TBZCLISTZJBZ1','SYS01','N','年',60,0)," &
           "('210010','TBZCLISTZJBZ1','SYS01','YZJ','年折旧',90,1)")
-        frm = Open()
+        frm = Shown(New ufrmZclist, "210010")
     End Sub
-
-    Private Shared Function Open() As ufrmZclist
-        Dim f As New ufrmZclist With {.Tag = "210010"}
-        f.Show()
-        Application.DoEvents()
-        Return f
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         frm.Dispose()
-    End Sub
-
-    Private Shared Sub Click(ByVal ctl As Control)
-        Ui.Invoke(ctl, "OnClick", EventArgs.Empty)
-        Application.DoEvents()
     End Sub
 
     Private ReadOnly Property Cards As DataTable
@@ -125,11 +80,7 @@ Public Class AssetCardTests
         frm.Dispose()
         ' the face's button 210010 names its form in tbsysmenusub; the main window opens it as an MDI child
         ' (the face's own click needs Form.ActiveForm, which Xvfb without a window manager never sets)
-        Dim main As ufrmMain = Global.RALBETRA.My.MyProject.Forms.ufrmMain
-        Dim shown As Reflection.MethodInfo = GetType(ufrmMain).GetMethod("ufrmMain_Shown", BindingFlags.NonPublic Or BindingFlags.Instance)
-        If Not main.Visible Then GetType(Form).GetEvent("Shown").RemoveEventHandler(main, [Delegate].CreateDelegate(GetType(EventHandler), main, shown))
-        main.IsMdiContainer = True
-        main.Show()
+        Dim main As ufrmMain = ShowMain()
         Dim strTag As String = New ufrmsysFace().btn21_BM.Tag
         main.ShowForm(main, "RALBETRA." & Q("select frmnam from tbsysmenusub where event=" & strTag).ToString, strTag, False)
         Application.DoEvents()
@@ -145,15 +96,14 @@ Public Class AssetCardTests
     <Fact>
     Public Sub RegisterNewCardWithLeafTypeAndSchedule()
         Click(frm.btnAdd)
-        Using dlg As New DialogAnswers, boxes As New MsgBoxes
-            Dim picks As New Queue(Of String)({"办公设备", "电脑"})
-            dlg.Answer("ufrmTreedlg", Sub(f)
-                                          Dim tv As TreeView = CType(Ui.Field(f, "tvData"), TreeView)
-                                          Dim pick As String = picks.Dequeue()
-                                          tv.SelectedNode = tv.Nodes.Find("", True).Concat(Flatten(tv.Nodes)).First(Function(n) n.Text = pick)
-                                          Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
-                                          If picks.Count = 0 Then f.Close()
-                                      End Sub)
+        Using dlg As New OnDialog(Of ufrmTreedlg)(Sub(f)
+                                                      Dim tv As TreeView = CType(Ui.Field(f, "tvData"), TreeView)
+                                                      For Each pick As String In {"办公设备", "电脑"}
+                                                          tv.SelectedNode = tv.Nodes.Find("", True).Concat(Flatten(tv.Nodes)).First(Function(n) n.Text = pick)
+                                                          Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                                      Next
+                                                      f.Close()
+                                                  End Sub), boxes As New MsgBoxes
             Ui.Invoke(frm, "txtTYPNAM_DoubleClick", frm.txtTYPNAM, EventArgs.Empty)
             Assert.Contains("只能选择最末级的类别!", boxes.All)
         End Using
@@ -265,11 +215,10 @@ Public Class AssetCardTests
             bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
         End Using
         FillCard("A001", "笔记本电脑")
-        Using dlg As New DialogAnswers
-            dlg.Answer("DialogForm", Sub(f)
-                                         frm.ofdForm.FileName = png
-                                         f.DialogResult = DialogResult.Cancel
-                                     End Sub)
+        Using dlg As New OnDialog(Of Form)(Sub(f)
+                                               frm.ofdForm.FileName = png
+                                               f.DialogResult = DialogResult.Cancel
+                                           End Sub, "DialogForm")
             Click(frm.btnPic)
         End Using
         Assert.NotNull(frm.picPhoto.Image)
@@ -277,7 +226,7 @@ Public Class AssetCardTests
         Dim bh As Long = Sysbh("A001")
         Assert.Equal(1L, CLng(Q("select count(*) from t_cusfiles where filesn='GDZC' and cus='" & bh & "'")))
         frm.Dispose()
-        frm = Open()
+        frm = Shown(New ufrmZclist, "210010")
         OpenRow("A001")
         Assert.NotNull(frm.picPhoto.Image)
         Using boxes As New MsgBoxes
@@ -341,13 +290,12 @@ Public Class AssetCardTests
         Click(frm.LjbxButton)
         Assert.Equal("A003", Codes())
         frm.StorageLocationCombo.SelectedItem = "仓库"
-        Using dlg As New DialogAnswers
-            dlg.Answer("ufrmType", Sub(f)
-                                       Q("insert into tbsystyp (kind,val) values ('存放位置','机房')")
-                                       f.Close()
-                                   End Sub)
+        Using dlg As New OnDialog(Of ufrmType)(Sub(f)
+                                                   Q("insert into tbsystyp (kind,val) values ('存放位置','机房')")
+                                                   f.Close()
+                                               End Sub)
             Click(frm.StorageButton)
-            Assert.Contains("ufrmType", dlg.Seen)
+            Assert.True(dlg.Done)
         End Using
         Assert.Contains("机房", frm.StorageLocationCombo.Items.Cast(Of String))
         Assert.Equal("仓库", frm.StorageLocationCombo.Text)
@@ -379,8 +327,7 @@ Public Class AssetCardTests
         FillCard("A001", "笔记本电脑")
         SaveCard()
         Dim bh As Long = Sysbh("A001")
-        Using dlg As New DialogAnswers, boxes As New MsgBoxes
-            dlg.Answer("ufrmAuditDlg", Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+        Using dlg As New OnDialog(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)), boxes As New MsgBoxes
             Click(CType(frm, ufrmTabOne).Button5)
             Dim item As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = "A")
             Assert.True(item.Visible)
@@ -413,17 +360,16 @@ Public Class AssetCardTests
     Public Sub AdvancedSearchTrailAndGridMenu()
         AddCard(901, "A001", 3, "")
         AddCard(902, "A002", 3, "")
-        Using dlg As New DialogAnswers
-            dlg.Answer("ufrmAdvance", Sub(f)
-                                          CType(Ui.Field(f, "dgvCond"), DataGridView).Rows.Add("zcbh", "=", "A002")
-                                          Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
-                                      End Sub)
-            dlg.Answer("ufrmShowtip", Sub(f) f.Close())
+        Using dlg As New OnDialog(Of ufrmAdvance)(Sub(f)
+                                                      CType(Ui.Field(f, "dgvCond"), DataGridView).Rows.Add("zcbh", "=", "A002")
+                                                      Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                                  End Sub),
+              tip As New OnDialog(Of ufrmShowtip)(Sub(f) f.Close())
             Click(frm.btnAdvance)
             Assert.Equal("A002", Codes())
             OpenRow("A002")
             Click(frm.btnLook)
-            Assert.Contains("ufrmShowtip", dlg.Seen)
+            Assert.True(tip.Done)
         End Using
         Using boxes As New MsgBoxes
             boxes.Answers.Enqueue(DialogResult.Yes)

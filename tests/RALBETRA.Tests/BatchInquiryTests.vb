@@ -1,30 +1,5 @@
 ''' <summary>Purchase batches (ufrmZclist2, face Tag 210020), asset inquiry (ufrmZclist1, 210025) and spcomputerZJ.</summary>
 Public Class BatchInquiryTests
-    ''' <summary>While alive, runs an action on the first dialog of type T that opens (a picker shown with ShowDialog).</summary>
-    Private Class OnDialog(Of T As Form)
-        Implements IDisposable
-        Private ReadOnly act As Action(Of T)
-        Private WithEvents tmr As New Timer With {.Interval = 50}
-        Public Done As Boolean
-
-        Public Sub New(ByVal action As Action(Of T))
-            act = action
-            tmr.Start()
-        End Sub
-
-        Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-            Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-            If frm Is Nothing Or Done Then Exit Sub
-            Done = TryAct(frm, act)
-            If Done And frm.Visible Then frm.Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmr.Stop()
-            tmr.Dispose()
-        End Sub
-    End Class
-
     ''' <summary>An asset card A100 (SYSBH 11, type 电脑) and an employee 张三 to buy it.</summary>
     Private Shared Sub Fresh()
         TestDb.Fresh()
@@ -32,13 +7,6 @@ Public Class BatchInquiryTests
                       "(11, 'A100', 3, '0101', '电脑', '笔记本电脑', 'i5/8G', '台', 1, 0, 0, true, '平均年限法', '制造费用', '经营用')")
         TestDb.Scalar("insert into employees (sysbh, 員工編號, 員工姓名, 部門, dept, pwdvaliddays) values (2, 'Z02', '张三', '01', '总经办', 1)")
     End Sub
-
-    Private Shared Function Open(Of T As ufrmTabOne)(ByVal frm As T, ByVal tag As String) As T
-        frm.Tag = tag
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
 
     Private Shared Function Txt(ByVal frm As Form, ByVal name As String) As Control
         Return CType(Ui.Field(frm, name), Control)
@@ -86,7 +54,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub RecordPurchaseBatchOfCard()
         Fresh()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             Assert.Contains("数据已经成功保存", boxes.All)
             Assert.Equal("A100.001|笔记本电脑|1|11|张三|3|4500|13500.00",
@@ -97,7 +65,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub InitialiseScheduleThenAdjustItByHand()
         Fresh()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             boxes.Texts.Clear()
             Txt(frm, "txtYJTQJ").Text = "12"
@@ -132,7 +100,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub EditAndDeleteBatch()
         Fresh()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             NewBatch(frm, "1", "4000", "4000", "0", "3")
             Assert.Equal("A100.001,A100.002", Codes(frm))
@@ -164,7 +132,7 @@ Public Class BatchInquiryTests
                       "(21, 'A100.001', 'x', 1, 1, 11, true, 36, 34, " & d(30) & ", 6, " & d(10) & ")," &
                       "(22, 'A100.002', 'x', 1, 1, 11, true, 36, 10, " & d(5) & ", 3, " & d(2) & ")," &
                       "(23, 'A100.003', 'x', 1, 1, 11, false, 0, 0, " & d(-1) & ", 3, " & d(-5) & ")")
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             Assert.Equal("A100.001,A100.002,A100.003", Codes(frm))
             Click(frm, "btn1BFQL")
             Assert.Equal("A100.001", Codes(frm))
@@ -180,13 +148,14 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub SettingButtonsMaintainTheirListsAndReloadTheCombo()
         Fresh()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             For Each pair As String() In {({"btnCFDD", "存放位置", "cmbCFDD"}), ({"btnJJYT", "经济用途", "cmbJJYT"}), ({"btnJFFX", "计费方向", "cmbJFLB"}),
                                           ({"btnBDFS", "变动方式", "cmbBDFS"}), ({"btnSYZT", "运行状态", "cmbSYZT"})}
                 Using dlg As New OnDialog(Of ufrmType)(Sub(typ)
                                                            Assert.Equal(pair(1), typ.SQLF)
                                                            CType(Ui.Field(typ, "txtVAL"), TextBox).Text = "新" & pair(1)
                                                            Ui.Invoke(typ, "btnAdd_Click", Nothing, EventArgs.Empty)
+                                                           typ.Close()
                                                        End Sub)
                     Click(frm, pair(0))
                     Assert.True(dlg.Done)
@@ -200,7 +169,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub PrintAssetCard()
         Fresh()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             NewBatch(frm, "3", "4500", "13500", "500", "3")
             Click(frm, "Button4")
             Application.DoEvents()
@@ -231,7 +200,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub FindAssetsByTreeStatusBorrowAndQuantity()
         Assets()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist1, "210025")
             Assert.Equal("A100,B200,C300", Codes(frm))
             Dim tree As TreeView = Ui.Field(frm, "tvData")
             tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "办公设备")
@@ -256,7 +225,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub OpenAssetShowsItsHistoryTabs()
         Assets()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist1, "210025")
             Dim grid As DataGridView = Ui.Field(frm, "dgvView")
             grid.CurrentCell = grid.Rows(0).Cells("ZCBH")
             Ui.Invoke(grid, "OnDoubleClick", EventArgs.Empty)
@@ -277,7 +246,7 @@ Public Class BatchInquiryTests
     <Fact>
     Public Sub PrintAssetListInChosenFormat()
         Assets()
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist1, "210025")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist1, "210025")
             Using dlg As New OnDialog(Of ufrmPrtkind)(Sub(prt)
                                                           Dim lst As ListBox = Ui.Field(prt, "lstRep")
                                                           Assert.Equal({"固定资产清单(格式一)", "固定资产清单(格式二)"}, lst.Items.Cast(Of Object).Select(Function(o) CStr(o)))
@@ -299,7 +268,7 @@ Public Class BatchInquiryTests
     Public Sub BatchNumberFollowsHighestSuffixAndReopenedBatchKeepsItsNumber()
         Fresh()
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, zcmc, sl, db, zcid) values (21, 'A100.001', 'x', 1, 1, 11), (22, 'A100.007', 'x', 1, 1, 11)")
-        Using boxes As New MsgBoxes, frm = Open(New ufrmZclist2, "210020")
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
             Click(frm, "btnAdd")
             PickIn(frm, "btnCopy", "资产编号", "A100")
             Assert.Equal("A100.008", Txt(frm, "txtZCBH").Text)

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-Imports System.Reflection
 Imports System.Drawing
 
 ''' <summary>Depreciation (210040/210050), its posting dialog, asset changes (210026) and the operation log (210060).</summary>
@@ -27,23 +25,11 @@ Public Class DepreciationTests
                       "(6,'ZC006','桌子',1,'01','办公设备','管理费用','',0,false,'平均年限法','',0,12,500,0,0,0,60,0,0,0,0,0,0,'201301',0,0,1)")
     End Sub
 
-    ' The main window, shown without its login: the tests begin behind the trial check.
-    Private Shared Function Main() As ufrmMain
-        Dim frm As ufrmMain = RALBETRA.My.MyProject.Forms.ufrmMain
-        If Not frm.Visible Then
-            Dim evs As EventHandlerList = GetType(Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
-            Dim key As Object = GetType(Form).GetField("ShownEvent", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-            evs.RemoveHandler(key, evs(key))
-            frm.Show()
-        End If
-        Return frm
-    End Function
-
     ' Opens a module as the face does: ufrmMain.ShowForm by class name with the button's Tag.
     Private Shared Function Open(Of T As Form)(ByVal tag As String) As T
-        Main().ShowForm(Main(), GetType(T).FullName, tag, False)
+        ShowMain().ShowForm(ShowMain(), GetType(T).FullName, tag, False)
         Application.DoEvents()
-        Return CType(Main().ActiveMdiChild, T)
+        Return CType(ShowMain().ActiveMdiChild, T)
     End Function
 
     Private Shared Function Grid(ByVal frm As ufrmRepOne) As DataTable
@@ -208,7 +194,7 @@ Public Class DepreciationTests
                 Assert.Equal(0D, Db("select zj from tbzclist where sysbh=6"))
                 Assert.Equal("02", TestDb.Scalar("select valstr from tbcwparam where namstr='cknowyue'").ToString.Trim)
                 Assert.Equal("折旧期间:201302", frm.lbQJ.Text)
-                Assert.Contains("201302", Main().tsslTemp.Text)
+                Assert.Contains("201302", ShowMain().tsslTemp.Text)
             Finally
                 frm.Close()
             End Try
@@ -397,9 +383,9 @@ Public Class DepreciationTests
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath, "ralbetra_log.csv")
         IO.File.Delete(file)
         Using boxes As New MsgBoxes
-            Main().mnuLog.PerformClick()
+            ShowMain().mnuLog.PerformClick()
             Application.DoEvents()
-            Dim frm As ufrmsysLog = CType(Main().ActiveMdiChild, ufrmsysLog)
+            Dim frm As ufrmsysLog = CType(ShowMain().ActiveMdiChild, ufrmsysLog)
             Try
                 Assert.Equal("操作日志", frm.Text)
                 Assert.Equal(3, Grid(frm).Rows.Count)
@@ -431,38 +417,4 @@ Public Class DepreciationTests
             End Try
         End Using
     End Sub
-
-    ' Acts once on each form of type T that opens while this lives (e.g. answers a dialog).
-    Private Class OnDialog(Of T As Form)
-        Implements IDisposable
-        Private ReadOnly act As Action(Of T)
-        Private ReadOnly strName As String
-        Private ReadOnly seen As New List(Of Form)
-        Private WithEvents tmr As New Timer With {.Interval = 50}
-
-        Public Sub New(ByVal act As Action(Of T), Optional ByVal strName As String = Nothing)
-            Me.act = act
-            Me.strName = strName
-            tmr.Start()
-        End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return seen.Count
-            End Get
-        End Property
-
-        Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-            For Each frm As T In Application.OpenForms.OfType(Of T).ToList
-                If frm.Visible AndAlso Not seen.Contains(frm) AndAlso (strName Is Nothing OrElse frm.GetType.Name = strName) Then
-                    If TryAct(frm, act) Then seen.Add(frm)
-                End If
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            tmr.Stop()
-            tmr.Dispose()
-        End Sub
-    End Class
 End Class

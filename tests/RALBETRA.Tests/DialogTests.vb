@@ -3,11 +3,6 @@ Imports Microsoft.Reporting.WinForms
 ''' <summary>The library dialogs (pickers, list editor, tree, advanced query, module settings, print) through their own handlers.</summary>
 Public Class DialogTests
     Private Shared ReadOnly Db As String = TestDb.DefaultDb
-    Private Shared Function Shown(Of T As Form)(ByVal frm As T) As T
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
 
     Private Shared Sub AddAssets()
         TestDb.Scalar("insert into tbzclist (sysbh, zcbh, typid, typbh, typnam, zcmc, sl, db) values " &

@@ -1,36 +1,6 @@
 Imports System.Drawing
 Imports Microsoft.Reporting.WinForms
 
-''' <summary>While alive, acts on the program's modal dialogs (by form type name) as soon as they are shown.</summary>
-Friend Class FwDialogs
-    Implements IDisposable
-    Private ReadOnly acts As New Dictionary(Of String, Action(Of Form))
-    Public ReadOnly Seen As New List(Of String)
-    Private WithEvents tmr As New Timer With {.Interval = 100}
-
-    Public Sub New()
-        tmr.Start()
-    End Sub
-
-    Public Sub Answer(ByVal typeName As String, ByVal act As Action(Of Form))
-        acts(typeName) = act
-    End Sub
-
-    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            Dim act As Action(Of Form) = Nothing
-            If frm.Visible AndAlso Not Seen.Contains(frm.GetHashCode.ToString) AndAlso acts.TryGetValue(frm.GetType.Name, act) Then
-                If TryAct(frm, act) Then Seen.Add(frm.GetHashCode.ToString) : Seen.Add(frm.GetType.Name)
-            End If
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        tmr.Stop()
-        tmr.Dispose()
-    End Sub
-End Class
-
 ''' <summary>The library's rules the module framework rests on.</summary>
 Public Class LibraryRuleTests
     <Fact>
@@ -193,38 +163,18 @@ Public Class FindOneTests
     Implements IDisposable
     Private frm As ufrmFindOne
 
-    ''' <summary>The program's default ufrmMain, the MDI parent TFrmEdit reaches through ActiveMdiChild.</summary>
-    Private Shared ReadOnly Property Main As ufrmMain
-        Get
-            Return Global.RALBETRA.My.MyProject.Forms.ufrmMain
-        End Get
-    End Property
-
-    ''' <summary>Shows the main window as after a login (its own Shown, which opens ufrmLogin, is taken off: tests begin behind the login).</summary>
-    Private Shared Sub ShowMain()
-        If Main.Visible Then Exit Sub
-        Dim m As Reflection.MethodInfo = GetType(ufrmMain).GetMethod("ufrmMain_Shown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If m IsNot Nothing Then GetType(Form).GetEvent("Shown").RemoveEventHandler(Main, [Delegate].CreateDelegate(GetType(EventHandler), Main, m))
-        Main.Show()
-    End Sub
-
     ''' <summary>What the face's button does: look the form up in tbsysmenusub and have ufrmMain show it with the Tag.</summary>
     Private Sub Open(ByVal strTag As String)
-        ShowMain()
+        Dim main As ufrmMain = ShowMain()   ' the MDI parent TFrmEdit reaches through ActiveMdiChild
         Dim frmnam As String = getFieldValue("tbsysmenusub", "frmnam", "where event=0" & strTag)
-        Main.ShowForm(Main, "RALBETRA." & frmnam, strTag, False)
+        main.ShowForm(main, "RALBETRA." & frmnam, strTag, False)
         Application.DoEvents()
-        frm = CType(Main.ActiveMdiChild, ufrmFindOne)
+        frm = CType(main.ActiveMdiChild, ufrmFindOne)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If frm IsNot Nothing Then frm.Close() : frm.Dispose()
         pubEmpTrant = "1"
-    End Sub
-
-    Private Shared Sub Click(ByVal ctl As Control)
-        Ui.Invoke(ctl, "OnClick", EventArgs.Empty)
-        Application.DoEvents()
     End Sub
 
     ''' <summary>Clicks a grid menu item as the user does after right-clicking the grid (Mono sets SourceControl on a right click only).</summary>
@@ -234,12 +184,6 @@ Public Class FindOneTests
         item.PerformClick()
         frm.cmsMenu.Close()
         Application.DoEvents()
-    End Sub
-
-    ''' <summary>Waits for modal dialogs answered by FwDialogs.</summary>
-    Private Shared Sub Pump(Optional ByVal ms As Integer = 300)
-        Dim t As Date = Now.AddMilliseconds(ms)
-        Do While Now < t : Application.DoEvents() : Threading.Thread.Sleep(10) : Loop
     End Sub
 
     Private ReadOnly Property GridValues(ByVal col As String) As String()
@@ -298,11 +242,10 @@ Public Class FindOneTests
         Assert.Equal({"E011", "SYS01"}, GridValues("員工編號").OrderBy(Function(v) v))
         MenuClick(frm.tsmFind.DropDownItems.Cast(Of ToolStripItem).Single(Function(i) i.Text = "财务"))
         Assert.Equal({"E012"}, GridValues("員工編號"))
-        Using dlg As New FwDialogs
-            dlg.Answer("ufrmAdvance", Sub(f)
-                                          CType(Ui.Field(f, "dgvCond"), DataGridView).Rows.Add("員工姓名", "=", "张三")
-                                          Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
-                                      End Sub)
+        Using dlg As New OnDialog(Of ufrmAdvance)(Sub(f)
+                                                      CType(Ui.Field(f, "dgvCond"), DataGridView).Rows.Add("員工姓名", "=", "张三")
+                                                      Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
+                                                  End Sub)
             Click(frm.btnAdvance)
         End Using
         Assert.Equal({"E011"}, GridValues("員工編號"))
@@ -344,15 +287,14 @@ Public Class FindOneTests
             Click(frm.Button1)
             Assert.Equal("数据已经成功保存!", boxes.All)
         End Using
-        Using boxes As New MsgBoxes, dlg As New FwDialogs
-            dlg.Answer("ufrmAuditDlg", Sub(f)
-                                           CType(Ui.Field(f, "txtAdvice"), TextBox).Text = "可用"
-                                           Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
-                                       End Sub)
+        Using boxes As New MsgBoxes, dlg As New OnDialog(Of ufrmAuditDlg)(Sub(f)
+                                                                              CType(Ui.Field(f, "txtAdvice"), TextBox).Text = "可用"
+                                                                              Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
+                                                                          End Sub)
             Click(frm.Button5)
             frm.cmsPop.Items.Cast(Of ToolStripItem).Single(Function(i) i.Visible And CStr(i.Tag) = "A").PerformClick()
             frm.cmsPop.Close()
-            Pump()
+            Pump(300)
             Assert.Equal("部门02(2)已处理", boxes.All)
         End Using
         Assert.Equal("T", TestDb.Scalar("select avaid from departments where sysbh=2"))
@@ -383,11 +325,10 @@ Public Class FindOneTests
         Open("170101")
         SelectRow("員工編號", "E012")
         Dim shown As String() = Nothing
-        Using dlg As New FwDialogs
-            dlg.Answer("ufrmShowtip", Sub(f)
-                                          shown = CType(Ui.Field(f, "dgvData"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("事件类别").Value)).ToArray
-                                          f.Close()
-                                      End Sub)
+        Using dlg As New OnDialog(Of ufrmShowtip)(Sub(f)
+                                                      shown = CType(Ui.Field(f, "dgvData"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("事件类别").Value)).ToArray
+                                                      f.Close()
+                                                  End Sub)
             Click(frm.btnLook)
         End Using
         Assert.Equal({"[编辑->保存]"}, shown)
@@ -406,11 +347,10 @@ Public Class FindOneTests
         With frm.edtForm
             .repNam1 = "repDep1" : .repfileNam1 = "部门清单" : .repNam2 = "repDep2" : .repfileNam2 = "部门卡片" : .PrintRepName = "repDep1"
         End With
-        Using dlg As New FwDialogs
-            dlg.Answer("ufrmPrtkind", Sub(f)
-                                          CType(Ui.Field(f, "lstRep"), ListBox).SelectedIndex = 1
-                                          Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
-                                      End Sub)
+        Using dlg As New OnDialog(Of ufrmPrtkind)(Sub(f)
+                                                      CType(Ui.Field(f, "lstRep"), ListBox).SelectedIndex = 1
+                                                      Ui.Invoke(f, "btnOK_Click", Nothing, EventArgs.Empty)
+                                                  End Sub)
             Click(frm.Button4)
         End Using
         Dim rep As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) TypeOf f Is ufrmShowRep)
@@ -427,14 +367,12 @@ Public Class FindOneTests
         Open("170100")
         frm.dgvView.CurrentCell = frm.dgvView.Rows(0).Cells("部門名稱")
         Dim answers As New Queue(Of String)({"部门", "123", "yes", "1"})
-        Using boxes As New MsgBoxes, dlg As New FwDialogs
+        Using boxes As New MsgBoxes, dlg As New OnDialog(Of Form)(Sub(f)
+                                                                      f.Controls.Cast(Of Control).OfType(Of TextBox).First.Text = answers.Dequeue
+                                                                      f.AcceptButton.PerformClick()
+                                                                  End Sub, InputBoxType)
             For Each item As ToolStripItem In {frm.tsmModTitle, frm.tsmModWidth, frm.tsmFrozen, frm.tsmShowOrder}
-                dlg.Answer(InputBoxType, Sub(f)
-                                             f.Controls.Cast(Of Control).OfType(Of TextBox).First.Text = answers.Dequeue
-                                             f.AcceptButton.PerformClick()
-                                         End Sub)
                 MenuClick(item)
-                dlg.Seen.Clear()
             Next
         End Using
         Dim col As DataGridViewColumn = frm.dgvView.Columns("部門名稱")
@@ -469,12 +407,11 @@ Public Class FindOneTests
     Public Sub ModuleSettingsAreSavedAndApplied()
         TestDb.Fresh()
         Open("170100")
-        Using boxes As New MsgBoxes, dlg As New FwDialogs
-            dlg.Answer("ufrmSX", Sub(f)
-                                     Dim grid As DataGridView = Ui.Field(f, "dgvData")
-                                     grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "MODNAM").Cells(1).Value = "部门档案"
-                                     Ui.Invoke(f, "btnSave_Click", Nothing, EventArgs.Empty)
-                                 End Sub)
+        Using boxes As New MsgBoxes, dlg As New OnDialog(Of ufrmSX)(Sub(f)
+                                                                        Dim grid As DataGridView = Ui.Field(f, "dgvData")
+                                                                        grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(0).Value) = "MODNAM").Cells(1).Value = "部门档案"
+                                                                        Ui.Invoke(f, "btnSave_Click", Nothing, EventArgs.Empty)
+                                                                    End Sub)
             MenuClick(frm.tsmSetup)
             Assert.Equal("模块设置已保存，重新打开模块后生效！", boxes.All)
         End Using

@@ -24,27 +24,6 @@ Public Class LoanRepairScrapTests
                              id, zcid, emp, jysl, ghsl)
     End Function
 
-    ''' <summary>Runs act once on the first T that opens (a dialog the handler under test shows modally); dispose to stop.</summary>
-    Private Shared Function Answer(Of T As Form)(ByVal act As Action(Of T)) As Timer
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick, Sub()
-                                 Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                 If frm Is Nothing Then Exit Sub
-                                 tmr.Stop()
-                                 If Not TryAct(frm, act) Then tmr.Start()
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
-
-    Private Shared Function Open(Of T As {ufrmTabOne, New})(ByVal tag As String) As T
-        Dim frm As New T
-        frm.Tag = tag
-        frm.Show()
-        Application.DoEvents()
-        Return frm
-    End Function
-
     Private Shared Function Box(ByVal frm As Form, ByVal name As String) As TextBox
         Return CType(Ui.Field(frm, name), TextBox)
     End Function
@@ -62,18 +41,18 @@ Public Class LoanRepairScrapTests
 
     ''' <summary>Clicks a button that opens ufrmShowtip and picks the row whose column has the value (no match: closes it).</summary>
     Private Shared Sub Pick(ByVal frm As ufrmTabOne, ByVal button As String, ByVal col As String, ByVal value As String)
-        Using Answer(Of ufrmShowtip)(Sub(f)
-                                              Dim grid As DataGridView = Ui.Field(f, "dgvData")
-                                              For Each row As DataGridViewRow In grid.Rows
-                                                  If readValue(row.Cells(col).Value, "") = value Then
-                                                      grid.CurrentCell = row.Cells(col)
-                                                      row.Selected = True
-                                                      Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
-                                                      Exit Sub
-                                                  End If
-                                              Next
-                                              f.Close()
-                                          End Sub)
+        Using New OnDialog(Of ufrmShowtip)(Sub(f)
+                                                    Dim grid As DataGridView = Ui.Field(f, "dgvData")
+                                                    For Each row As DataGridViewRow In grid.Rows
+                                                        If readValue(row.Cells(col).Value, "") = value Then
+                                                            grid.CurrentCell = row.Cells(col)
+                                                            row.Selected = True
+                                                            Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty)
+                                                            Exit Sub
+                                                        End If
+                                                    Next
+                                                    f.Close()
+                                                End Sub)
             Click(frm, button)
         End Using
     End Sub
@@ -81,12 +60,12 @@ Public Class LoanRepairScrapTests
     ''' <summary>What the asset picker of btnCopy shows for an asset in a column (then cancelled).</summary>
     Private Shared Function AssetShows(ByVal frm As ufrmTabOne, ByVal zcbh As String, ByVal col As String) As String
         Dim strVal As String = Nothing
-        Using Answer(Of ufrmShowtip)(Sub(f)
-                                              For Each row As DataGridViewRow In CType(Ui.Field(f, "dgvData"), DataGridView).Rows
-                                                  If readValue(row.Cells("资产编号").Value, "") = zcbh Then strVal = readValue(row.Cells(col).Value, "")
-                                              Next
-                                              f.Close()
-                                          End Sub)
+        Using New OnDialog(Of ufrmShowtip)(Sub(f)
+                                                    For Each row As DataGridViewRow In CType(Ui.Field(f, "dgvData"), DataGridView).Rows
+                                                        If readValue(row.Cells("资产编号").Value, "") = zcbh Then strVal = readValue(row.Cells(col).Value, "")
+                                                    Next
+                                                    f.Close()
+                                                End Sub)
             Click(frm, "btnCopy")
         End Using
         Return strVal
@@ -108,39 +87,39 @@ Public Class LoanRepairScrapTests
     ''' <summary>审核 → first step of the popup → ufrmAuditDlg 同意.</summary>
     Private Shared Sub Approve(ByVal frm As ufrmTabOne)
         frm.Button5.PerformClick()
-        Using Answer(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
-            frm.cmsPop.Items(0).PerformClick()
-        End Using
-    End Sub
-
-    ''' <summary>反审核 → first undo step of the popup.</summary>
-    Private Shared Sub Unapprove(ByVal frm As ufrmTabOne)
-        frm.Button6.PerformClick()
-        frm.cmsPop.Items(1).PerformClick()
-    End Sub
-
-    Private Shared Sub Delete(ByVal frm As ufrmTabOne, ByVal boxes As MsgBoxes)
-        boxes.Answers.Enqueue(DialogResult.Yes)
-        frm.Button2.PerformClick()
-    End Sub
-
-    ''' <summary>New loan: asset and borrower from the pickers, quantity (checked on leaving the box), Save.</summary>
-    Private Shared Sub NewLoan(ByVal frm As AssetInspectionForm2, ByVal zcbh As String, ByVal emp As String, ByVal qty As String)
-        frm.btnAdd.PerformClick()
-        Pick(frm, "btnCopy", "资产编号", zcbh)
-        If emp <> "" Then Pick(frm, "ReturnButton", "姓名", emp)
-        Box(frm, "BorrowedCountBox").Text = qty
-        Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
-        Save(frm)
-    End Sub
-
-    ''' <summary>归还资产 on the current list row, entering the quantity in ufrmXCd (checked on leaving the box), then 归还.</summary>
-    Private Shared Sub ReturnItems(ByVal frm As AssetInspectionForm2, ByVal qty As String)
-        Using Answer(Of ufrmXCd)(Sub(f)
-                                          Box(f, "txtWGHSL").Text = qty
-                                          Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
-                                          CType(Ui.Field(f, "btnInit"), Button).PerformClick()
-                                      End Sub)
+        Using New OnDialog(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+                  frm.cmsPop.Items(0).PerformClick()
+              End Using
+          End Sub
+      
+          ''' <summary>反审核 → first undo step of the popup.</summary>
+          Private Shared Sub Unapprove(ByVal frm As ufrmTabOne)
+              frm.Button6.PerformClick()
+              frm.cmsPop.Items(1).PerformClick()
+          End Sub
+      
+          Private Shared Sub Delete(ByVal frm As ufrmTabOne, ByVal boxes As MsgBoxes)
+              boxes.Answers.Enqueue(DialogResult.Yes)
+              frm.Button2.PerformClick()
+          End Sub
+      
+          ''' <summary>New loan: asset and borrower from the pickers, quantity (checked on leaving the box), Save.</summary>
+          Private Shared Sub NewLoan(ByVal frm As AssetInspectionForm2, ByVal zcbh As String, ByVal emp As String, ByVal qty As String)
+              frm.btnAdd.PerformClick()
+              Pick(frm, "btnCopy", "资产编号", zcbh)
+              If emp <> "" Then Pick(frm, "ReturnButton", "姓名", emp)
+              Box(frm, "BorrowedCountBox").Text = qty
+              Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
+              Save(frm)
+          End Sub
+      
+          ''' <summary>归还资产 on the current list row, entering the quantity in ufrmXCd (checked on leaving the box), then 归还.</summary>
+          Private Shared Sub ReturnItems(ByVal frm As AssetInspectionForm2, ByVal qty As String)
+        Using New OnDialog(Of ufrmXCd)(Sub(f)
+                                                Box(f, "txtWGHSL").Text = qty
+                                                Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
+                                                CType(Ui.Field(f, "btnInit"), Button).PerformClick()
+                                            End Sub)
             Click(frm, "Button3")
         End Using
     End Sub
@@ -149,7 +128,7 @@ Public Class LoanRepairScrapTests
     Public Sub LoanIsRegisteredAndTheAssetListsShowIt()
         Seed()
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm2)("210021")
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
             Assert.Equal("资产借用与归还", frm.Text)
             NewLoan(frm, "A001", "张三", "3")
             Assert.Equal("数据已经成功保存!", boxes.All)
@@ -166,7 +145,7 @@ Public Class LoanRepairScrapTests
     Public Sub ReturningItemsUpdatesTheLoanAndTheAsset()
         Seed(LoanSql(1001, 101, 2, 3, 0))
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm2)("210021")
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
             OpenRow(frm, "JHBH", "000001001")
             ReturnItems(frm, "3")
             Assert.Equal("3.0000 系统管理员 " & Today10, TestDb.Scalar("select ghsl||' '||ghmc||' '||sjghrq from tbzcjc"))
@@ -181,7 +160,7 @@ Public Class LoanRepairScrapTests
     Public Sub UnreturnedAndLeavingListsThenEditApproveDelete()
         Seed(LoanSql(1001, 101, 2, 2, 0) & LoanSql(1002, 102, 3, 1, 0) & LoanSql(1003, 101, 2, 1, 1))
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm2)("210021")
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
             Assert.Equal(3, frm.dgvView.Rows.Count)
             Click(frm, "btn1BFQL")
             Assert.Equal(2, frm.dgvView.Rows.Count)
@@ -206,7 +185,7 @@ Public Class LoanRepairScrapTests
     Public Sub RepairIsRecordedFilteredEditedApprovedDeleted()
         Seed()
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetRepairForm)("210022")
+            Dim frm = Shown(New AssetRepairForm, "210022")
             frm.btnAdd.PerformClick()
             Pick(frm, "btnCopy", "资产编号", "A002")
             Pick(frm, "btnXcg", "姓名", "张三")
@@ -245,7 +224,7 @@ Public Class LoanRepairScrapTests
     Public Sub ScrapIsRecordedAndTheAssetStatusFollows()
         Seed()
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of ScrapAssetForm)("210023")
+            Dim frm = Shown(New ScrapAssetForm, "210023")
             frm.btnAdd.PerformClick()
             Pick(frm, "btnCopy", "资产编号", "A001")
             Pick(frm, "SelectScrapperButton", "姓名", "张三")
@@ -280,13 +259,13 @@ Public Class LoanRepairScrapTests
     Public Sub InspectionIsRecordedWithItsMethodsFilteredEditedApprovedDeleted()
         Seed()
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm)("210024")
+            Dim frm = Shown(New AssetInspectionForm, "210024")
             Dim cmbDJFF As ComboBox = Ui.Field(frm, "cmbDJFF")
-            Using Answer(Of ufrmType)(Sub(f)
-                                               Box(f, "txtVAL").Text = "年度大修"
-                                               Ui.Invoke(f, "btnAdd_Click", f, EventArgs.Empty)
-                                               f.Close()
-                                           End Sub)
+            Using New OnDialog(Of ufrmType)(Sub(f)
+                                                     Box(f, "txtVAL").Text = "年度大修"
+                                                     Ui.Invoke(f, "btnAdd_Click", f, EventArgs.Empty)
+                                                     f.Close()
+                                                 End Sub)
                 Click(frm, "Button7")
             End Using
             Assert.Equal({"日常点检", "定期检修", "年度大修"}, cmbDJFF.Items.Cast(Of String).ToArray)
@@ -320,7 +299,7 @@ Public Class LoanRepairScrapTests
     Public Sub LoanNeedsABorrowerAndAQuantityWithinStockAndNotBelowReturned()
         Seed(LoanSql(1001, 102, 2, 2, 2))
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm2)("210021")
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
             NewLoan(frm, "A001", "", "2")
             Pick(frm, "ReturnButton", "姓名", "张三")
             Box(frm, "BorrowedCountBox").Text = "6"
@@ -340,16 +319,16 @@ Public Class LoanRepairScrapTests
     Public Sub ReturnAboveWhatIsOutIsRefused()
         Seed(LoanSql(1001, 101, 2, 3, 1))
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of AssetInspectionForm2)("210021")
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
             OpenRow(frm, "JHBH", "000001001")
             Dim strShown As String = Nothing
-            Using Answer(Of ufrmXCd)(Sub(f)
-                                              Dim txt As TextBox = Box(f, "txtWGHSL")
-                                              txt.Text = "5"
-                                              Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
-                                              strShown = txt.Text
-                                              CType(Ui.Field(f, "btnInit"), Button).PerformClick()
-                                          End Sub)
+            Using New OnDialog(Of ufrmXCd)(Sub(f)
+                                                    Dim txt As TextBox = Box(f, "txtWGHSL")
+                                                    txt.Text = "5"
+                                                    Ui.Invoke(f, "txtWGHSL_Leave", f, EventArgs.Empty)
+                                                    strShown = txt.Text
+                                                    CType(Ui.Field(f, "btnInit"), Button).PerformClick()
+                                                End Sub)
                 Click(frm, "Button3")
             End Using
             Assert.Equal("2", strShown)
@@ -378,7 +357,7 @@ Public Class LoanRepairScrapTests
     Public Sub ScrapNeedsAScrapperAndAQuantityWithinWhatRemains()
         Seed("insert into tbzcbf (sysbh, bfbh, zcid, zcpcid, bfsl) values (1, '000009', 101, 101, 4);")
         Using boxes As New MsgBoxes
-            Dim frm = Open(Of ScrapAssetForm)("210023")
+            Dim frm = Shown(New ScrapAssetForm, "210023")
             frm.btnAdd.PerformClick()
             Pick(frm, "btnCopy", "资产编号", "A001")
             Assert.Equal("1", Box(frm, "RemainingQtyBox").Text)

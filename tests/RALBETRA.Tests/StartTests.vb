@@ -22,32 +22,12 @@ Friend Module Desk
         Pump()
     End Sub
 
-    Friend Sub Pump()
-        For i As Integer = 1 To 10
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Next
-    End Sub
-
     ''' <summary>A form that refuses to close on Application.Exit; opened before any other, it stops Exit from closing the test's forms.</summary>
     Friend Function ExitGuard() As Form
         Dim frm As New Form With {.ShowInTaskbar = False, .Size = New Drawing.Size(10, 10)}
         AddHandler frm.FormClosing, Sub(s, e) e.Cancel = (e.CloseReason = CloseReason.ApplicationExitCall)
         frm.Show()
         Return frm
-    End Function
-
-    ''' <summary>Runs act on the first T that opens (e.g. a dialog shown modally by the code under test).</summary>
-    Friend Function OnDialog(Of T As Form)(ByVal act As Action(Of T)) As Timer
-        Dim tmr As New Timer With {.Interval = 50}
-        AddHandler tmr.Tick, Sub()
-                                 Dim frm As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
-                                 If frm Is Nothing Then Exit Sub
-                                 tmr.Stop()
-                                 If Not TryAct(frm, act) Then tmr.Start()
-                             End Sub
-        tmr.Start()
-        Return tmr
     End Function
 
     ''' <summary>Signs in through ufrmLogin's own OK handler, the login hosted in main as the program hosts it.</summary>

@@ -104,10 +104,10 @@ Public Class SystemDialogTests
         SignIn(main, "SYS01", "")
         Dim face As ufrmsysFace = main.MdiChildren.OfType(Of ufrmsysFace).Single
         Using boxes As New MsgBoxes,
-              tmr As Timer = OnDialog(Of ufrmCwParam)(Sub(frm)
-                                                          frm.nudYear.Value = 2014 : frm.nudMonth.Value = 3 : frm.txtCompany.Text = "测试公司"
-                                                          Ui.Invoke(frm, "btnOk_Click", Nothing, EventArgs.Empty)
-                                                      End Sub)
+              dlg As New OnDialog(Of ufrmCwParam)(Sub(frm)
+                                                      frm.nudYear.Value = 2014 : frm.nudMonth.Value = 3 : frm.txtCompany.Text = "测试公司"
+                                                      Ui.Invoke(frm, "btnOk_Click", Nothing, EventArgs.Empty)
+                                                  End Sub)
             Ui.Invoke(face, "btnParam_Click", Nothing, EventArgs.Empty)
             Assert.Equal("操作已经成功！", boxes.All)
         End Using

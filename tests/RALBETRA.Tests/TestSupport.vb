@@ -86,7 +86,7 @@ Public Class MsgBoxes
     End Sub
 End Class
 
-''' <summary>Calls a private member of the program's own code, as the control it handles would.</summary>
+''' <summary>Reaches the program's own forms as the user would: private handlers and controls, clicks, the main window.</summary>
 Public Module Ui
     Public Function Invoke(ByVal target As Object, ByVal method As String, ParamArray args() As Object) As Object
         Dim t As Type = target.GetType
@@ -108,7 +108,74 @@ Public Module Ui
         Loop
         Throw New MissingFieldException(target.GetType.Name, name)
     End Function
+
+    ''' <summary>Clicks a control as the user does (every Click handler runs), then lets the form catch up.</summary>
+    Public Sub Click(ByVal ctl As Control)
+        Invoke(ctl, "OnClick", EventArgs.Empty)
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Lets the message loop run for ms milliseconds (so timers answer dialogs meanwhile).</summary>
+    Public Sub Pump(Optional ByVal ms As Integer = 100)
+        Dim tmEnd As Date = Now.AddMilliseconds(ms)
+        Do While Now < tmEnd : Application.DoEvents() : Threading.Thread.Sleep(10) : Loop
+    End Sub
+
+    ''' <summary>Shows a form (with the face button's Tag, if given) and lets it load.</summary>
+    Public Function Shown(Of T As Form)(ByVal frm As T, Optional ByVal tag As String = Nothing) As T
+        If tag IsNot Nothing Then frm.Tag = tag
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>The program's default ufrmMain, shown as after a login: its own Shown, which opens ufrmLogin, is taken off
+    ''' (tests begin behind the login).</summary>
+    Public Function ShowMain() As ufrmMain
+        Dim frm As ufrmMain = Global.RALBETRA.My.MyProject.Forms.ufrmMain
+        If frm.Visible Then Return frm
+        Dim m As MethodInfo = GetType(ufrmMain).GetMethod("ufrmMain_Shown", BindingFlags.NonPublic Or BindingFlags.Instance)
+        GetType(Form).GetEvent("Shown").RemoveEventHandler(frm, [Delegate].CreateDelegate(GetType(EventHandler), frm, m))
+        frm.Show()
+        Return frm
+    End Function
 End Module
+
+''' <summary>While alive, answers each visible T (named strName, if given) once, from a timer, while the code waits in ShowDialog.</summary>
+Public Class OnDialog(Of T As Form)
+    Implements IDisposable
+    Private ReadOnly act As Action(Of T), strName As String, seen As New List(Of Form)
+    Private WithEvents tmr As New Timer With {.Interval = 50}
+
+    Public Sub New(ByVal act As Action(Of T), Optional ByVal strName As String = Nothing)
+        Me.act = act : Me.strName = strName : tmr.Start()
+    End Sub
+
+    ''' <summary>How many dialogs were answered.</summary>
+    Public ReadOnly Property Count As Integer
+        Get
+            Return seen.Count
+        End Get
+    End Property
+
+    Public ReadOnly Property Done As Boolean
+        Get
+            Return seen.Count > 0
+        End Get
+    End Property
+
+    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+        tmr.Stop()
+        For Each frm As T In Application.OpenForms.OfType(Of T).ToList
+            If frm.Visible AndAlso Not seen.Contains(frm) AndAlso (strName Is Nothing OrElse frm.GetType.Name = strName) AndAlso TryAct(frm, act) Then seen.Add(frm)
+        Next
+        tmr.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Dispose()
+    End Sub
+End Class
 
 ''' <summary>Runs a test's answer on a dialog the code under test shows; a dialog not ready yet is tried again on the next tick,
 ''' and one that keeps failing is closed, so a modal loop never hangs the run nor throws through it.</summary>
