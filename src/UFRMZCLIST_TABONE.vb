@@ -199,6 +199,7 @@ Partial Public Class ufrmZclist
 
         '保存图片 
         If picPhoto.Image IsNot Nothing And thisFile.Trim <> "" Then
+            delPicout(lbSysbh.Text.Trim)
             addPic(thisFile, "GDZC", lbSysbh.Text.Trim)
         ElseIf picPhoto.Image Is Nothing Then
             delPicout(lbSysbh.Text.Trim)

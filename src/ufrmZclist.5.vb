@@ -14,8 +14,8 @@ Partial Public Class ufrmZclist
         edtYJTQJ_KeyUp(ExpectedLifeRangeTextBox, Nothing)
     End Sub
 
-    ''' <summary>The opened card shows its own schedules.</summary>
-    Private Sub dgvView_DoubleClick1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvView.DoubleClick
+    ''' <summary>The opened card shows its own schedules; a new card starts with none.</summary>
+    Private Sub dgvView_DoubleClick1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgvView.DoubleClick, btnAdd.Click
         SysbhClick(lbSysbh, Nothing)
     End Sub
 

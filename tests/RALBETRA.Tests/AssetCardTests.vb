@@ -187,6 +187,26 @@ Public Class AssetCardTests
     End Sub
 
     <Fact>
+    Public Sub NewCardAfterAnOpenedCardGetsItsOwnSchedule()
+        FillCard("A001", "笔记本电脑")
+        SaveCard()
+        Using boxes As New MsgBoxes
+            Click(frm.btnRecount)
+        End Using
+        Assert.Equal(60, frm.ContactGrid.Rows.Count)
+        FillCard("A002", "打印机")
+        frm.txtYZ.Text = "4000"
+        Assert.Equal("数据已经成功保存!", SaveCard())
+        Using boxes As New MsgBoxes
+            Click(frm.btnRecount)
+        End Using
+        For Each c In {Tuple.Create("A001", 2850D), Tuple.Create("A002", 3850D)}
+            Assert.Equal(c.Item2, CDec(Q("select sum(yzj) from tbzclistzjbz where bh=" & Sysbh(c.Item1))))
+            Assert.Equal(5L, CLng(Q("select count(*) from tbzclistzjbz1 where bh=" & Sysbh(c.Item1))))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub CopyAsNewCardTakesNextCode()
         FillCard("A001", "笔记本电脑")
         SaveCard()
@@ -209,26 +229,35 @@ Public Class AssetCardTests
     End Function
 
     <Fact>
-    Public Sub PhotoIsStoredShownAndCleared()
+    Public Sub PhotoIsStoredReplacedAndCleared()
         Dim png As String = IO.Path.Combine(IO.Path.GetTempPath(), "tabone_photo.png")
-        Using bmp As New Drawing.Bitmap(8, 8)
-            bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
-        End Using
+        Dim pick As Action(Of Integer) = Sub(size)
+                                             Using bmp As New Drawing.Bitmap(size, size)
+                                                 bmp.Save(png, Drawing.Imaging.ImageFormat.Png)
+                                             End Using
+                                             Using dlg As New OnDialog(Of Form)(Sub(f)
+                                                                                    frm.ofdForm.FileName = png
+                                                                                    f.DialogResult = DialogResult.Cancel
+                                                                                End Sub, "DialogForm")
+                                                 Click(frm.btnPic)
+                                             End Using
+                                         End Sub
         FillCard("A001", "笔记本电脑")
-        Using dlg As New OnDialog(Of Form)(Sub(f)
-                                               frm.ofdForm.FileName = png
-                                               f.DialogResult = DialogResult.Cancel
-                                           End Sub, "DialogForm")
-            Click(frm.btnPic)
-        End Using
+        pick(8)
         Assert.NotNull(frm.picPhoto.Image)
         SaveCard()
         Dim bh As Long = Sysbh("A001")
-        Assert.Equal(1L, CLng(Q("select count(*) from t_cusfiles where filesn='GDZC' and cus='" & bh & "'")))
-        frm.Dispose()
-        frm = Shown(New ufrmZclist, "210010")
-        OpenRow("A001")
-        Assert.NotNull(frm.picPhoto.Image)
+        For Each size As Integer In {8, 16}
+            If size = 16 Then
+                pick(16)
+                SaveCard()
+            End If
+            Assert.Equal(1L, CLng(Q("select count(*) from t_cusfiles where filesn='GDZC' and cus='" & bh & "'")))
+            frm.Dispose()
+            frm = Shown(New ufrmZclist, "210010")
+            OpenRow("A001")
+            Assert.Equal(size, frm.picPhoto.Image.Width)
+        Next
         Using boxes As New MsgBoxes
             Click(frm.Button3)
             Assert.Equal("[存储]以后清除才生效", boxes.All)
