@@ -128,9 +128,16 @@ Partial Public Class ufrmFindOne
     End Sub
 
     ''' <summary>
-    ''' These are overridable hooks. The defaults do nothing and report success.
+    ''' These are overridable hooks. The defaults work on the module's master table through the grid:
+    ''' 新建 while browsing adds a row with key 0 for typing in the grid, 存储 gives it the number SavData
+    ''' drew and writes the table, 删除 removes the record of lbSysbh.
     ''' </summary>
     Friend Overridable Function oAddData() As Boolean
+        If BillState = TBillState.bsBrowse Then
+            Dim row As DataRow = edtForm.Mainds.Tables(myhashTab("MASTTAB")).NewRow
+            row(myhashTab("MASTKEY")) = 0 : row.Table.Rows.Add(row)
+            dgvView.CurrentCell = dgvView.Rows.Cast(Of DataGridViewRow).Last(Function(r) CType(r.DataBoundItem, DataRowView).Row Is row).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+        End If
         Return True
     End Function
 
@@ -139,10 +146,17 @@ Partial Public Class ufrmFindOne
     End Function
 
     Friend Overridable Function oDelData() As Boolean
+        Dim row As DataRow = edtForm.Mainds.Tables(myhashTab("MASTTAB")).Rows.Find(lbSysbh.Text.Trim)
+        If row Is Nothing Then Return False
+        row.Delete()
+        edtForm.MainAdpt.Update(edtForm.Mainds, myhashTab("MASTTAB"))
         Return True
     End Function
 
     Friend Overridable Function oSavData() As Boolean
+        Dim row As DataRow = edtForm.Mainds.Tables(myhashTab("MASTTAB")).Rows.Find(0)
+        If row IsNot Nothing Then row(myhashTab("MASTKEY")) = lbSysbh.Text.Trim
+        edtForm.MainAdpt.Update(edtForm.Mainds, myhashTab("MASTTAB"))
         Return True
     End Function
 

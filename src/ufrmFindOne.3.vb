@@ -137,14 +137,15 @@ Partial Public Class ufrmFindOne
     ''' <summary>
     ''' Grid items show only when the menu opens from a DataGridView or RowMergeView. Refresh and
     ''' total count show only from a Button. Both sides of each test go through readValue with
-    ''' ShowTyp, so they are compared in the same form. SourceControl must be set when the menu
-    ''' opens.
+    ''' ShowTyp, so they are compared in the same form. Without a SourceControl (Mono leaves it
+    ''' Nothing when Button8 shows the menu; .NET gives the button) Button8 is the source.
     ''' </summary>
     Private Sub cmsMenu_Opened(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmsMenu.Opened
+        Dim srcCtl As Control = If(cmsMenu.SourceControl, Button8)
         ' 示是否有格式设置
         tsmSetup.Visible = True
-        tsmExcel.Visible = readValue(cmsMenu.SourceControl.GetType().Name, ShowTyp) = readValue("DataGridView", ShowTyp) _
-                        Or readValue(cmsMenu.SourceControl.GetType().Name, ShowTyp) = readValue("RowMergeView", ShowTyp)
+        tsmExcel.Visible = readValue(srcCtl.GetType().Name, ShowTyp) = readValue("DataGridView", ShowTyp) _
+                        Or readValue(srcCtl.GetType().Name, ShowTyp) = readValue("RowMergeView", ShowTyp)
         tsmFormat.Visible = tsmExcel.Visible
         tsmDefShow.Visible = tsmExcel.Visible
         tsmFind.Visible = tsmExcel.Visible
@@ -157,8 +158,8 @@ Partial Public Class ufrmFindOne
         tsmiSavlist.Visible = tsmExcel.Visible
         tmsFindFirst.Visible = tsmExcel.Visible
         tsmDetCount.Visible = tsmExcel.Visible
-        tsmRefresh.Visible = (readValue(cmsMenu.SourceControl.GetType().Name, ShowTyp) = readValue("Button", ShowTyp))
-        tsmTolCount.Visible = (readValue(cmsMenu.SourceControl.GetType().Name, ShowTyp) = readValue("Button", ShowTyp))
+        tsmRefresh.Visible = (readValue(srcCtl.GetType().Name, ShowTyp) = readValue("Button", ShowTyp))
+        tsmTolCount.Visible = (readValue(srcCtl.GetType().Name, ShowTyp) = readValue("Button", ShowTyp))
         ' Each separator shows only when items on both sides of it are visible. Since the grid
         ' items all follow tsmExcel, they appear or vanish together.
         tsmLine1.Visible = tsmExcel.Visible And _

@@ -271,6 +271,54 @@ Public Class FindOneTests
         Assert.Equal("会计", TestDb.Scalar("select 職務 from employees where sysbh=12"))
     End Sub
 
+    ''' <summary>Job 3: 新建 gives a grid row that 存储 writes with a new SYSBH (an employee so added can sign in); 删除 removes it.</summary>
+    <Fact>
+    Public Sub AddSaveAndDeleteThroughTheGrid()
+        TestDb.Fresh()
+        For Each c As String() In {({"170100", "部門編號", "04", "部門名稱", "研发部", "", ""}), ({"170101", "員工編號", "E05", "員工姓名", "王五", "password", "5"})}
+            Open(c(0))
+            Click(frm.btnAdd)
+            For i As Integer = 1 To 5 Step 2
+                If c(i) <> "" Then frm.dgvView.CurrentRow.Cells(c(i)).Value = c(i + 1)
+            Next
+            frm.BindingContext(frm.dgvView.DataSource, frm.dgvView.DataMember).EndCurrentEdit()
+            Using boxes As New MsgBoxes
+                Click(frm.Button1)
+                Assert.Equal("数据已经成功保存!", boxes.All)
+            End Using
+            Assert.NotEqual("0", frm.lbSysbh.Text)
+            Assert.Equal(frm.lbSysbh.Text, TestDb.Scalar("select sysbh from " & frm.myhashTab("MASTTAB") & " where " & c(1) & "='" & c(2) & "' and " & c(3) & "='" & c(4) & "'").ToString)
+            frm.Close() : frm.Dispose()
+        Next
+        Open("170100")
+        SelectRow("部門編號", "04")
+        Using boxes As New MsgBoxes
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            Click(frm.Button2)
+            Assert.Equal("确定要删除？|已经完成删除!", boxes.All)
+        End Using
+        Assert.Equal(0L, TestDb.Scalar("select count(*) from departments where 部門編號='04'"))
+        Assert.DoesNotContain("04", GridValues("部門編號"))
+        Using main As New ufrmMain
+            SignIn(main, "E05", "5")
+            Assert.Equal("E05", pubEmpNo)
+        End Using
+    End Sub
+
+    ''' <summary>模块 (Button8) opens the module menu, whose 模块设置 opens ufrmSX.</summary>
+    <Fact>
+    Public Sub ModuleButtonOpensTheMenu()
+        TestDb.Fresh()
+        Open("170100")
+        Click(frm.Button8)
+        Assert.True(frm.tsmRefresh.Visible And Not frm.tsmExcel.Visible)
+        Using dlg As New OnDialog(Of ufrmSX)(Sub(f) f.Close())
+            frm.tsmSetup.PerformClick()
+            Assert.True(dlg.Done)
+        End Using
+        frm.cmsMenu.Close()
+    End Sub
+
     ''' <summary>Job 4: a department is approved (made available) and the approval undone through step A; the approved
     ''' record refuses save and delete; each step sets the status field, logs to tbsysevent and shows the step function's message.</summary>
     <Fact>
