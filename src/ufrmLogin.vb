@@ -251,6 +251,7 @@ Public Class ufrmLogin
             Call rg2.SetValue("SERVERNAM", txtS1.Text.Trim)
             Call rg2.SetValue("USER", txtS2.Text.Trim)
             Call rg2.SetValue("PWD", txtS3.Text.Trim)
+            rg2.Flush()
 
             pubConn.Close()
             pubConn.ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtS1.Text.Trim & ";Password=" & txtS3.Text.Trim & ";User ID=" & txtS2.Text.Trim & ";Initial Catalog=JRFZC;ConnectionTimeout=0"
