@@ -411,6 +411,29 @@ begin
   perform spchk1countzj(0, '', '');
 end $$;
 
+-- spZcbdSh(@sysbh, @bh, @str), step procedure of 资产异动 (hj1_proc, run after 审核 sets the status):
+-- an approved change (tbzcupdate) writes its after-values (…2) into its card (tbzclist row ZCID) and,
+-- with ISCSZJE, rebuilds the card's schedule by spcomputerZJ. spZcbdShF (hj1_proc_f, 反审核) puts
+-- the before-values (…1) back the same way. Both return the message the approval shows.
+create function spzcbdsh(p_sysbh bigint, p_bh varchar default '', p_str varchar default '', p_undo boolean default false)
+returns varchar language plpgsql as $$
+declare
+  u tbzcupdate%rowtype;
+begin
+  select * into u from tbzcupdate where sysbh = p_sysbh;
+  if not p_undo and u.shzt is distinct from '已审核' then return ''; end if;  -- not approved (未通过)
+  if p_undo then
+    select u.yz1, u.zj1, u.czl1, u.ycz1, u.yztz1, u.gzlall1, u.gzl1, u.jtzj1, u.sscz1
+      into u.yz2, u.zj2, u.czl2, u.ycz2, u.yztz2, u.gzlall2, u.gzl2, u.jtzj2, u.sscz2;
+  end if;
+  update tbzclist set yz = u.yz2, zj = u.zj2, czl = u.czl2, ycz = u.ycz2, yztz = u.yztz2, gzlall = u.gzlall2,
+    gzl = u.gzl2, jtzj = u.jtzj2, sscz = u.sscz2 where sysbh = u.zcid;
+  if coalesce(u.iscszje, false) then perform spcomputerzj(u.zcid, u.shgh, ''); end if;
+  return format('异动单%s已%s资产%s(%s)', u.bdbh, case when p_undo then '撤消，恢复了' else '审核，更新了' end, u.zcbh, u.zcmc);
+end $$;
+create function spzcbdshf(p_sysbh bigint, p_bh varchar default '', p_str varchar default '')
+returns varchar language sql as $$ select spzcbdsh(p_sysbh, p_bh, p_str, true) $$;
+
 -- ---------------------------------------------------------------------------------------------
 -- 6. Rows the program needs
 -- ---------------------------------------------------------------------------------------------
@@ -479,6 +502,7 @@ update tbsysmenusub set hj1_hjnam = '审核', hj1_cznam = '审核', hj1_cznam_f 
   hj1_xglimit = '(SHZT=''已审核'')', hj1_dellimit = '(SHZT=''已审核'')'
 where event in (210010, 210020, 210021, 210022, 210023, 210024, 210026);
 update tbsysmenusub set hj1_insnamfied = 'SHNAN' where event = 210021;
+update tbsysmenusub set hj1_proc = 'spZcbdSh', hj1_proc_f = 'spZcbdShF' where event = 210026;
 
 -- the card modules hand their depreciation plans to the printed card as detail tables
 update tbsysmenusub set dettab1 = 'TBZCLISTZJBZ', dettab2 = 'TBZCLISTZJBZ1' where event in (210010, 210020);

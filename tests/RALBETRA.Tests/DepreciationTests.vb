@@ -339,11 +339,11 @@ Public Class DepreciationTests
         End Using
     End Sub
 
-    ' Approves the change record on screen through Button5's step A.
-    Private Shared Function Approve(ByVal frm As ufrmZcbd) As String
+    ' Approves the change record on screen through Button5's step A (or undoes it: step E).
+    Private Shared Function Approve(ByVal frm As ufrmZcbd, Optional ByVal strStep As String = "A") As String
         Using boxes As New MsgBoxes, dlg As New OnDialog(Of ufrmAuditDlg)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
             frm.Button5.PerformClick()
-            Dim item As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = "A")
+            Dim item As ToolStripItem = frm.cmsPop.Items.Cast(Of ToolStripItem).First(Function(i) CStr(i.Tag) = strStep)
             frm.cmsPop.Close()
             Ui.Invoke(item, "OnClick", EventArgs.Empty)
             Application.DoEvents()
@@ -363,11 +363,34 @@ Public Class DepreciationTests
                 frm.dgvView.CurrentCell = frm.dgvView.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("SYSBH").Value) = bh).Cells("BDBH")
                 frm.dgvView_DoubleClick(frm.dgvView, EventArgs.Empty)
                 Assert.Equal(bh.ToString, frm.lbSysbh.Text)
-                Assert.Equal(If(bh = 801, "处理未能执行！", ""), Approve(frm))
+                Assert.Equal(If(bh = 801, "处理未能执行！", "异动单0002已审核，更新了资产ZC001(电脑)"), Approve(frm))
             Next
             Assert.Equal("待审核", TestDb.Scalar("select shzt from tbzcupdate where sysbh=801"))
             Assert.Equal("已审核", TestDb.Scalar("select shzt from tbzcupdate where sysbh=802"))
             Assert.Equal("已审核", frm.txtSHZT.Text)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ApprovedChangeIsAppliedToTheCardAndUndone()
+        Seed()
+        Dim frm As ufrmZcbd = Open(Of ufrmZcbd)("210026")
+        Try
+            Using boxes As New MsgBoxes, dlg As New OnDialog(Of ufrmShowtip)(Sub(f) Ui.Invoke(f, "btnOK_Click", f, EventArgs.Empty))
+                frm.tcMain.SelectedIndex = 1
+                frm.btnAdd.PerformClick()
+                frm.txtZCMC.Text = "ZC001"
+                Ui.Invoke(frm, "txtZCMC_KeyDown", frm.txtZCMC, New KeyEventArgs(Keys.Enter))
+                frm.txtYZ2.Text = "13000" : frm.txtYCZ2.Text = "650" : frm.cmbBDFS.Text = "原值调整" : frm.chkISCSZJE.Checked = True
+                frm.Button1.PerformClick()
+            End Using
+            Dim card As String = "select concat_ws('|',yz,ycz,zj,jtzj,(select sum(yzj) from tbzclistzjbz where bh=1)) from tbzclist where sysbh=1"
+            Assert.Equal("异动单0001已审核，更新了资产ZC001(电脑)", Approve(frm))
+            Assert.Equal("13000.0000|650|0.0000|t|12350.0000", TestDb.Scalar(card))
+            Assert.Equal("异动单0001已撤消，恢复了资产ZC001(电脑)", Approve(frm, "E"))
+            Assert.Equal("12000.0000|600|0.0000|t|11400.0000", TestDb.Scalar(card))
         Finally
             frm.Close()
         End Try
