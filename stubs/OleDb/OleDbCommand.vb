@@ -1,6 +1,7 @@
 ' Stand-in for System.Data.OleDb.OleDbCommand: runs the program's SQL Server statements on
 ' PostgreSQL through Npgsql with the small translation the given SQL needs: `?` markers bound by
 ' position, the N of N'…' dropped, `select top n` → `limit n`, LIKE without regard to case (ilike),
+' a plain one-table SELECT in its primary-key order (as SQL Server returns its clustered key),
 ' EXEC proc / CommandType.StoredProcedure → `select * from proc(inputs)` whose one returned row fills
 ' the Output parameters in order, `EXEC sp_attach_db` (creates the database and loads the .sql
 ' script shipped beside the .mdf name) and `BACKUP DATABASE … TO DISK='file'` (pg_dump).
@@ -92,7 +93,7 @@ Namespace Global.System.Data.OleDb
             Else
                 sql = CommandText
                 Dim m As Match = Regex.Match(sql, "^\s*exec(?:ute)?\s+([\w.]+)\s*(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-                If m.Success Then sql = "select * from " & m.Groups(1).Value & "(" & Regex.Replace(m.Groups(2).Value, "@\w+\s*=\s*", "") & ")"
+                If m.Success Then sql = "select * from " & m.Groups(1).Value & "(" & Regex.Replace(m.Groups(2).Value, "@\w+\s*=\s*", "") & ")" Else sql = KeyOrder(sql)
                 sql = ToPg(sql)
                 ins.AddRange(pPars.Cast(Of OleDbParameter))
             End If
@@ -113,6 +114,26 @@ Namespace Global.System.Data.OleDb
                 Next
             End If
             Return rd
+        End Function
+
+        ''' <summary>Primary-key columns by database and table, looked up once each.</summary>
+        Private Shared ReadOnly pKeys As New Dictionary(Of String, String)
+
+        ''' <summary>A SELECT of plain columns from one table without ORDER BY gets `order by` the table's primary key:
+        ''' SQL Server returns such a scan in the order of its clustered key, and the code relies on it. Views,
+        ''' joins, groups, DISTINCT and ordered queries are left as they are.</summary>
+        Private Function KeyOrder(ByVal sql As String) As String
+            Dim m As Match = Regex.Match(sql, "^\s*select\s+(?:top\s+\d+\s+)?[^()]*?\sfrom\s+(\w+)\s*(?:\swhere\s.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If Not m.Success OrElse Regex.IsMatch(sql, "\b(order|group)\s+by\b|\bunion\b|\bjoin\b|^\s*select\s+distinct\b", RegexOptions.IgnoreCase) Then Return sql
+            Dim strKey As String = pConn.Npg.Database & "." & m.Groups(1).Value.ToLower
+            If Not pKeys.ContainsKey(strKey) Then
+                Using npg As New NpgsqlCommand("select string_agg(a.attname, ',' order by array_position(i.indkey::int2[], a.attnum)) from pg_index i " &
+                                               "join pg_attribute a on a.attrelid = i.indrelid and a.attnum = any(i.indkey) where i.indisprimary and i.indrelid = to_regclass(@t)", pConn.Npg)
+                    npg.Parameters.AddWithValue("t", m.Groups(1).Value)
+                    pKeys(strKey) = If(TryCast(npg.ExecuteScalar(), String), "")
+                End Using
+            End If
+            Return If(pKeys(strKey) = "", sql, sql.TrimEnd & " order by " & pKeys(strKey))
         End Function
 
         ''' <summary>The statement with `?` → @p1.., N'…' → '…', like → ilike and a leading `select top n`

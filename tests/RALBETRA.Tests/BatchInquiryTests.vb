@@ -92,6 +92,25 @@ Public Class BatchInquiryTests
         End Using
     End Sub
 
+    ''' <summary>A month changed by hand is saved; the schedule comes back in order, so 已累计折旧 sums its first 已计提月数 months.</summary>
+    <Fact>
+    Public Sub AccumulatedDepreciationAfterAHandEditedMonth()
+        Fresh()
+        Using boxes As New MsgBoxes, frm = Shown(New ufrmZclist2, "210020")
+            NewBatch(frm, "3", "4500", "13500", "500", "3")
+            Txt(frm, "txtYJTQJ").Text = "12"
+            Click(frm, "btnRecount")
+            EditCell(Ui.Field(frm, "dgvLXR"), 0, "YZJ", 400D)
+            Click(frm, "Button1")
+            Click(frm, "Button1")
+            Dim bh As Long = TestDb.Scalar("select sysbh from tbzclist where db=1")
+            Dim lj As String = TestDb.Scalar("select to_char(sum(yzj),'FM99990.00') from tbzclistzjbz where n<=12 and bh=" & bh)
+            Assert.Equal("4372.22", lj)
+            Assert.Equal(lj, Txt(frm, "txtZJ").Text)
+            Assert.Equal(lj, TestDb.Scalar("select to_char(zj,'FM99990.00') from tbzclist where sysbh=" & bh))
+        End Using
+    End Sub
+
     Private Shared Function Codes(ByVal frm As Form) As String
         Dim grid As DataGridView = Ui.Field(frm, "dgvView")
         Return String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("ZCBH").Value)))
