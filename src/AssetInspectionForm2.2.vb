@@ -78,8 +78,8 @@ Partial Public Class AssetInspectionForm2
         ' quantity.
         dRowMast("GHSL") = IIf(Rslt, dRowMast("GHSL"), "0")
         ' This reads JYSL, so it must stay after JYSL is set. A new loan of 5 gets WGHSL 5
-        ' outstanding. An edited loan keeps its stored WGHSL.
-        dRowMast("WGHSL") = IIf(Rslt, dRowMast("WGHSL"), dRowMast("JYSL"))
+        ' outstanding. An edited loan gets JYSL minus its stored GHSL.
+        dRowMast("WGHSL") = IIf(Rslt, CDbl(dRowMast("JYSL")) - CDbl(IIf(IsDBNull(dRowMast("GHSL")), 0, dRowMast("GHSL"))), dRowMast("JYSL"))
         dRowMast("DW") = txtDW.Text.Trim
         dRowMast("DJ") = IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim)
         ' Not every master table has a JE column, so the amount is written only when the column
@@ -185,6 +185,7 @@ Partial Public Class AssetInspectionForm2
             ' This asset id is saved as ZCID and is used to look up the photo.
             txtZCID.Text = dgR.Cells("SYSBH").Value.ToString
         Next
+        chkIds.Dispose()
         '执行了导入指令，。
         picPhoto.Image = Nothing
 
@@ -236,8 +237,8 @@ Partial Public Class AssetInspectionForm2
         '设置金额
         Dim dSL As Double
         Dim dDJ As Double
-        dSL = CDbl(IIf(BorrowedCountBox.Text.Trim = "", "0", BorrowedCountBox.Text.Trim))
-        dDJ = CDbl(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
+        dSL = Val(IIf(BorrowedCountBox.Text.Trim = "", "0", BorrowedCountBox.Text.Trim))
+        dDJ = Val(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
         ' The amount is quantity times price to two decimals. For example, 3 × 12.5 gives "37.50".
         txtJE.Text = Format(dSL * dDJ, "0.00")
 
@@ -247,8 +248,8 @@ Partial Public Class AssetInspectionForm2
         '设置金额
         Dim dSL As Double
         Dim dDJ As Double
-        dSL = CDbl(IIf(BorrowedCountBox.Text.Trim = "", "0", BorrowedCountBox.Text.Trim))
-        dDJ = CDbl(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
+        dSL = Val(IIf(BorrowedCountBox.Text.Trim = "", "0", BorrowedCountBox.Text.Trim))
+        dDJ = Val(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
         txtJE.Text = Format(dSL * dDJ, "0.00")
 
     End Sub

@@ -169,6 +169,7 @@ Public Class LoanRepairScrapTests
             OpenRow(frm, "JHBH", "000001002")
             Box(frm, "BorrowedCountBox").Text = "2"
             Save(frm)
+            Assert.Equal("2", readValue(frm.dgvView.Rows.Cast(Of DataGridViewRow).Single.Cells("WGHSL").Value, ""))
             Approve(frm)
             Assert.Equal("2.0000 已审核 系统管理员", TestDb.Scalar("select jysl||' '||shzt||' '||shnan from tbzcjc where sysbh=1002"))
             Delete(frm, boxes)
