@@ -711,7 +711,7 @@ Partial Class AssetRepairForm
         'txtWXGYS
         '
         Me.txtWXGYS.Location = New System.Drawing.Point(798, 97)
-        Me.txtWXGYS.MaxLength = 150
+        Me.txtWXGYS.MaxLength = 32
         Me.txtWXGYS.Name = "txtWXGYS"
         Me.txtWXGYS.Size = New System.Drawing.Size(158, 23)
         Me.txtWXGYS.TabIndex = 261
