@@ -391,8 +391,8 @@ Public Class AssetRepairForm
         '用于实时计算单价和其他相关联的值
         Dim dblValue1 As Double '数量R
         Dim dblValue2 As Double  '单价R
-        dblValue1 = CDbl((IIf(txtWXSL.Text.Trim = "", "0", txtWXSL.Text.Trim))) '数量
-        dblValue2 = CDbl((IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))) '单价
+        dblValue1 = Val((IIf(txtWXSL.Text.Trim = "", "0", txtWXSL.Text.Trim))) '数量
+        dblValue2 = Val((IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))) '单价
         ' The cost is quantity times unit price, kept to two decimals. For example, 3 × 12.5
         ' gives "37.50". Key-up and Leave both recompute it, so a value changed without typing
         ' is caught when focus leaves.
@@ -401,8 +401,8 @@ Public Class AssetRepairForm
     Private Sub leaveNumeric_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDJ.Leave, txtWXSL.Leave
         Dim dblValue1 As Double '数量R
         Dim dblValue2 As Double  '单价R
-        dblValue1 = CDbl((IIf(txtWXSL.Text.Trim = "", "0", txtWXSL.Text.Trim))) '数量
-        dblValue2 = CDbl((IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))) '单价
+        dblValue1 = Val((IIf(txtWXSL.Text.Trim = "", "0", txtWXSL.Text.Trim))) '数量
+        dblValue2 = Val((IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))) '单价
         txtJE.Text = Format(dblValue1 * dblValue2, "0.00") '金额
 
     End Sub
