@@ -389,16 +389,17 @@ Public Class ScrapAssetForm
         End If
     End Sub
     Private Sub edtNumeric_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ScrapQtyBox.KeyUp, ScrapUnitPriceBox.KeyUp
-        Dim pramSL As Double = IIf(Me.ScrapQtyBox.Text.Trim = "", "0", Me.ScrapQtyBox.Text.Trim)
-        Dim pramDJ As Double = IIf(Me.ScrapUnitPriceBox.Text.Trim = "", "0", Me.ScrapUnitPriceBox.Text.Trim)
+        Dim pramSL As Double = IIf(IsNumeric(Me.ScrapQtyBox.Text.Trim), Me.ScrapQtyBox.Text.Trim, "0")
+        Dim pramDJ As Double = IIf(IsNumeric(Me.ScrapUnitPriceBox.Text.Trim), Me.ScrapUnitPriceBox.Text.Trim, "0")
         ' Amount is quantity times unit price at two decimals, e.g. 3 × 12.5 gives "37.50". It is
         ' recomputed on every key release.
         Me.txtJE.Text = Format((pramSL * pramDJ), "0.00")
     End Sub
 
     Private Sub leaveNumeric_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScrapQtyBox.Leave, ScrapUnitPriceBox.Leave
-        Dim pramSL As Double = IIf(Me.ScrapQtyBox.Text.Trim = "", "0", Me.ScrapQtyBox.Text.Trim)
-        Dim pramDJ As Double = IIf(Me.ScrapUnitPriceBox.Text.Trim = "", "0", Me.ScrapUnitPriceBox.Text.Trim)
+        If (Me.ScrapUnitPriceBox.Text.Trim <> "") And Not IsNumeric(Me.ScrapUnitPriceBox.Text.Trim) Then Me.ScrapUnitPriceBox.Text = "0"
+        Dim pramSL As Double = IIf(IsNumeric(Me.ScrapQtyBox.Text.Trim), Me.ScrapQtyBox.Text.Trim, "0")
+        Dim pramDJ As Double = IIf(IsNumeric(Me.ScrapUnitPriceBox.Text.Trim), Me.ScrapUnitPriceBox.Text.Trim, "0")
         ' Recomputed on leave as well, so the amount matches the final text even after the
         ' quantity is reset.
         Me.txtJE.Text = Format((pramSL * pramDJ), "0.00")
