@@ -19,6 +19,7 @@ Public Class ufrmConn
                 txtPWD1.Text = readValue(rgKey1.GetValue("PWD"), "")
                 rb1.Checked = (readValue(rgKey1.GetValue("NNET"), "") = "T")
             End If
+            rgKey1.Close()
         End With
 
     End Sub
@@ -34,11 +35,15 @@ Public Class ufrmConn
                 If rgKey1 Is Nothing Then
                     rgKey1 = .CreateSubKey("LRFMES")
                 End If
-                rgKey1.SetValue("SERVERNAM", txtNAM.Text.Trim)
-                rgKey1.SetValue("SERVERPWD", txtPWD.Text.Trim)
-                rgKey1.SetValue("USER", txtNAM1.Text.Trim)
-                rgKey1.SetValue("PWD", txtPWD1.Text.Trim)
-                rgKey1.SetValue("NNET", IIf(rb1.Checked, "T", "F"))
+                Try
+                    rgKey1.SetValue("SERVERNAM", txtNAM.Text.Trim)
+                    rgKey1.SetValue("SERVERPWD", txtPWD.Text.Trim)
+                    rgKey1.SetValue("USER", txtNAM1.Text.Trim)
+                    rgKey1.SetValue("PWD", txtPWD1.Text.Trim)
+                    rgKey1.SetValue("NNET", IIf(rb1.Checked, "T", "F"))
+                Finally
+                    rgKey1.Close()
+                End Try
                 MsgBox(readValue("操作已经成功！", ShowTyp), MsgBoxStyle.OkOnly)
             End With
 
