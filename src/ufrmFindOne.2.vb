@@ -78,16 +78,20 @@ Partial Public Class ufrmFindOne
             Exit Sub
         End If
         showCursor(Me)
-        flg = edtForm.DelData(CInt(lbSysbh.Text.Trim))
-        If flg = True Then
-            MsgBox(readValue("已经完成删除!", ShowTyp))
-            If myhashTab("T18") = "1" Then
-                ExecSQL("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values(" & myhashTab("BH") & ",N'[编辑->删除]'," & AddYh(Format(Today(), "yyyy-MM-dd").Trim() & " " & TimeOfDay.ToLongTimeString().Trim(), 3) & "," & AddYh(pubEmpNo, 3) & ",N" & AddYh(pubEmpNam, 3) & ",N'执行资料的删除操作'," & bh.Trim() & ")", False, Nothing, True, Nothing)
-            End If
+        Try
+            flg = edtForm.DelData(CInt(lbSysbh.Text.Trim))
+            If flg = True Then
+                MsgBox(readValue("已经完成删除!", ShowTyp))
+                If myhashTab("T18") = "1" Then
+                    ExecSQL("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values(" & myhashTab("BH") & ",N'[编辑->删除]'," & AddYh(Format(Today(), "yyyy-MM-dd").Trim() & " " & TimeOfDay.ToLongTimeString().Trim(), 3) & "," & AddYh(pubEmpNo, 3) & ",N" & AddYh(pubEmpNam, 3) & ",N'执行资料的删除操作'," & bh.Trim() & ")", False, Nothing, True, Nothing)
+                End If
 
-        Else
-            MsgBox(readValue("未能完成删除操作!", ShowTyp))
-        End If
+            Else
+                MsgBox(readValue("未能完成删除操作!", ShowTyp))
+            End If
+        Catch e1 As Exception
+            MsgBox(readValue(e1.Message, ShowTyp))
+        End Try
         Call closeAll(Me)
     End Sub
 
