@@ -18,7 +18,7 @@ Partial Public Class ufrmFindOne
             If myhashTab("MGRDTAB").ToString = myhashTab("SEARCHTABNAM").ToString Then
                 pubStrTmp2 = pubStrTmp2
             Else
-                pubStrTmp2 = IIf(myhashTab("MASTKEY").ToString.Trim = "", " where (1=1) and " & myhashTab("MASTKEY").ToString.Trim, " where (1=1) and " & IIf(myhashTab("MASTKEY").ToString.Trim = "", "sysbh", myhashTab("MASTKEY").ToString.Trim)) & " in (select " & myhashTab("CODENAM") & " from " & myhashTab("SEARCHTABNAM") & pubStrTmp2 & ")"
+                pubStrTmp2 = IIf(myhashTab("MASTKEY").ToString.Trim = "", " where (1=1) and sysbh", " where (1=1) and " & IIf(myhashTab("MASTKEY").ToString.Trim = "", "sysbh", myhashTab("MASTKEY").ToString.Trim)) & " in (select " & myhashTab("CODENAM") & " from " & myhashTab("SEARCHTABNAM") & pubStrTmp2 & ")"
             End If
             edtForm.MainAdpt.SelectCommand.CommandText = pubStrTmp1 & pubStrTmp2 & edtForm.Buildord
             edtForm.MainAdpt.SelectCommand.CommandText = edtForm.MainAdpt.SelectCommand.CommandText.Replace("@EMPNO", pubEmpNo)
@@ -201,6 +201,7 @@ Partial Public Class ufrmFindOne
             frmTmp.thisSql("dat 日期,empno 工号,empnam 姓名,shtyp 事件类别,eventstr 事件描述,myadvice 处理意见,sysbh", "(sysbh<>0) and (sysbh<>1) and (sysbh=" & mainFrm.lbSysbh.Text & ")", "order by dat") = "tbsysevent"
             frmTmp.Tag = mainFrm.Tag
             frmTmp.ShowDialog()
+            frmTmp.Dispose()
             Return True
         End Function
 
@@ -282,6 +283,7 @@ Partial Public Class ufrmFindOne
             Dim frmFind As New ufrmAdvance
             frmFind.Tag = mainFrm.Tag
             frmFind.ShowDialog()
+            frmFind.Dispose()
             Return pubStrTmp2
         End Function
         Public Function ImpData(ByVal intBH As Long) As Boolean Implements Model.IEditForm.ImpData
