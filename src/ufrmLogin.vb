@@ -27,11 +27,13 @@ Public Class ufrmLogin
 
             If rg2.GetValue("SERVERNAM") Is Nothing Or readValue(rg2.GetValue("SERVERNAM"), "") = "" Then
                 MsgBox(readValue("首次登陆系统需要初始化，大概需要等待1分钟左右！", ShowTyp))
+                rg2.Close()
                 btnSetup_Click(btnSetup, Nothing)
                 Exit Sub
             End If
             MicoLibrary.sysUtils.pubConn.ConnectionString = "Provider=SQLOLEDB;Data Source=" & readValue(rg2.GetValue("SERVERNAM"), "") & ";Password=" & readValue(rg2.GetValue("PWD"), "") & ";User ID=" & readValue(rg2.GetValue("USER"), "") & ";Initial Catalog=JTERP1;ConnectionTimeout=0"
             sysUtils.pubConn.ConnectionString = "Provider=SQLOLEDB;Data Source=" & readValue(rg2.GetValue("SERVERNAM"), "") & ";Password=" & readValue(rg2.GetValue("PWD"), "") & ";User ID=" & readValue(rg2.GetValue("USER"), "") & ";Initial Catalog=JTERP1;ConnectionTimeout=0"
+            rg2.Close()
 
         Catch ex As Exception
             pnlInfo.Visible = True
@@ -148,6 +150,7 @@ Public Class ufrmLogin
                 Dim rg2 As Microsoft.Win32.RegistryKey = rg1.OpenSubKey("JRFZC", True)
                 If rg2 Is Nothing Then rg2 = rg1.CreateSubKey("LOGIN")
                 Call rg2.SetValue("LOGIN", txtUser.Text.Trim)
+                rg2.Close()
                 ExecSQL("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values(0,N'[系统->登入]'," & AddYh(Format(Today, "yyyy-MM-dd").Trim & " " & TimeOfDay.ToLongTimeString.Trim, 3) & "," & AddYh(pubEmpNo, 3) & ",N" & AddYh(pubEmpNam, 3) & ",N'[SEP]登入精益生产管理系统',0)", False, Nothing, True, Nothing)
                 Me.Close()
             Else
@@ -252,6 +255,7 @@ Public Class ufrmLogin
             Call rg2.SetValue("USER", txtS2.Text.Trim)
             Call rg2.SetValue("PWD", txtS3.Text.Trim)
             rg2.Flush()
+            rg2.Close()
 
             pubConn.Close()
             pubConn.ConnectionString = "Provider=SQLOLEDB;Data Source=" & txtS1.Text.Trim & ";Password=" & txtS3.Text.Trim & ";User ID=" & txtS2.Text.Trim & ";Initial Catalog=JRFZC;ConnectionTimeout=0"

@@ -47,19 +47,24 @@ Friend Module Desk
                       "insert into tbsystrant (modbh, show, isgrp, trtid, grpusrid) values (210010, 1, 0, 2, 2)")
     End Sub
 
-    ''' <summary>Keeps the given values of HKCU\key and puts them back when disposed.</summary>
+    ''' <summary>Keeps the given values of HKCU\key and puts them back when disposed. The key is opened anew
+    ''' each time: under Mono, the program closing its own handle of the key closes every open one.</summary>
     Friend Class RegKeep
         Implements IDisposable
-        Private ReadOnly rgKey As RegistryKey
+        Private ReadOnly strKey As String
         Private ReadOnly old As New Dictionary(Of String, Object)
         Public Sub New(ByVal strKey As String, ByVal ParamArray names() As String)
-            rgKey = Registry.CurrentUser.CreateSubKey(strKey)
-            For Each n As String In names : old(n) = rgKey.GetValue(n) : Next
+            Me.strKey = strKey
+            Using rgKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
+                For Each n As String In names : old(n) = rgKey.GetValue(n) : Next
+            End Using
         End Sub
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each kv In old
-                If kv.Value Is Nothing Then rgKey.DeleteValue(kv.Key, False) Else rgKey.SetValue(kv.Key, kv.Value)
-            Next
+            Using rgKey As RegistryKey = Registry.CurrentUser.CreateSubKey(strKey)
+                For Each kv In old
+                    If kv.Value Is Nothing Then rgKey.DeleteValue(kv.Key, False) Else rgKey.SetValue(kv.Key, kv.Value)
+                Next
+            End Using
         End Sub
     End Class
 
