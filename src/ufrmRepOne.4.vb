@@ -30,6 +30,7 @@ Partial Public Class ufrmRepOne
         lc_dlog = New MicoLibrary.ufrmAuditDlg
         lc_dlog.DefaultCheck = True
         lc_dlog.ShowDialog()
+        lc_dlog.Dispose()
 
         If sysUtils.pubStrTmp1 = "" Then
             Exit Sub
