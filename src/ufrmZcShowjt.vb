@@ -25,9 +25,9 @@ Public Class ufrmZcShowjt
             "where isnull(jtzj,0)=1 and ((isnull(jflb,N'')=N'') OR (isnull(exp3,N'')=N'')) " & _
             "group by (case when (isnull(jflb,N'')<>N'' and isnull(exp3,N'')=N'') then isnull(jflb,N'') " & _
             "when (isnull(jflb,N'')=N'' and isnull(exp3,N'')<>N'') then isnull(exp3,N'') else N'' end) " & _
-            "union select JFLB,sum(isnull(exp4,0)*isnull(exp2,0)) EXP4 from tbzclist " & _
+            "union all select JFLB,sum(isnull(exp4,0)*isnull(exp2,0)) EXP4 from tbzclist " & _
             "where isnull(jtzj,0)=1 and ((isnull(jflb,N'')<>N'') and (isnull(exp3,N'')<>N'')) " & _
-            "group by JFLB union " & _
+            "group by JFLB union all " & _
             "select EXP3,sum(isnull(exp4,0)*(1-isnull(exp2,0))) EXP4 from tbzclist " & _
             "where isnull(jtzj,0)=1 and ((isnull(jflb,N'')<>N'') and (isnull(exp3,N'')<>N'')) " & _
             "group by EXP3) a group by JFLB"

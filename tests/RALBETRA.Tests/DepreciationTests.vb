@@ -204,11 +204,15 @@ Public Class DepreciationTests
     <Fact>
     Public Sub CancelPostsNothing()
         Seed()
+        ' One more 管理费用 asset of 76.00 a month: as much as ZC001's 管理费用 share, and counted beside it.
+        TestDb.Scalar("insert into tbzclist (sysbh,zcbh,zcmc,typid,typbh,typnam,jflb,exp3,exp2,jtzj,zjff,zjff1,zjqjs,jgqj,yz,czl,ycz,zj,zjqj,yjtqj,gzlall,gzl,exp4,exp5,exp6,exp1,db,zcid,sl) values " &
+                      "(7,'ZC007','椅子',1,'01','办公设备','管理费用','',0,true,'平均年限法','',0,12,4560,0,0,0,60,0,0,0,0,0,0,'201301',0,0,1)")
         Using boxes As New MsgBoxes
             Dim frm As ufrmZcgetzj = Open(Of ufrmZcgetzj)("210040")
             Try
                 Dim lst As String = ""
                 Post(frm, False, boxes, lst)
+                Assert.Equal("制造费用=833.17;合计=1235.17;管理费用=152.00;销售费用=250.00", lst)
                 Assert.Equal(4000D, Db("select zj from tbzclist where sysbh=3"))
                 Assert.Equal("01", TestDb.Scalar("select valstr from tbcwparam where namstr='cknowyue'").ToString.Trim)
                 Assert.Equal("折旧期间:201301", frm.lbQJ.Text)
