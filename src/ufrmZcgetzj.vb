@@ -200,7 +200,7 @@ Public Class ufrmZcgetzj
                 Me.ReportGrid.Rows(e.RowIndex).Cells("ZJFF") IsNot Nothing And _
                 Me.ReportGrid.Rows(e.RowIndex).Cells("GZL") IsNot Nothing And _
                 Me.ReportGrid.Rows(e.RowIndex).Cells("GZLALL") IsNot Nothing Then
-                If Not Me.ReportGrid.Rows(e.RowIndex).Cells("JTZJ").Value Then
+                If IsDBNull(Me.ReportGrid.Rows(e.RowIndex).Cells("JTZJ").Value) OrElse Not Me.ReportGrid.Rows(e.RowIndex).Cells("JTZJ").Value Then
                     e.CellStyle.BackColor = Color.Khaki
                     Me.ReportGrid.Rows(e.RowIndex).ReadOnly = True
                 ElseIf Me.ReportGrid.Rows(e.RowIndex).Cells("JTZJ").Value And (readValue(Me.ReportGrid.Rows(e.RowIndex).Cells("ZJFF").Value, ShowTyp) = readValue("工作量法", ShowTyp)) And _
@@ -225,7 +225,7 @@ Public Class ufrmZcgetzj
                     If readValue(Me.ReportGrid.Rows(e.RowIndex).Cells("ZJFF").Value, "") <> "工作量法" Then
                         Exit Sub
                     ElseIf (readValue(Me.ReportGrid.Rows(e.RowIndex).Cells("EXP6").Value, "") = "" Or _
-                            readValue(Me.ReportGrid.Rows(e.RowIndex).Cells("GZLALL").Value, "") = "") Or _
+                            readValue(Me.ReportGrid.Rows(e.RowIndex).Cells("GZLALL").Value, "") = "") OrElse _
                             Me.ReportGrid.Rows(e.RowIndex).Cells("GZLALL").Value = 0 Then
                         Me.ReportGrid.Rows(e.RowIndex).Cells("EXP4").Value = "0"
                     Else
@@ -337,6 +337,7 @@ Public Class ufrmZcgetzj
         Dim frm As New ufrmZcShowjt
         frm.Tag = Me.lbQJ.Tag
         frm.ShowDialog()
+        frm.Dispose()
 
         Dim strTemp As String = readValue(getFieldValue("tbcwparam", "valstr", " where namstr='cknownian'"), "")
         strTemp = strTemp + readValue(getFieldValue("tbcwparam", "valstr", " where namstr='cknowyue'"), "")
