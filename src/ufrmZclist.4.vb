@@ -75,9 +75,9 @@ Partial Public Class ufrmZclist
     Private Sub txtYCZ_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PriorValueTextBox.KeyUp
         txtYZ.Text = IIf(txtYZ.Text = "", "0", txtYZ.Text)
         PriorValueTextBox.Text = IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text)
-        ' Same residual-rate rule as in txtYZ_KeyUp. The blanks are set to "0" first so the
-        ' division has numeric text.
-        ReplacementRateTextBox.Text = IIf(txtYZ.Text = "" Or txtYZ.Text = "0", "0", Math.Round(PriorValueTextBox.Text / txtYZ.Text, 4))
+        ' Same residual-rate rule as in txtYZ_KeyUp. Val reads a lone decimal point as 0, and
+        ' an original value of 0 (or 0.00) gives rate 0.
+        ReplacementRateTextBox.Text = IIf(Val(txtYZ.Text) = 0, "0", Math.Round(Val(PriorValueTextBox.Text) / Val(txtYZ.Text), 4))
 
     End Sub
 
@@ -197,8 +197,8 @@ Partial Public Class ufrmZclist
 
     Private Sub edtNumeric_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSL.KeyUp, _
         UnitPriceTextBox.KeyUp
-        Dim dblSL As Double = IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim)
-        Dim dblDJ As Double = IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim)
+        Dim dblSL As Double = Val(IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim))
+        Dim dblDJ As Double = Val(IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim))
         ' Amount is quantity × unit price, e.g. 3 × 12.5 = 37.50.
         txtJE.Text = Format(dblSL * dblDJ, "0.00")
     End Sub
@@ -358,9 +358,11 @@ Partial Public Class ufrmZclist
         thisFile = ofdForm.FileName
         ' The file is only previewed here. thisFile holds the path for storing later.
         If thisFile.Trim <> "" Then
-            Dim MyStream As New IO.FileStream(thisFile, IO.FileMode.Open)
-            picPhoto.Image = System.Drawing.Image.FromStream(MyStream)
-            MyStream.Close()
+            Using MyStream As New IO.FileStream(thisFile, IO.FileMode.Open)
+                Using imgTmp As System.Drawing.Image = System.Drawing.Image.FromStream(MyStream)
+                    picPhoto.Image = New System.Drawing.Bitmap(imgTmp)
+                End Using
+            End Using
         Else
             picPhoto.Image = Nothing
         End If
