@@ -70,6 +70,7 @@ Partial Public Class ufrmZclist1
             Dim infoDlg As ufrmPrtkind
             infoDlg = New ufrmPrtkind(edtForm.repNam1, edtForm.repfileNam1, edtForm.repNam2, edtForm.repfileNam2, edtForm.repNam3, edtForm.repfileNam3, edtForm.repNam4, edtForm.repfileNam4, edtForm.repNam5, edtForm.repfileNam5)
             infoDlg.ShowDialog()
+            infoDlg.Dispose()
         End If
         edtForm.PrintRepName = sysUtils.pubStrTmp3 : sysUtils.pubStrTmp3 = ""
         ' prtp1 to prtp3 pass the company name, the current user and a fixed label to the printed
