@@ -8,14 +8,14 @@ Partial Public Class ufrmZclist1
         Dim anyItemExist As Boolean
 
         '$NO>
-        If CDbl(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text.Trim)) > CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim)) Then
+        If Val(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text.Trim)) > Val(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim)) Then
             MsgBox(sysUtils.readValue("残值不能大于原值", sysUtils.ShowTyp))
             Return False
         End If
         '<$NO
 
         '$NO>
-        If CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - CDbl(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text)) < CDbl(IIf(TotalTextBox.Text = "", "0", TotalTextBox.Text)) Then
+        If Val(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - Val(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text)) < Val(IIf(TotalTextBox.Text = "", "0", TotalTextBox.Text)) Then
             ' Original value minus residual value must cover the depreciation already taken. For
             ' example, YZ 10000 and YCZ 500 leave 9500, so a ZJ of 9600 is rejected.
             MsgBox(sysUtils.readValue("已折旧额不能超出应折扣总额", sysUtils.ShowTyp))
