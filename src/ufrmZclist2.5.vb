@@ -261,15 +261,15 @@ Partial Public Class ufrmZclist2
     Private Sub txtYCZ_KeyUp(sender As Object, e As KeyEventArgs) Handles txtYCZ.KeyUp
         txtYZ.Text = IIf(txtYZ.Text = "", "0", txtYZ.Text)
         txtYCZ.Text = IIf(txtYCZ.Text = "", "0", txtYCZ.Text)
-        txtCZL.Text = IIf(txtYZ.Text = "" Or txtYZ.Text = "0", "0", Math.Round(CDbl(txtYCZ.Text) / CDbl(txtYZ.Text), 4))
+        txtCZL.Text = IIf(Val(txtYZ.Text) = 0, "0", Math.Round(Val(txtYCZ.Text) / Val(txtYZ.Text), 4))
     End Sub
 
     ''' <summary>
     ''' Amount is quantity times price to 2 places; for example, 3 x 12.5 gives 37.50.
     ''' </summary>
     Private Sub edtNumeric_KeyUp(sender As Object, e As KeyEventArgs) Handles txtSL.KeyUp, txtDJ.KeyUp
-        Dim sl As Double = IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim)
-        Dim dj As Double = IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim)
+        Dim sl As Double = Val(IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim))
+        Dim dj As Double = Val(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
         txtJE.Text = Format(sl * dj, "0.00")
     End Sub
     ''' <summary>
@@ -277,8 +277,8 @@ Partial Public Class ufrmZclist2
     ''' typing.
     ''' </summary>
     Private Sub leaveNumeric_Leave(sender As Object, e As EventArgs) Handles txtSL.Leave, txtDJ.Leave
-        Dim sl As Double = IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim)
-        Dim dj As Double = IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim)
+        Dim sl As Double = Val(IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim))
+        Dim dj As Double = Val(IIf(txtDJ.Text.Trim = "", "0", txtDJ.Text.Trim))
         txtJE.Text = Format(sl * dj, "0.00")
     End Sub
     ''' <summary>
@@ -360,10 +360,13 @@ Partial Public Class ufrmZclist2
         Dim cb As OleDbCommandBuilder
         Dim ds As New DataSet
 
-        Dim fs As New FileStream(strFile, FileMode.Open)
+        Dim fs As New FileStream(strFile, FileMode.Open, FileAccess.Read)
         Dim iBytes(fs.Length - 1) As Byte
-        fs.Read(iBytes, 0, fs.Length)
-        fs.Close()
+        Try
+            fs.Read(iBytes, 0, fs.Length)
+        Finally
+            fs.Close()
+        End Try
         Dim sSQL = "select top 1  cus,filesn,files,uptime   from   t_cusfiles  "
         da = New OleDbDataAdapter(sSQL, pubConn)
 
@@ -405,9 +408,11 @@ Partial Public Class ufrmZclist2
         ofdForm.ShowDialog()    ' Show the dialog.
         thisFile = ofdForm.FileName
         If thisFile.Trim <> "" Then
-            Dim fs As New FileStream(thisFile, FileMode.Open)
-            picPhoto.Image = Image.FromStream(fs)
-            fs.Close()
+            Using fs As New FileStream(thisFile, FileMode.Open)
+                Using img As Image = Image.FromStream(fs)
+                    picPhoto.Image = New Bitmap(img)
+                End Using
+            End Using
         Else
             picPhoto.Image = Nothing
         End If
