@@ -50,7 +50,7 @@ Partial Public Class ufrmZclist2
     ''' </summary>
     Private Sub dgvView_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvView.CellFormatting
         If Not dgvView.Rows(e.RowIndex).Cells("JTZJ") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("SYRQ") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("SL") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("BFSL") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("YJTQJ") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("ZJQJ") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("JTQJ") Is Nothing And Not dgvView.Rows(e.RowIndex).Cells("YZTZ") Is Nothing Then
-            If dgvView.Rows(e.RowIndex).Cells("BFSL").Value >= dgvView.Rows(e.RowIndex).Cells("SL").Value And dgvView.Rows(e.RowIndex).Cells("SL").Value > 0 Then
+            If Not IsDBNull(dgvView.Rows(e.RowIndex).Cells("BFSL").Value) AndAlso Not IsDBNull(dgvView.Rows(e.RowIndex).Cells("SL").Value) AndAlso (dgvView.Rows(e.RowIndex).Cells("BFSL").Value >= dgvView.Rows(e.RowIndex).Cells("SL").Value And dgvView.Rows(e.RowIndex).Cells("SL").Value > 0) Then
                 e.CellStyle.BackColor = Color.Khaki
             ElseIf readValue(dgvView.Rows(e.RowIndex).Cells("JTZJ").Value, "") And dgvView.Rows(e.RowIndex).Cells("ZJQJ").Value > 0 And dgvView.Rows(e.RowIndex).Cells("ZJQJ").Value - dgvView.Rows(e.RowIndex).Cells("YJTQJ").Value = 0 Then
                 e.CellStyle.BackColor = Color.Crimson
