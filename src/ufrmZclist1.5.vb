@@ -5,9 +5,9 @@ Partial Public Class ufrmZclist1
 
     Private Sub edtNumeric_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSL.KeyUp, UnitPriceTextBox.KeyUp
         Dim SL, DJ As Double
-        ' A blank box counts as 0; other text is converted to Double under the current culture.
-        SL = IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim)
-        DJ = IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim)
+        ' A blank box or a lone decimal point counts as 0.
+        SL = Val(IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim))
+        DJ = Val(IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim))
         ' Amount is quantity times unit price to two decimals, e.g. 3 × 12.5 gives "37.50".
         txtJE.Text = Format(SL * DJ, "0.00")
     End Sub
@@ -17,8 +17,8 @@ Partial Public Class ufrmZclist1
     ''' </summary>
     Private Sub leaveNumeric_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSL.Leave, UnitPriceTextBox.Leave
         Dim SL, DJ As Double
-        SL = IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim)
-        DJ = IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim)
+        SL = Val(IIf(txtSL.Text.Trim = "", "0", txtSL.Text.Trim))
+        DJ = Val(IIf(UnitPriceTextBox.Text.Trim = "", "0", UnitPriceTextBox.Text.Trim))
         txtJE.Text = Format(SL * DJ, "0.00")
     End Sub
     Private Sub leaveDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtRZRQ.Leave, txtSYRQ.Leave
