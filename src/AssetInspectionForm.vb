@@ -281,6 +281,7 @@ gExit:
             txtZCID.Text = objRow.Cells("资产序号").Value.ToString
             txtPCID.Text = objRow.Cells("SYSBH").Value.ToString
         Next
+        objForm.Dispose()
 
         picPhoto.Image = Nothing
 

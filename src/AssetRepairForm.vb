@@ -343,6 +343,7 @@ Public Class AssetRepairForm
             txtTYPID.Text = readValue(drTmp.Cells("类型序号").Value, "")
             txtZCID.Text = drTmp.Cells("SYSBH").Value.ToString
         Next
+        frmTmp.Dispose()
         picPhoto.Image = Nothing
         ' The photo is loaded only on the edit tab, once an asset has been picked. If no file
         ' row exists, ID "0" is passed on.

@@ -345,6 +345,7 @@ Public Class ScrapAssetForm
 
             End With
         Next '所有的配件资产进行循环
+        frmNew.Dispose()
         '取图片：
         '先清空图片
         picPhoto.Image = Nothing

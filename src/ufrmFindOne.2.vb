@@ -172,6 +172,7 @@ Partial Public Class ufrmFindOne
         If edtForm.repNam1 <> "" And edtForm.repNam2 <> "" Then
             Dim prt As New ufrmPrtkind(edtForm.repNam1, edtForm.repfileNam1, edtForm.repNam2, edtForm.repfileNam2, edtForm.repNam3, edtForm.repfileNam3, edtForm.repNam4, edtForm.repfileNam4, edtForm.repNam5, edtForm.repfileNam5)
             prt.ShowDialog()
+            prt.Dispose()
         End If
         edtForm.PrintRepName = pubStrTmp3
         Return True

@@ -17,6 +17,7 @@ Partial Public Class ufrmFindOne
         Dim au As New MicoLibrary.ufrmAuditDlg
         au.DefaultCheck = True
         au.ShowDialog()
+        au.Dispose()
         If pubStrTmp1 = "" Then Exit Sub
         stsToday = pubStrTmp1 : EnvAdvice = pubStrTmp2
 

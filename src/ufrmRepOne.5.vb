@@ -205,6 +205,7 @@ Partial Public Class ufrmRepOne
 
                     ufrmSearchFlow.Tag = .Tag
                     ufrmSearchFlow.ShowDialog()
+                    ufrmSearchFlow.Dispose()
                     Return True
 
                 End With
@@ -327,6 +328,7 @@ Partial Public Class ufrmRepOne
                     Dim frmAdvance As New ufrmAdvance
                     frmAdvance.Tag = .Tag
                     frmAdvance.ShowDialog()
+                    frmAdvance.Dispose()
                     Return pubStrTmp2
 
                 End With

@@ -108,6 +108,7 @@ Partial Public Class ufrmTabOne
             frmTip.thisSql("dat 日期,empno 工号,empnam 姓名,shtyp 事件类别,eventstr 事件描述,myadvice 处理意见,sysbh", "(sysbh<>0) and (sysbh<>1) and (sysbh=" & intSYSBH & ")", "order by dat") = "tbsysevent"
             frmTip.Tag = frm.Tag
             frmTip.ShowDialog()
+            frmTip.Dispose()
             Return True
         End Function
 
@@ -136,6 +137,7 @@ Partial Public Class ufrmTabOne
             Dim frmFind As New ufrmAdvance
             frmFind.Tag = frm.Tag
             frmFind.ShowDialog()
+            frmFind.Dispose()
             Return pubStrTmp2
         End Function
 

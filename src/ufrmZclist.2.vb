@@ -78,6 +78,7 @@ Partial Public Class ufrmZclist
             Dim newui As New MicoLibrary.ufrmPrtkind(edtForm.repNam1, edtForm.repfileNam1, edtForm.repNam2, edtForm.repfileNam2, _
                                                      edtForm.repNam3, edtForm.repfileNam3, edtForm.repNam4, edtForm.repfileNam4, edtForm.repNam5, edtForm.repfileNam5)
             newui.ShowDialog()
+            newui.Dispose()
         End If
         edtForm.PrintRepName = sysUtils.pubStrTmp3
         sysUtils.pubStrTmp3 = ""

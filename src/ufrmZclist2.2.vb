@@ -75,6 +75,7 @@ Partial Public Class ufrmZclist2
             Dim prtForm As New ufrmPrtkind(edtForm.repNam1, edtForm.repfileNam1, edtForm.repNam2, edtForm.repfileNam2, _
             edtForm.repNam3, edtForm.repfileNam3, edtForm.repNam4, edtForm.repfileNam4, edtForm.repNam5, edtForm.repfileNam5)
             prtForm.ShowDialog()
+            prtForm.Dispose()
         End If
         edtForm.PrintRepName = sysUtils.pubStrTmp3
         sysUtils.pubStrTmp3 = ""

@@ -116,6 +116,7 @@ Partial Public Class ufrmZclist2
             ' one.
             txtZCBH.Text = IIf(lbZCID.Text = Me.firstID, Me.firstPH, txtZCBH.Text.Trim)
         Next
+        frmTemp.Dispose()
 
         '显示图片
         picPhoto.Image = Nothing
