@@ -78,16 +78,20 @@ Partial Public Class ufrmFindOne
             Exit Sub
         End If
         showCursor(Me)
-        flg = edtForm.DelData(CInt(lbSysbh.Text.Trim))
-        If flg = True Then
-            MsgBox(readValue("已经完成删除!", ShowTyp))
-            If myhashTab("T18") = "1" Then
-                ExecSQL("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values(" & myhashTab("BH") & ",N'[编辑->删除]'," & AddYh(Format(Today(), "yyyy-MM-dd").Trim() & " " & TimeOfDay.ToLongTimeString().Trim(), 3) & "," & AddYh(pubEmpNo, 3) & ",N" & AddYh(pubEmpNam, 3) & ",N'执行资料的删除操作'," & bh.Trim() & ")", False, Nothing, True, Nothing)
-            End If
+        Try
+            flg = edtForm.DelData(CInt(lbSysbh.Text.Trim))
+            If flg = True Then
+                MsgBox(readValue("已经完成删除!", ShowTyp))
+                If myhashTab("T18") = "1" Then
+                    ExecSQL("insert into tbsysevent (bh,shtyp,dat,empno,empnam,eventstr,sysbh) values(" & myhashTab("BH") & ",N'[编辑->删除]'," & AddYh(Format(Today(), "yyyy-MM-dd").Trim() & " " & TimeOfDay.ToLongTimeString().Trim(), 3) & "," & AddYh(pubEmpNo, 3) & ",N" & AddYh(pubEmpNam, 3) & ",N'执行资料的删除操作'," & bh.Trim() & ")", False, Nothing, True, Nothing)
+                End If
 
-        Else
-            MsgBox(readValue("未能完成删除操作!", ShowTyp))
-        End If
+            Else
+                MsgBox(readValue("未能完成删除操作!", ShowTyp))
+            End If
+        Catch e1 As Exception
+            MsgBox(readValue(e1.Message, ShowTyp))
+        End Try
         Call closeAll(Me)
     End Sub
 
@@ -168,6 +172,7 @@ Partial Public Class ufrmFindOne
         If edtForm.repNam1 <> "" And edtForm.repNam2 <> "" Then
             Dim prt As New ufrmPrtkind(edtForm.repNam1, edtForm.repfileNam1, edtForm.repNam2, edtForm.repfileNam2, edtForm.repNam3, edtForm.repfileNam3, edtForm.repNam4, edtForm.repfileNam4, edtForm.repNam5, edtForm.repfileNam5)
             prt.ShowDialog()
+            prt.Dispose()
         End If
         edtForm.PrintRepName = pubStrTmp3
         Return True
