@@ -20,7 +20,7 @@ Partial Public Class ufrmZclist
 
         ' Blank boxes count as 0 here and below. Any other non-numeric text makes CDbl throw
         ' instead of showing a message.
-        vExit = CDbl(IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text.Trim)) > CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim))
+        vExit = CDbl(IIf(txtYCZ.Text = "", "0", txtYCZ.Text.Trim)) > CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim))
         If vExit = True Then
             MsgBox(readValue("错误:残值不能大于原值", ShowTyp))
             Return False
@@ -28,7 +28,7 @@ Partial Public Class ufrmZclist
 
         ' The accrued depreciation may not exceed original value minus residual value. For
         ' example, 10000 - 500 = 9500, so an accrued 9600 is rejected.
-        vExit = CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - CDbl(IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text)) < CDbl(IIf(DepreciationTextBox.Text = "", "0", DepreciationTextBox.Text))
+        vExit = CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - CDbl(IIf(txtYCZ.Text = "", "0", txtYCZ.Text)) < CDbl(IIf(DepreciationTextBox.Text = "", "0", DepreciationTextBox.Text))
         If vExit = True Then
             MsgBox(readValue("错误:已折旧额不能超出应折扣总额", ShowTyp))
             Return False
@@ -37,14 +37,14 @@ Partial Public Class ufrmZclist
         ' Only the workload method is exempt. Both sides go through readValue, so the comparison
         ' uses the displayed language. VB And does not short-circuit, so both CDbl calls run even
         ' when depreciation is off.
-        vExit = JointDepreciationCheckBox.Checked And readValue(PaymentMethodSecondComboBox.Text, ShowTyp) <> readValue("工作量法", ShowTyp) And CDbl(IIf(DepreciationPeriodTextBox.Text = "", "0", DepreciationPeriodTextBox.Text.Trim)) < CDbl(IIf(ExpectedLifeRangeTextBox.Text = "", "0", ExpectedLifeRangeTextBox.Text.Trim))
+        vExit = chkJTZJ.Checked And readValue(cmbZJFF.Text, ShowTyp) <> readValue("工作量法", ShowTyp) And CDbl(IIf(DepreciationPeriodTextBox.Text = "", "0", DepreciationPeriodTextBox.Text.Trim)) < CDbl(IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text.Trim))
         If vExit = True Then
             MsgBox(readValue("错误:计划折旧月数不能小于已经计提折旧的月数！", ShowTyp))
             Return False
         End If
 
         ' This is a literal text test, so "0.00" is not treated as zero here.
-        vExit = JointDepreciationCheckBox.Checked And readValue(PaymentMethodSecondComboBox.Text, ShowTyp) <> readValue("工作量法", ShowTyp) And (txtYZ.Text = "" Or DepreciationPeriodTextBox.Text = "" Or txtYZ.Text = "0" Or DepreciationPeriodTextBox.Text = "0")
+        vExit = chkJTZJ.Checked And readValue(cmbZJFF.Text, ShowTyp) <> readValue("工作量法", ShowTyp) And (txtYZ.Text = "" Or DepreciationPeriodTextBox.Text = "" Or txtYZ.Text = "0" Or DepreciationPeriodTextBox.Text = "0")
         If vExit = True Then
             MsgBox(readValue("错误:若需要计提折旧,则必须设置资产原值和计划折旧月数(使用年限)！", ShowTyp))
             Return False
@@ -52,14 +52,14 @@ Partial Public Class ufrmZclist
 
 
         ' MastExp1 must hold at least 6 characters whenever depreciation is on.
-        vExit = (JointDepreciationCheckBox.Checked And AllocationTypeComboBox.Text = "") Or (JointDepreciationCheckBox.Checked And PaymentMethodSecondComboBox.Text = "") Or (JointDepreciationCheckBox.Checked And MastExp1.Text.Trim.Length < 6)
+        vExit = (chkJTZJ.Checked And AllocationTypeComboBox.Text = "") Or (chkJTZJ.Checked And cmbZJFF.Text = "") Or (chkJTZJ.Checked And MastExp1.Text.Trim.Length < 6)
         If vExit = True Then
             MsgBox(readValue("错误:计提折旧必须设置计提方向和折旧方法！", ShowTyp))
             Return False
         End If
 
         ' This compares text, so only a blank box or exactly "0" fails.
-        vExit = (JointDepreciationCheckBox.Checked And readValue(PaymentMethodSecondComboBox.Text, ShowTyp) = readValue("双倍余额递减法", ShowTyp)) And IIf(DepreciationRangeTextBox.Text = "", "0", DepreciationRangeTextBox.Text) = "0"
+        vExit = (chkJTZJ.Checked And readValue(cmbZJFF.Text, ShowTyp) = readValue("双倍余额递减法", ShowTyp)) And IIf(txtZJQJS.Text = "", "0", txtZJQJS.Text) = "0"
 
         If vExit = True Then
             MsgBox(readValue("错误:双倍余额递减法必须设置末期摊销年限！", ShowTyp))
@@ -68,10 +68,10 @@ Partial Public Class ufrmZclist
 
         ' The schedule's YZJ total must equal original value minus residual value, rounded to 2
         ' decimals. For example, 9500 - 10000 + 500 gives "0.00" and passes.
-        If JointDepreciationCheckBox.Checked And DetailGrid.Rows.Count > 0 Then
+        If chkJTZJ.Checked And DetailGrid.Rows.Count > 0 Then
             strtmp = readValue(DsMain.Tables(myhashTab("DGRDDET2")).Compute("sum(YZJ)", ""), "")
             strtmp = IIf(strtmp = "", "0", strtmp)
-            strtmp = Format(strtmp - CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text)) + CDbl(IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text)), "0.00")
+            strtmp = Format(strtmp - CDbl(IIf(txtYZ.Text = "", "0", txtYZ.Text)) + CDbl(IIf(txtYCZ.Text = "", "0", txtYCZ.Text)), "0.00")
             ' The string is compared to a number through implicit conversion.
             vExit = strtmp <> 0
             If vExit = True Then
@@ -105,7 +105,7 @@ Partial Public Class ufrmZclist
             ' edited.
             adtDetn.Update(edtForm.Mainds, myhashTab("DGRDDET2").ToString)
             edtForm.Mainds.Tables(myhashTab("DGRDDET2").ToString.Trim).GetChanges()
-            edtYJTQJ_KeyUp(ExpectedLifeRangeTextBox, Nothing)
+            edtYJTQJ_KeyUp(txtYJTQJ, Nothing)
             dtrCur.BeginEdit()
         End If
 
@@ -148,7 +148,7 @@ Partial Public Class ufrmZclist
         dtrCur.Item("JJYT") = UsageTypeCombo.Text.Trim
         dtrCur.Item("SYZT") = StatusComboBox.Text.Trim
         dtrCur.Item("BDFS") = ChangeMethodComboBox.Text.Trim
-        dtrCur.Item("JTZJ") = JointDepreciationCheckBox.Checked
+        dtrCur.Item("JTZJ") = chkJTZJ.Checked
 
 
         dtrCur.Item("JFLB") = AllocationTypeComboBox.Text.Trim
@@ -158,20 +158,20 @@ Partial Public Class ufrmZclist
         dtrCur.Item("YZ") = IIf(txtYZ.Text = "", "0", txtYZ.Text)
         dtrCur.Item("ZJ") = IIf(DepreciationTextBox.Text = "", "0", DepreciationTextBox.Text)
 
-        dtrCur.Item("YZTZ") = IIf(AdjustmentTextBox.Text = "", "0", AdjustmentTextBox.Text)
-        dtrCur.Item("CZL") = IIf(ReplacementRateTextBox.Text = "", "0", ReplacementRateTextBox.Text)
-        dtrCur.Item("YCZ") = IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text)
+        dtrCur.Item("YZTZ") = IIf(txtYZTZ.Text = "", "0", txtYZTZ.Text)
+        dtrCur.Item("CZL") = IIf(txtCZL.Text = "", "0", txtCZL.Text)
+        dtrCur.Item("YCZ") = IIf(txtYCZ.Text = "", "0", txtYCZ.Text)
         dtrCur.Item("GZLALL") = IIf(txtGZLALL.Text = "", "0", txtGZLALL.Text)
         dtrCur.Item("GZL") = IIf(WorkloadTextBox.Text = "", "0", WorkloadTextBox.Text.Trim)
 
         ' The period is stored as 0 when depreciation is off, whatever the box holds.
-        dtrCur.Item("ZJQJ") = IIf(DepreciationPeriodTextBox.Text = "" Or JointDepreciationCheckBox.Checked = False, "0", DepreciationPeriodTextBox.Text)
-        dtrCur.Item("YJTQJ") = IIf(ExpectedLifeRangeTextBox.Text = "", "0", ExpectedLifeRangeTextBox.Text)
-        dtrCur.Item("ZJFF") = PaymentMethodSecondComboBox.Text.Trim
+        dtrCur.Item("ZJQJ") = IIf(DepreciationPeriodTextBox.Text = "" Or chkJTZJ.Checked = False, "0", DepreciationPeriodTextBox.Text)
+        dtrCur.Item("YJTQJ") = IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text)
+        dtrCur.Item("ZJFF") = cmbZJFF.Text.Trim
         dtrCur.Item("JTQJ") = JtqjDateBox.Text
-        dtrCur.Item("JGQJ") = IIf(PriceRangeTextBox.Text = "", "0", PriceRangeTextBox.Text)
-        dtrCur.Item("ZJFF1") = PaymentMethodComboBox.Text.Trim
-        dtrCur.Item("ZJQJS") = IIf(DepreciationRangeTextBox.Text = "", "0", DepreciationRangeTextBox.Text)
+        dtrCur.Item("JGQJ") = IIf(txtJGQJ.Text = "", "0", txtJGQJ.Text)
+        dtrCur.Item("ZJFF1") = cmbZJFF1.Text.Trim
+        dtrCur.Item("ZJQJS") = IIf(txtZJQJS.Text = "", "0", txtZJQJS.Text)
 
 
         dtrCur.Item("MEMO") = txtMEMO.Text.Trim
@@ -323,7 +323,7 @@ Partial Public Class ufrmZclist
         txt2CZ.Text = readValue(DsMain.Tables(myhashTab("MASTTAB").ToString).Compute("sum(YCZ)", ""), "")
     End Sub
 
-    Private Sub btnBDFS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DepartmentButton.Click
+    Private Sub btnBDFS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBDFS.Click
         Dim myForm As New ufrmType
         myForm.SQLF = readValue("变动方式", ShowTyp)
         myForm.COL1 = readValue("备注", ShowTyp)

@@ -64,15 +64,15 @@ Partial Class ufrmZclist
         Me.UsageDateButton = New System.Windows.Forms.Button()
         Me.StorageButton = New System.Windows.Forms.Button()
         Me.UsageTypeButton = New System.Windows.Forms.Button()
-        Me.DepartmentButton = New System.Windows.Forms.Button()
+        Me.btnBDFS = New System.Windows.Forms.Button()
         Me.UsageStatusButton = New System.Windows.Forms.Button()
         Me.btnCopy = New System.Windows.Forms.Button()
         Me.tvData = New System.Windows.Forms.TreeView()
         Me.Label63 = New System.Windows.Forms.Label()
-        Me.DepreciationRateCombo = New System.Windows.Forms.ComboBox()
+        Me.cmb1JTZJ = New System.Windows.Forms.ComboBox()
         Me.DepreciationMethodCombo = New System.Windows.Forms.ComboBox()
         Me.Label64 = New System.Windows.Forms.Label()
-        Me.ReportButton = New System.Windows.Forms.Button()
+        Me.btnXlb = New System.Windows.Forms.Button()
         Me.txtTYPID = New System.Windows.Forms.TextBox()
         Me.txtTYPBH = New System.Windows.Forms.TextBox()
         Me.txtTYPNAM = New System.Windows.Forms.TextBox()
@@ -83,8 +83,8 @@ Partial Class ufrmZclist
         Me.Label79 = New System.Windows.Forms.Label()
         Me.AllocationTypeComboBox = New System.Windows.Forms.ComboBox()
         Me.btnRecount = New System.Windows.Forms.Button()
-        Me.JointDepreciationCheckBox = New System.Windows.Forms.CheckBox()
-        Me.DepreciationRangeTextBox = New System.Windows.Forms.TextBox()
+        Me.chkJTZJ = New System.Windows.Forms.CheckBox()
+        Me.txtZJQJS = New System.Windows.Forms.TextBox()
         Me.Label23 = New System.Windows.Forms.Label()
         Me.cmbEXP3 = New System.Windows.Forms.ComboBox()
         Me.Label58 = New System.Windows.Forms.Label()
@@ -94,23 +94,23 @@ Partial Class ufrmZclist
         Me.Label14 = New System.Windows.Forms.Label()
         Me.MastExp1 = New System.Windows.Forms.MaskedTextBox()
         Me.Label34 = New System.Windows.Forms.Label()
-        Me.PriceRangeTextBox = New System.Windows.Forms.TextBox()
-        Me.PaymentMethodComboBox = New System.Windows.Forms.ComboBox()
+        Me.txtJGQJ = New System.Windows.Forms.TextBox()
+        Me.cmbZJFF1 = New System.Windows.Forms.ComboBox()
         Me.Label32 = New System.Windows.Forms.Label()
         Me.WorkloadTextBox = New System.Windows.Forms.TextBox()
         Me.Label28 = New System.Windows.Forms.Label()
         Me.txtGZLALL = New System.Windows.Forms.TextBox()
         Me.Label29 = New System.Windows.Forms.Label()
-        Me.PaymentMethodSecondComboBox = New System.Windows.Forms.ComboBox()
+        Me.cmbZJFF = New System.Windows.Forms.ComboBox()
         Me.Label27 = New System.Windows.Forms.Label()
         Me.AssetValueTextBox = New System.Windows.Forms.TextBox()
         Me.Label24 = New System.Windows.Forms.Label()
-        Me.PriorValueTextBox = New System.Windows.Forms.TextBox()
-        Me.ReplacementRateTextBox = New System.Windows.Forms.TextBox()
+        Me.txtYCZ = New System.Windows.Forms.TextBox()
+        Me.txtCZL = New System.Windows.Forms.TextBox()
         Me.Label20 = New System.Windows.Forms.Label()
         Me.DepreciationTextBox = New System.Windows.Forms.TextBox()
         Me.Label19 = New System.Windows.Forms.Label()
-        Me.ExpectedLifeRangeTextBox = New System.Windows.Forms.TextBox()
+        Me.txtYJTQJ = New System.Windows.Forms.TextBox()
         Me.Label18 = New System.Windows.Forms.Label()
         Me.DepreciationPeriodTextBox = New System.Windows.Forms.TextBox()
         Me.Label17 = New System.Windows.Forms.Label()
@@ -141,7 +141,7 @@ Partial Class ufrmZclist
         Me.Label39 = New System.Windows.Forms.Label()
         Me.Label43 = New System.Windows.Forms.Label()
         Me.Label30 = New System.Windows.Forms.Label()
-        Me.AdjustmentTextBox = New System.Windows.Forms.TextBox()
+        Me.txtYZTZ = New System.Windows.Forms.TextBox()
         Me.Label21 = New System.Windows.Forms.Label()
         Me.UnitPriceTextBox = New System.Windows.Forms.TextBox()
         Me.Label69 = New System.Windows.Forms.Label()
@@ -149,10 +149,10 @@ Partial Class ufrmZclist
         Me.Label70 = New System.Windows.Forms.Label()
         Me.StockQuantityTextBox = New System.Windows.Forms.TextBox()
         Me.Label71 = New System.Windows.Forms.Label()
-        Me.EntryQuantityTextBox = New System.Windows.Forms.TextBox()
+        Me.txtJCSL = New System.Windows.Forms.TextBox()
         Me.Label72 = New System.Windows.Forms.Label()
         Me.Label73 = New System.Windows.Forms.Label()
-        Me.PackagedQuantityTextBox = New System.Windows.Forms.TextBox()
+        Me.txtBFSL = New System.Windows.Forms.TextBox()
         Me.txtMEMO = New System.Windows.Forms.TextBox()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.txt2YZ = New System.Windows.Forms.TextBox()
@@ -240,9 +240,9 @@ Partial Class ufrmZclist
         Me.TabPage2.Controls.Add(Me.btnPic)
         Me.TabPage2.Controls.Add(Me.picPhoto)
         Me.TabPage2.Controls.Add(Me.Label73)
-        Me.TabPage2.Controls.Add(Me.PackagedQuantityTextBox)
+        Me.TabPage2.Controls.Add(Me.txtBFSL)
         Me.TabPage2.Controls.Add(Me.Label72)
-        Me.TabPage2.Controls.Add(Me.EntryQuantityTextBox)
+        Me.TabPage2.Controls.Add(Me.txtJCSL)
         Me.TabPage2.Controls.Add(Me.StockQuantityTextBox)
         Me.TabPage2.Controls.Add(Me.Label71)
         Me.TabPage2.Controls.Add(Me.lbZCID)
@@ -250,16 +250,16 @@ Partial Class ufrmZclist
         Me.TabPage2.Controls.Add(Me.StatusComboBox)
         Me.TabPage2.Controls.Add(Me.txtMEMO)
         Me.TabPage2.Controls.Add(Me.Label9)
-        Me.TabPage2.Controls.Add(Me.DepartmentButton)
+        Me.TabPage2.Controls.Add(Me.btnBDFS)
         Me.TabPage2.Controls.Add(Me.txtJE)
-        Me.TabPage2.Controls.Add(Me.AdjustmentTextBox)
+        Me.TabPage2.Controls.Add(Me.txtYZTZ)
         Me.TabPage2.Controls.Add(Me.Label21)
         Me.TabPage2.Controls.Add(Me.Label70)
         Me.TabPage2.Controls.Add(Me.UnitPriceTextBox)
         Me.TabPage2.Controls.Add(Me.Label30)
         Me.TabPage2.Controls.Add(Me.Label69)
         Me.TabPage2.Controls.Add(Me.TabControl1)
-        Me.TabPage2.Controls.Add(Me.ReportButton)
+        Me.TabPage2.Controls.Add(Me.btnXlb)
         Me.TabPage2.Controls.Add(Me.txtTYPID)
         Me.TabPage2.Controls.Add(Me.txtTYPBH)
         Me.TabPage2.Controls.Add(Me.txtTYPNAM)
@@ -337,16 +337,16 @@ Partial Class ufrmZclist
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPNAM, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPBH, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPID, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.ReportButton, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.btnXlb, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.TabControl1, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label69, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label30, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.UnitPriceTextBox, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label70, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label21, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.AdjustmentTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtYZTZ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtJE, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.DepartmentButton, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.btnBDFS, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label9, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtMEMO, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.StatusComboBox, 0)
@@ -354,9 +354,9 @@ Partial Class ufrmZclist
         Me.TabPage2.Controls.SetChildIndex(Me.lbZCID, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label71, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.StockQuantityTextBox, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.EntryQuantityTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtJCSL, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label72, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PackagedQuantityTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtBFSL, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label73, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.picPhoto, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnPic, 0)
@@ -393,7 +393,7 @@ Partial Class ufrmZclist
         Me.pnlBottom.Controls.Add(Me.Label40)
         Me.pnlBottom.Controls.Add(Me.DepreciationMethodCombo)
         Me.pnlBottom.Controls.Add(Me.Label64)
-        Me.pnlBottom.Controls.Add(Me.DepreciationRateCombo)
+        Me.pnlBottom.Controls.Add(Me.cmb1JTZJ)
         Me.pnlBottom.Controls.Add(Me.Label63)
         Me.pnlBottom.Controls.Add(Me.chkView)
         Me.pnlBottom.Size = New System.Drawing.Size(985, 54)
@@ -408,7 +408,7 @@ Partial Class ufrmZclist
         Me.pnlBottom.Controls.SetChildIndex(Me.btnAdvance, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.chkView, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label63, 0)
-        Me.pnlBottom.Controls.SetChildIndex(Me.DepreciationRateCombo, 0)
+        Me.pnlBottom.Controls.SetChildIndex(Me.cmb1JTZJ, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label64, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.DepreciationMethodCombo, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label40, 0)
@@ -1011,17 +1011,17 @@ Partial Class ufrmZclist
         Me.UsageTypeButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.UsageTypeButton.UseVisualStyleBackColor = True
         '
-        'DepartmentButton
+        'btnBDFS
         '
-        Me.DepartmentButton.Font = New System.Drawing.Font("宋体", 9.0!)
-        Me.DepartmentButton.Location = New System.Drawing.Point(481, 145)
-        Me.DepartmentButton.Name = "btnBDFS"
-        Me.DepartmentButton.Size = New System.Drawing.Size(26, 22)
-        Me.DepartmentButton.TabIndex = 304
-        Me.DepartmentButton.Text = "..."
-        Me.DepartmentButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.DepartmentButton.UseVisualStyleBackColor = True
-        Me.DepartmentButton.Visible = False
+        Me.btnBDFS.Font = New System.Drawing.Font("宋体", 9.0!)
+        Me.btnBDFS.Location = New System.Drawing.Point(481, 145)
+        Me.btnBDFS.Name = "btnBDFS"
+        Me.btnBDFS.Size = New System.Drawing.Size(26, 22)
+        Me.btnBDFS.TabIndex = 304
+        Me.btnBDFS.Text = "..."
+        Me.btnBDFS.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnBDFS.UseVisualStyleBackColor = True
+        Me.btnBDFS.Visible = False
         '
         'UsageStatusButton
         '
@@ -1074,15 +1074,15 @@ Partial Class ufrmZclist
         Me.Label63.TabIndex = 78
         Me.Label63.Text = "是否折旧:"
         '
-        'DepreciationRateCombo
+        'cmb1JTZJ
         '
-        Me.DepreciationRateCombo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.DepreciationRateCombo.FormattingEnabled = True
-        Me.DepreciationRateCombo.Items.AddRange(New Object() {"全部", "计提", "不计提"})
-        Me.DepreciationRateCombo.Location = New System.Drawing.Point(280, 4)
-        Me.DepreciationRateCombo.Name = "cmb1JTZJ"
-        Me.DepreciationRateCombo.Size = New System.Drawing.Size(94, 22)
-        Me.DepreciationRateCombo.TabIndex = 79
+        Me.cmb1JTZJ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb1JTZJ.FormattingEnabled = True
+        Me.cmb1JTZJ.Items.AddRange(New Object() {"全部", "计提", "不计提"})
+        Me.cmb1JTZJ.Location = New System.Drawing.Point(280, 4)
+        Me.cmb1JTZJ.Name = "cmb1JTZJ"
+        Me.cmb1JTZJ.Size = New System.Drawing.Size(94, 22)
+        Me.cmb1JTZJ.TabIndex = 79
         '
         'DepreciationMethodCombo
         '
@@ -1102,16 +1102,16 @@ Partial Class ufrmZclist
         Me.Label64.TabIndex = 80
         Me.Label64.Text = "折旧方法:"
         '
-        'ReportButton
+        'btnXlb
         '
-        Me.ReportButton.Font = New System.Drawing.Font("宋体", 9.0!)
-        Me.ReportButton.Location = New System.Drawing.Point(170, 89)
-        Me.ReportButton.Name = "btnXlb"
-        Me.ReportButton.Size = New System.Drawing.Size(87, 25)
-        Me.ReportButton.TabIndex = 3
-        Me.ReportButton.Text = "选择资产类型"
-        Me.ReportButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ReportButton.UseVisualStyleBackColor = True
+        Me.btnXlb.Font = New System.Drawing.Font("宋体", 9.0!)
+        Me.btnXlb.Location = New System.Drawing.Point(170, 89)
+        Me.btnXlb.Name = "btnXlb"
+        Me.btnXlb.Size = New System.Drawing.Size(87, 25)
+        Me.btnXlb.TabIndex = 3
+        Me.btnXlb.Text = "选择资产类型"
+        Me.btnXlb.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnXlb.UseVisualStyleBackColor = True
         '
         'txtTYPID
         '
@@ -1169,8 +1169,8 @@ Partial Class ufrmZclist
         Me.tabD1.Controls.Add(Me.Label79)
         Me.tabD1.Controls.Add(Me.AllocationTypeComboBox)
         Me.tabD1.Controls.Add(Me.btnRecount)
-        Me.tabD1.Controls.Add(Me.JointDepreciationCheckBox)
-        Me.tabD1.Controls.Add(Me.DepreciationRangeTextBox)
+        Me.tabD1.Controls.Add(Me.chkJTZJ)
+        Me.tabD1.Controls.Add(Me.txtZJQJS)
         Me.tabD1.Controls.Add(Me.Label23)
         Me.tabD1.Controls.Add(Me.cmbEXP3)
         Me.tabD1.Controls.Add(Me.Label58)
@@ -1180,23 +1180,23 @@ Partial Class ufrmZclist
         Me.tabD1.Controls.Add(Me.Label14)
         Me.tabD1.Controls.Add(Me.MastExp1)
         Me.tabD1.Controls.Add(Me.Label34)
-        Me.tabD1.Controls.Add(Me.PriceRangeTextBox)
-        Me.tabD1.Controls.Add(Me.PaymentMethodComboBox)
+        Me.tabD1.Controls.Add(Me.txtJGQJ)
+        Me.tabD1.Controls.Add(Me.cmbZJFF1)
         Me.tabD1.Controls.Add(Me.Label32)
         Me.tabD1.Controls.Add(Me.WorkloadTextBox)
         Me.tabD1.Controls.Add(Me.Label28)
         Me.tabD1.Controls.Add(Me.txtGZLALL)
         Me.tabD1.Controls.Add(Me.Label29)
-        Me.tabD1.Controls.Add(Me.PaymentMethodSecondComboBox)
+        Me.tabD1.Controls.Add(Me.cmbZJFF)
         Me.tabD1.Controls.Add(Me.Label27)
         Me.tabD1.Controls.Add(Me.AssetValueTextBox)
         Me.tabD1.Controls.Add(Me.Label24)
-        Me.tabD1.Controls.Add(Me.PriorValueTextBox)
-        Me.tabD1.Controls.Add(Me.ReplacementRateTextBox)
+        Me.tabD1.Controls.Add(Me.txtYCZ)
+        Me.tabD1.Controls.Add(Me.txtCZL)
         Me.tabD1.Controls.Add(Me.Label20)
         Me.tabD1.Controls.Add(Me.DepreciationTextBox)
         Me.tabD1.Controls.Add(Me.Label19)
-        Me.tabD1.Controls.Add(Me.ExpectedLifeRangeTextBox)
+        Me.tabD1.Controls.Add(Me.txtYJTQJ)
         Me.tabD1.Controls.Add(Me.Label18)
         Me.tabD1.Controls.Add(Me.DepreciationPeriodTextBox)
         Me.tabD1.Controls.Add(Me.Label17)
@@ -1255,27 +1255,27 @@ Partial Class ufrmZclist
         Me.btnRecount.Text = "初始化折旧"
         Me.btnRecount.UseVisualStyleBackColor = True
         '
-        'JointDepreciationCheckBox
+        'chkJTZJ
         '
-        Me.JointDepreciationCheckBox.AutoSize = True
-        Me.JointDepreciationCheckBox.ForeColor = System.Drawing.Color.Crimson
-        Me.JointDepreciationCheckBox.Location = New System.Drawing.Point(18, 8)
-        Me.JointDepreciationCheckBox.Name = "chkJTZJ"
-        Me.JointDepreciationCheckBox.Size = New System.Drawing.Size(250, 18)
-        Me.JointDepreciationCheckBox.TabIndex = 23
-        Me.JointDepreciationCheckBox.Tag = "JTZJ"
-        Me.JointDepreciationCheckBox.Text = "是否需要计提折旧费(勾选表示计提)"
-        Me.JointDepreciationCheckBox.UseVisualStyleBackColor = True
+        Me.chkJTZJ.AutoSize = True
+        Me.chkJTZJ.ForeColor = System.Drawing.Color.Crimson
+        Me.chkJTZJ.Location = New System.Drawing.Point(18, 8)
+        Me.chkJTZJ.Name = "chkJTZJ"
+        Me.chkJTZJ.Size = New System.Drawing.Size(250, 18)
+        Me.chkJTZJ.TabIndex = 23
+        Me.chkJTZJ.Tag = "JTZJ"
+        Me.chkJTZJ.Text = "是否需要计提折旧费(勾选表示计提)"
+        Me.chkJTZJ.UseVisualStyleBackColor = True
         '
-        'DepreciationRangeTextBox
+        'txtZJQJS
         '
-        Me.DepreciationRangeTextBox.Location = New System.Drawing.Point(359, 135)
-        Me.DepreciationRangeTextBox.Name = "txtZJQJS"
-        Me.DepreciationRangeTextBox.Size = New System.Drawing.Size(60, 23)
-        Me.DepreciationRangeTextBox.TabIndex = 398
-        Me.DepreciationRangeTextBox.Tag = "ZJQJS"
-        Me.DepreciationRangeTextBox.Text = "0"
-        Me.DepreciationRangeTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtZJQJS.Location = New System.Drawing.Point(359, 135)
+        Me.txtZJQJS.Name = "txtZJQJS"
+        Me.txtZJQJS.Size = New System.Drawing.Size(60, 23)
+        Me.txtZJQJS.TabIndex = 398
+        Me.txtZJQJS.Tag = "ZJQJS"
+        Me.txtZJQJS.Text = "0"
+        Me.txtZJQJS.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label23
         '
@@ -1370,28 +1370,28 @@ Partial Class ufrmZclist
         Me.Label34.TabIndex = 432
         Me.Label34.Text = "开始计提月份:"
         '
-        'PriceRangeTextBox
+        'txtJGQJ
         '
-        Me.PriceRangeTextBox.Location = New System.Drawing.Point(359, 27)
-        Me.PriceRangeTextBox.Name = "txtJGQJ"
-        Me.PriceRangeTextBox.Size = New System.Drawing.Size(60, 23)
-        Me.PriceRangeTextBox.TabIndex = 429
-        Me.PriceRangeTextBox.Tag = "JGQJ"
-        Me.PriceRangeTextBox.Text = "0"
-        Me.PriceRangeTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtJGQJ.Location = New System.Drawing.Point(359, 27)
+        Me.txtJGQJ.Name = "txtJGQJ"
+        Me.txtJGQJ.Size = New System.Drawing.Size(60, 23)
+        Me.txtJGQJ.TabIndex = 429
+        Me.txtJGQJ.Tag = "JGQJ"
+        Me.txtJGQJ.Text = "0"
+        Me.txtJGQJ.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'PaymentMethodComboBox
+        'cmbZJFF1
         '
-        Me.PaymentMethodComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.PaymentMethodComboBox.Enabled = False
-        Me.PaymentMethodComboBox.Font = New System.Drawing.Font("宋体", 11.0!)
-        Me.PaymentMethodComboBox.FormattingEnabled = True
-        Me.PaymentMethodComboBox.Location = New System.Drawing.Point(102, 188)
-        Me.PaymentMethodComboBox.Name = "cmbZJFF1"
-        Me.PaymentMethodComboBox.Size = New System.Drawing.Size(134, 23)
-        Me.PaymentMethodComboBox.TabIndex = 416
-        Me.PaymentMethodComboBox.Tag = "ZJFF1"
-        Me.PaymentMethodComboBox.Visible = False
+        Me.cmbZJFF1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbZJFF1.Enabled = False
+        Me.cmbZJFF1.Font = New System.Drawing.Font("宋体", 11.0!)
+        Me.cmbZJFF1.FormattingEnabled = True
+        Me.cmbZJFF1.Location = New System.Drawing.Point(102, 188)
+        Me.cmbZJFF1.Name = "cmbZJFF1"
+        Me.cmbZJFF1.Size = New System.Drawing.Size(134, 23)
+        Me.cmbZJFF1.TabIndex = 416
+        Me.cmbZJFF1.Tag = "ZJFF1"
+        Me.cmbZJFF1.Visible = False
         '
         'Label32
         '
@@ -1443,16 +1443,16 @@ Partial Class ufrmZclist
         Me.Label29.TabIndex = 412
         Me.Label29.Text = "计划总工作量:"
         '
-        'PaymentMethodSecondComboBox
+        'cmbZJFF
         '
-        Me.PaymentMethodSecondComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.PaymentMethodSecondComboBox.Font = New System.Drawing.Font("宋体", 11.0!)
-        Me.PaymentMethodSecondComboBox.FormattingEnabled = True
-        Me.PaymentMethodSecondComboBox.Location = New System.Drawing.Point(102, 135)
-        Me.PaymentMethodSecondComboBox.Name = "cmbZJFF"
-        Me.PaymentMethodSecondComboBox.Size = New System.Drawing.Size(135, 23)
-        Me.PaymentMethodSecondComboBox.TabIndex = 399
-        Me.PaymentMethodSecondComboBox.Tag = "ZJFF"
+        Me.cmbZJFF.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbZJFF.Font = New System.Drawing.Font("宋体", 11.0!)
+        Me.cmbZJFF.FormattingEnabled = True
+        Me.cmbZJFF.Location = New System.Drawing.Point(102, 135)
+        Me.cmbZJFF.Name = "cmbZJFF"
+        Me.cmbZJFF.Size = New System.Drawing.Size(135, 23)
+        Me.cmbZJFF.TabIndex = 399
+        Me.cmbZJFF.Tag = "ZJFF"
         '
         'Label27
         '
@@ -1483,26 +1483,26 @@ Partial Class ufrmZclist
         Me.Label24.TabIndex = 407
         Me.Label24.Text = "资产净值:"
         '
-        'PriorValueTextBox
+        'txtYCZ
         '
-        Me.PriorValueTextBox.Location = New System.Drawing.Point(418, 81)
-        Me.PriorValueTextBox.Name = "txtYCZ"
-        Me.PriorValueTextBox.Size = New System.Drawing.Size(76, 23)
-        Me.PriorValueTextBox.TabIndex = 397
-        Me.PriorValueTextBox.Tag = "YCZ"
-        Me.PriorValueTextBox.Text = "0"
-        Me.PriorValueTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtYCZ.Location = New System.Drawing.Point(418, 81)
+        Me.txtYCZ.Name = "txtYCZ"
+        Me.txtYCZ.Size = New System.Drawing.Size(76, 23)
+        Me.txtYCZ.TabIndex = 397
+        Me.txtYCZ.Tag = "YCZ"
+        Me.txtYCZ.Text = "0"
+        Me.txtYCZ.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'ReplacementRateTextBox
+        'txtCZL
         '
-        Me.ReplacementRateTextBox.Location = New System.Drawing.Point(359, 81)
-        Me.ReplacementRateTextBox.Name = "txtCZL"
-        Me.ReplacementRateTextBox.ReadOnly = True
-        Me.ReplacementRateTextBox.Size = New System.Drawing.Size(60, 23)
-        Me.ReplacementRateTextBox.TabIndex = 396
-        Me.ReplacementRateTextBox.Tag = "CZL"
-        Me.ReplacementRateTextBox.Text = "0"
-        Me.ReplacementRateTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtCZL.Location = New System.Drawing.Point(359, 81)
+        Me.txtCZL.Name = "txtCZL"
+        Me.txtCZL.ReadOnly = True
+        Me.txtCZL.Size = New System.Drawing.Size(60, 23)
+        Me.txtCZL.TabIndex = 396
+        Me.txtCZL.Tag = "CZL"
+        Me.txtCZL.Text = "0"
+        Me.txtCZL.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label20
         '
@@ -1533,15 +1533,15 @@ Partial Class ufrmZclist
         Me.Label19.TabIndex = 403
         Me.Label19.Text = "已累计折旧:"
         '
-        'ExpectedLifeRangeTextBox
+        'txtYJTQJ
         '
-        Me.ExpectedLifeRangeTextBox.Location = New System.Drawing.Point(102, 54)
-        Me.ExpectedLifeRangeTextBox.Name = "txtYJTQJ"
-        Me.ExpectedLifeRangeTextBox.Size = New System.Drawing.Size(135, 23)
-        Me.ExpectedLifeRangeTextBox.TabIndex = 394
-        Me.ExpectedLifeRangeTextBox.Tag = "YJTQJ"
-        Me.ExpectedLifeRangeTextBox.Text = "0"
-        Me.ExpectedLifeRangeTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtYJTQJ.Location = New System.Drawing.Point(102, 54)
+        Me.txtYJTQJ.Name = "txtYJTQJ"
+        Me.txtYJTQJ.Size = New System.Drawing.Size(135, 23)
+        Me.txtYJTQJ.TabIndex = 394
+        Me.txtYJTQJ.Tag = "YJTQJ"
+        Me.txtYJTQJ.Text = "0"
+        Me.txtYJTQJ.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label18
         '
@@ -1901,15 +1901,15 @@ Partial Class ufrmZclist
         Me.Label30.TabIndex = 430
         Me.Label30.Text = "下次定检日:"
         '
-        'AdjustmentTextBox
+        'txtYZTZ
         '
-        Me.AdjustmentTextBox.Location = New System.Drawing.Point(329, 198)
-        Me.AdjustmentTextBox.Name = "txtYZTZ"
-        Me.AdjustmentTextBox.Size = New System.Drawing.Size(57, 23)
-        Me.AdjustmentTextBox.TabIndex = 417
-        Me.AdjustmentTextBox.Tag = "YZTZ"
-        Me.AdjustmentTextBox.Text = "0"
-        Me.AdjustmentTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtYZTZ.Location = New System.Drawing.Point(329, 198)
+        Me.txtYZTZ.Name = "txtYZTZ"
+        Me.txtYZTZ.Size = New System.Drawing.Size(57, 23)
+        Me.txtYZTZ.TabIndex = 417
+        Me.txtYZTZ.Tag = "YZTZ"
+        Me.txtYZTZ.Text = "0"
+        Me.txtYZTZ.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label21
         '
@@ -1984,20 +1984,20 @@ Partial Class ufrmZclist
         Me.Label71.Text = "库存数量:"
         Me.Label71.Visible = False
         '
-        'EntryQuantityTextBox
+        'txtJCSL
         '
-        Me.EntryQuantityTextBox.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.EntryQuantityTextBox.ForeColor = System.Drawing.Color.Crimson
-        Me.EntryQuantityTextBox.Location = New System.Drawing.Point(252, 254)
-        Me.EntryQuantityTextBox.MaxLength = 150
-        Me.EntryQuantityTextBox.Name = "txtJCSL"
-        Me.EntryQuantityTextBox.ReadOnly = True
-        Me.EntryQuantityTextBox.Size = New System.Drawing.Size(157, 23)
-        Me.EntryQuantityTextBox.TabIndex = 516
-        Me.EntryQuantityTextBox.Tag = "JCSL"
-        Me.EntryQuantityTextBox.Text = "0"
-        Me.EntryQuantityTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.EntryQuantityTextBox.Visible = False
+        Me.txtJCSL.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.txtJCSL.ForeColor = System.Drawing.Color.Crimson
+        Me.txtJCSL.Location = New System.Drawing.Point(252, 254)
+        Me.txtJCSL.MaxLength = 150
+        Me.txtJCSL.Name = "txtJCSL"
+        Me.txtJCSL.ReadOnly = True
+        Me.txtJCSL.Size = New System.Drawing.Size(157, 23)
+        Me.txtJCSL.TabIndex = 516
+        Me.txtJCSL.Tag = "JCSL"
+        Me.txtJCSL.Text = "0"
+        Me.txtJCSL.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtJCSL.Visible = False
         '
         'Label72
         '
@@ -2019,19 +2019,19 @@ Partial Class ufrmZclist
         Me.Label73.TabIndex = 519
         Me.Label73.Text = "报废数量:"
         '
-        'PackagedQuantityTextBox
+        'txtBFSL
         '
-        Me.PackagedQuantityTextBox.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.PackagedQuantityTextBox.ForeColor = System.Drawing.Color.Crimson
-        Me.PackagedQuantityTextBox.Location = New System.Drawing.Point(329, 144)
-        Me.PackagedQuantityTextBox.MaxLength = 150
-        Me.PackagedQuantityTextBox.Name = "txtBFSL"
-        Me.PackagedQuantityTextBox.ReadOnly = True
-        Me.PackagedQuantityTextBox.Size = New System.Drawing.Size(151, 23)
-        Me.PackagedQuantityTextBox.TabIndex = 518
-        Me.PackagedQuantityTextBox.Tag = "BFSL"
-        Me.PackagedQuantityTextBox.Text = "0"
-        Me.PackagedQuantityTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtBFSL.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.txtBFSL.ForeColor = System.Drawing.Color.Crimson
+        Me.txtBFSL.Location = New System.Drawing.Point(329, 144)
+        Me.txtBFSL.MaxLength = 150
+        Me.txtBFSL.Name = "txtBFSL"
+        Me.txtBFSL.ReadOnly = True
+        Me.txtBFSL.Size = New System.Drawing.Size(151, 23)
+        Me.txtBFSL.TabIndex = 518
+        Me.txtBFSL.Tag = "BFSL"
+        Me.txtBFSL.Text = "0"
+        Me.txtBFSL.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'txtMEMO
         '

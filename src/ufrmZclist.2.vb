@@ -25,16 +25,16 @@ Partial Public Class ufrmZclist
             .txtSL.Text = "1"
             .txtYZ.Text = "0"
             .DepreciationPeriodTextBox.Text = "0"
-            .ExpectedLifeRangeTextBox.Text = "0"
+            .txtYJTQJ.Text = "0"
             .DepreciationTextBox.Text = "0"
-            .ReplacementRateTextBox.Text = "0"
-            .PriorValueTextBox.Text = "0"
-            .AdjustmentTextBox.Text = "0"
+            .txtCZL.Text = "0"
+            .txtYCZ.Text = "0"
+            .txtYZTZ.Text = "0"
             .AssetValueTextBox.Text = "0"
             .txtGZLALL.Text = "0"
             .WorkloadTextBox.Text = "0"
-            .PriceRangeTextBox.Text = "0"
-            .DepreciationRangeTextBox.Text = "0"
+            .txtJGQJ.Text = "0"
+            .txtZJQJS.Text = "0"
             ' Setting index 0 on an empty ComboBox throws, so an empty list keeps its current
             ' index instead.
             Me.StorageLocationCombo.SelectedIndex = IIf(Me.StorageLocationCombo.Items.Count > 0, 0, Me.StorageLocationCombo.SelectedIndex)
@@ -100,8 +100,8 @@ Partial Public Class ufrmZclist
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'变动方式'", True, sysUtils.pubTempHash2, Me.ChangeMethodComboBox)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, Me.AllocationTypeComboBox)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, Me.cmbEXP3)
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, Me.PaymentMethodSecondComboBox)
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, Me.PaymentMethodComboBox)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, Me.cmbZJFF)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, Me.cmbZJFF1)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, Me.DepreciationMethodCombo)
 
         ' These "全部" entries must be added after the lookup fills so they end up last. The Shown
@@ -144,7 +144,7 @@ Partial Public Class ufrmZclist
                 tvData.TopNode.Expand()
             End If
         End If
-        DepreciationRateCombo.SelectedIndex = IIf(DepreciationRateCombo.Items.Count > 0, 0, DepreciationRateCombo.SelectedIndex)
+        cmb1JTZJ.SelectedIndex = IIf(cmb1JTZJ.Items.Count > 0, 0, cmb1JTZJ.SelectedIndex)
         ' This defaults to the "全部" entry added last in the Load handler, not to a real
         ' depreciation method.
         DepreciationMethodCombo.SelectedIndex = IIf(DepreciationMethodCombo.Items.Count > 0, DepreciationMethodCombo.Items.Count - 1, DepreciationMethodCombo.SelectedIndex)

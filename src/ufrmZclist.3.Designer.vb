@@ -52,18 +52,18 @@ Partial Class ufrmZclist
     Friend WithEvents EntryDateButton As System.Windows.Forms.Button
     Friend WithEvents StorageButton As System.Windows.Forms.Button
     Friend WithEvents UsageTypeButton As System.Windows.Forms.Button
-    Friend WithEvents DepartmentButton As System.Windows.Forms.Button
+    Friend WithEvents btnBDFS As System.Windows.Forms.Button
     Friend WithEvents UsageStatusButton As System.Windows.Forms.Button
     Friend WithEvents ImageList As System.Windows.Forms.ImageList
     Friend WithEvents btnCopy As System.Windows.Forms.Button
     Friend WithEvents tvData As System.Windows.Forms.TreeView
     Friend WithEvents DepreciationMethodCombo As System.Windows.Forms.ComboBox
     Friend WithEvents Label64 As System.Windows.Forms.Label
-    Friend WithEvents DepreciationRateCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb1JTZJ As System.Windows.Forms.ComboBox
     Friend WithEvents Label63 As System.Windows.Forms.Label
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents tabD1 As System.Windows.Forms.TabPage
-    Friend WithEvents ReportButton As System.Windows.Forms.Button
+    Friend WithEvents btnXlb As System.Windows.Forms.Button
     Friend WithEvents txtTYPID As System.Windows.Forms.TextBox
     Friend WithEvents txtTYPBH As System.Windows.Forms.TextBox
     Friend WithEvents txtTYPNAM As System.Windows.Forms.TextBox

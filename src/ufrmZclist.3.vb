@@ -53,9 +53,9 @@ Partial Public Class ufrmZclist
 
 
         WhereCon = ""
-        If DepreciationRateCombo.SelectedIndex = 1 Then
+        If cmb1JTZJ.SelectedIndex = 1 Then
             WhereCon = "(isnull(JTZJ,0)=1)"
-        ElseIf DepreciationRateCombo.SelectedIndex = 2 Then
+        ElseIf cmb1JTZJ.SelectedIndex = 2 Then
             WhereCon = "(isnull(JTZJ,0)=0)"
         End If
         edtForm.Buildwhe = edtForm.Buildwhe & sysUtils.returnStr(WhereCon.Trim = "", "", " and (" + WhereCon + ")")

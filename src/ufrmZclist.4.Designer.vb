@@ -6,37 +6,37 @@ Partial Class ufrmZclist
     Friend WithEvents UnitPriceTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label69 As System.Windows.Forms.Label
     Friend WithEvents Label73 As System.Windows.Forms.Label
-    Friend WithEvents PackagedQuantityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtBFSL As System.Windows.Forms.TextBox
     Friend WithEvents Label72 As System.Windows.Forms.Label
-    Friend WithEvents EntryQuantityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtJCSL As System.Windows.Forms.TextBox
     Friend WithEvents StockQuantityTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label71 As System.Windows.Forms.Label
     Friend WithEvents txtMEMO As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents MastExp1 As System.Windows.Forms.MaskedTextBox
     Friend WithEvents Label34 As System.Windows.Forms.Label
-    Friend WithEvents PriceRangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtJGQJ As System.Windows.Forms.TextBox
     Friend WithEvents Label30 As System.Windows.Forms.Label
-    Friend WithEvents AdjustmentTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtYZTZ As System.Windows.Forms.TextBox
     Friend WithEvents Label21 As System.Windows.Forms.Label
-    Friend WithEvents PaymentMethodComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbZJFF1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents WorkloadTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label28 As System.Windows.Forms.Label
     Friend WithEvents txtGZLALL As System.Windows.Forms.TextBox
     Friend WithEvents Label29 As System.Windows.Forms.Label
-    Friend WithEvents PaymentMethodSecondComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbZJFF As System.Windows.Forms.ComboBox
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents AssetValueTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label24 As System.Windows.Forms.Label
-    Friend WithEvents DepreciationRangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtZJQJS As System.Windows.Forms.TextBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents PriorValueTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents ReplacementRateTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtYCZ As System.Windows.Forms.TextBox
+    Friend WithEvents txtCZL As System.Windows.Forms.TextBox
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents DepreciationTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents ExpectedLifeRangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtYJTQJ As System.Windows.Forms.TextBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents DepreciationPeriodTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label17 As System.Windows.Forms.Label
@@ -59,6 +59,6 @@ Partial Class ufrmZclist
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents cmbEXP3 As System.Windows.Forms.ComboBox
     Friend WithEvents Label58 As System.Windows.Forms.Label
-    Friend WithEvents JointDepreciationCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJTZJ As System.Windows.Forms.CheckBox
     Friend WithEvents lbZCID As System.Windows.Forms.Label
 End Class

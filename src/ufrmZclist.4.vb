@@ -41,7 +41,7 @@ Partial Public Class ufrmZclist
     Private Sub txtEXP2_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtEXP2.Leave
     End Sub
     '预残值
-    Private Sub txtYCZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PriorValueTextBox.Leave
+    Private Sub txtYCZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYCZ.Leave
 
     End Sub
     '计提折旧
@@ -49,7 +49,7 @@ Partial Public Class ufrmZclist
 
     End Sub
 
-    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdjustmentTextBox.Leave
+    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYZTZ.Leave
 
     End Sub
     '计提折旧 改 现值
@@ -61,23 +61,23 @@ Partial Public Class ufrmZclist
             ' Current value is original value minus accumulated depreciation, e.g. 1000 - 250 =
             ' 750.00.
             AssetValueTextBox.Text = Format(dbYZ - dbZJ, "0.00")
-            PriorValueTextBox.Text = IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text.Trim)
+            txtYCZ.Text = IIf(txtYCZ.Text = "", "0", txtYCZ.Text.Trim)
             ' Residual rate is residual value divided by original value, to 4 places: 50 / 1000 =
             ' 0.05. IIf evaluates both branches, so the division still runs when the original
             ' value is "0". With Double this gives Infinity or NaN, not an error, and the result
             ' is discarded.
-            ReplacementRateTextBox.Text = IIf(txtYZ.Text = "" Or txtYZ.Text = "0", "0", Math.Round(IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text.Trim) / IIf(txtYZ.Text.Trim = "", "0", txtYZ.Text.Trim), 4))
+            txtCZL.Text = IIf(txtYZ.Text = "" Or txtYZ.Text = "0", "0", Math.Round(IIf(txtYCZ.Text = "", "0", txtYCZ.Text.Trim) / IIf(txtYZ.Text.Trim = "", "0", txtYZ.Text.Trim), 4))
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
     '预残值 改 残值率
-    Private Sub txtYCZ_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PriorValueTextBox.KeyUp
+    Private Sub txtYCZ_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtYCZ.KeyUp
         txtYZ.Text = IIf(txtYZ.Text = "", "0", txtYZ.Text)
-        PriorValueTextBox.Text = IIf(PriorValueTextBox.Text = "", "0", PriorValueTextBox.Text)
+        txtYCZ.Text = IIf(txtYCZ.Text = "", "0", txtYCZ.Text)
         ' Same residual-rate rule as in txtYZ_KeyUp. Val reads a lone decimal point as 0, and
         ' an original value of 0 (or 0.00) gives rate 0.
-        ReplacementRateTextBox.Text = IIf(Val(txtYZ.Text) = 0, "0", Math.Round(Val(PriorValueTextBox.Text) / Val(txtYZ.Text), 4))
+        txtCZL.Text = IIf(Val(txtYZ.Text) = 0, "0", Math.Round(Val(txtYCZ.Text) / Val(txtYZ.Text), 4))
 
     End Sub
 
@@ -135,23 +135,23 @@ Partial Public Class ufrmZclist
             DirectCast(sender, System.Windows.Forms.TextBox).Text = "0"
         End Try
     End Sub
-    Private Sub cmbZJFF_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentMethodSecondComboBox.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
-        PaymentMethodComboBox.Enabled = False
+    Private Sub cmbZJFF_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbZJFF.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
+        cmbZJFF1.Enabled = False
         ' Only double-declining balance selects the first payment method and keeps the
         ' depreciation range editable. Any other method sets the range to 0.
-        PaymentMethodComboBox.SelectedIndex = IIf(PaymentMethodSecondComboBox.Text = "双倍余额递减法", 0, -1)
-        DepreciationRangeTextBox.Enabled = PaymentMethodSecondComboBox.Text = "双倍余额递减法"
-        DepreciationRangeTextBox.Text = IIf(PaymentMethodSecondComboBox.Text <> "双倍余额递减法", "0", DepreciationRangeTextBox.Text.Trim)
-        txtGZLALL.Enabled = PaymentMethodSecondComboBox.Text = "工作量法"
-        WorkloadTextBox.Enabled = PaymentMethodSecondComboBox.Text = "工作量法"
+        cmbZJFF1.SelectedIndex = IIf(cmbZJFF.Text = "双倍余额递减法", 0, -1)
+        txtZJQJS.Enabled = cmbZJFF.Text = "双倍余额递减法"
+        txtZJQJS.Text = IIf(cmbZJFF.Text <> "双倍余额递减法", "0", txtZJQJS.Text.Trim)
+        txtGZLALL.Enabled = cmbZJFF.Text = "工作量法"
+        WorkloadTextBox.Enabled = cmbZJFF.Text = "工作量法"
         ' Setting Checked by code raises CheckedChanged, which unlocks the depreciation fields. It
         ' does not raise Click, so the reset in chkJTZJ_Click does not run.
-        JointDepreciationCheckBox.Checked = PaymentMethodSecondComboBox.Text <> ""
+        chkJTZJ.Checked = cmbZJFF.Text <> ""
     End Sub
     Private Sub txtEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
         txtSL.KeyPress, txtJE.KeyPress, UnitPriceTextBox.KeyPress, _
-        AdjustmentTextBox.KeyPress, WorkloadTextBox.KeyPress, PriorValueTextBox.KeyPress, _
-        ReplacementRateTextBox.KeyPress, DepreciationTextBox.KeyPress, DepreciationPeriodTextBox.KeyPress, txtYZ.KeyPress, txtEXP2.KeyPress, _
+        txtYZTZ.KeyPress, WorkloadTextBox.KeyPress, txtYCZ.KeyPress, _
+        txtCZL.KeyPress, DepreciationTextBox.KeyPress, DepreciationPeriodTextBox.KeyPress, txtYZ.KeyPress, txtEXP2.KeyPress, _
         txt1JZ.KeyPress, txt1DJ.KeyPress, txt1JE.KeyPress, txt1SL.KeyPress
 
         Dim str As Char = e.KeyChar
@@ -171,7 +171,7 @@ Partial Public Class ufrmZclist
     End Sub
 
     Private Sub txtSYNX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles _
-        PriceRangeTextBox.KeyPress, DepreciationRangeTextBox.KeyPress, ExpectedLifeRangeTextBox.KeyPress
+        txtJGQJ.KeyPress, txtZJQJS.KeyPress, txtYJTQJ.KeyPress
         ' Whole numbers only, so no dot is allowed.
         If IsNumeric(e.KeyChar) Or CStr(e.KeyChar) = vbBack Then
             e.Handled = False
@@ -203,21 +203,21 @@ Partial Public Class ufrmZclist
         txtJE.Text = Format(dblSL * dblDJ, "0.00")
     End Sub
     '月折旧 改 月提工作量
-    Private Sub edtYJTQJ_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ExpectedLifeRangeTextBox.KeyUp
+    Private Sub edtYJTQJ_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtYJTQJ.KeyUp
         Dim dblSum As Double = 0
         If Not (edtForm.Mainds.Tables(myhashTab("DGRDDET1")) Is Nothing) Then edtForm.Mainds.Tables(myhashTab("DGRDDET1")).clear()
         ' "BH=0" is joined to the record number, so 123 gives BH=0123, which compares as 123. An
         ' unsaved record gives BH=0.
         DetailAdapter.SelectCommand.CommandText = "select * from " & myhashTab("DGRDDET1") & " where BH=0" & lbSysbh.Text.Trim & IIf(myhashTab("SHOWDETWHE1") = "", " ", " and ") & myhashTab("SHOWDETWHE1")
         DetailAdapter.Fill(edtForm.Mainds, myhashTab("DGRDDET1"))
-        If IIf(ExpectedLifeRangeTextBox.Text = "", "0", ExpectedLifeRangeTextBox.Text) = "0" Then
+        If IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text) = "0" Then
             DepreciationTextBox.Text = "0"
             AssetValueTextBox.Text = IIf(txtYZ.Text = "", "0", txtYZ.Text)
         Else
             ' Add the monthly depreciation (YZJ) of the first N grid rows, where N is the accrued
             ' periods. Stop early if the grid has fewer rows. With N=3 at 100 each and an original
             ' value of 1000, depreciation is 300.00 and the current value is 700.00.
-            For i As Integer = 1 To IIf(ExpectedLifeRangeTextBox.Text = "", "0", ExpectedLifeRangeTextBox.Text)
+            For i As Integer = 1 To IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text)
                 If ContactGrid.Rows.Count < i Then Exit For
                 If Not (ContactGrid.Rows.Item(i - 1) Is Nothing) Then
                     If Not (ContactGrid.Rows.Item(i - 1).Cells("YZJ") Is Nothing) Then
@@ -236,13 +236,13 @@ Partial Public Class ufrmZclist
     End Sub
     '和月折旧 改 da
     Private Sub txtSYNX_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _
-        PriceRangeTextBox.KeyUp
+        txtJGQJ.KeyUp
         '请看管控公式
-        Dim dblZYNX As Double = IIf(PriceRangeTextBox.Text.Trim = "", "0", PriceRangeTextBox.Text.Trim)
+        Dim dblZYNX As Double = IIf(txtJGQJ.Text.Trim = "", "0", txtJGQJ.Text.Trim)
         Dim dblZCJMotnh As Double = 12
         ' Periods are years × 12 while depreciation is on, e.g. 5 years gives 60. Otherwise it is
         ' 0.
-        DepreciationPeriodTextBox.Text = IIf(JointDepreciationCheckBox.Checked, Format(dblZYNX * dblZCJMotnh, "0"), "0")
+        DepreciationPeriodTextBox.Text = IIf(chkJTZJ.Checked, Format(dblZYNX * dblZCJMotnh, "0"), "0")
     End Sub
 
     Private Sub leaveDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles EntryDateBox.Leave, _
@@ -255,44 +255,44 @@ Partial Public Class ufrmZclist
     End Sub
 #End Region
     '栏目查询
-    Private Sub btnXlb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportButton.Click
+    Private Sub btnXlb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXlb.Click
         Call Me.txtTYPNAM_DoubleClick(Me.txtTYPNAM, e)
     End Sub
 
-    Private Sub chkJTZJ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JointDepreciationCheckBox.CheckedChanged
-        txtYZ.ReadOnly = Not JointDepreciationCheckBox.Checked
-        PriorValueTextBox.ReadOnly = Not JointDepreciationCheckBox.Checked
-        PriceRangeTextBox.ReadOnly = Not JointDepreciationCheckBox.Checked
-        ExpectedLifeRangeTextBox.ReadOnly = Not JointDepreciationCheckBox.Checked
-        btnRecount.Enabled = JointDepreciationCheckBox.Checked
-        PaymentMethodSecondComboBox.Enabled = JointDepreciationCheckBox.Checked
-        AllocationTypeComboBox.Enabled = JointDepreciationCheckBox.Checked
+    Private Sub chkJTZJ_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkJTZJ.CheckedChanged
+        txtYZ.ReadOnly = Not chkJTZJ.Checked
+        txtYCZ.ReadOnly = Not chkJTZJ.Checked
+        txtJGQJ.ReadOnly = Not chkJTZJ.Checked
+        txtYJTQJ.ReadOnly = Not chkJTZJ.Checked
+        btnRecount.Enabled = chkJTZJ.Checked
+        cmbZJFF.Enabled = chkJTZJ.Checked
+        AllocationTypeComboBox.Enabled = chkJTZJ.Checked
     End Sub
 
-    Private Sub chkJTZJ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles JointDepreciationCheckBox.Click
+    Private Sub chkJTZJ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkJTZJ.Click
         ' Click runs after Checked has toggled. Unticking resets every depreciation field to zero.
-        If Not JointDepreciationCheckBox.Checked Then
+        If Not chkJTZJ.Checked Then
             txtEXP2.Text = "1"
             AllocationTypeComboBox.SelectedIndex = -1
             cmbEXP3.SelectedIndex = -1
-            DepreciationRangeTextBox.Text = "0"
-            PaymentMethodComboBox.SelectedIndex = -1
-            PaymentMethodSecondComboBox.SelectedIndex = -1
+            txtZJQJS.Text = "0"
+            cmbZJFF1.SelectedIndex = -1
+            cmbZJFF.SelectedIndex = -1
             WorkloadTextBox.Text = "0"
             txtGZLALL.Text = "0"
-            PriorValueTextBox.Text = "0"
-            ReplacementRateTextBox.Text = "0"
+            txtYCZ.Text = "0"
+            txtCZL.Text = "0"
             AssetValueTextBox.Text = "0"
             DepreciationTextBox.Text = "0"
-            ExpectedLifeRangeTextBox.Text = "0"
+            txtYJTQJ.Text = "0"
             DepreciationPeriodTextBox.Text = "0"
             txtYZ.Text = "0"
-            JointDepreciationCheckBox.Checked = False
+            chkJTZJ.Checked = False
             btnRecount.Enabled = False
         Else
             ' Ticking defaults the method to the first item and the allocation type to the second
             ' item, but only if nothing is chosen yet.
-            PaymentMethodSecondComboBox.SelectedIndex = IIf(PaymentMethodSecondComboBox.SelectedIndex < 0 And PaymentMethodSecondComboBox.Items.Count > 0, 0, PaymentMethodSecondComboBox.SelectedIndex)
+            cmbZJFF.SelectedIndex = IIf(cmbZJFF.SelectedIndex < 0 And cmbZJFF.Items.Count > 0, 0, cmbZJFF.SelectedIndex)
             AllocationTypeComboBox.SelectedIndex = IIf(AllocationTypeComboBox.SelectedIndex < 0 And AllocationTypeComboBox.Items.Count > 1, 1, AllocationTypeComboBox.SelectedIndex)
 
             btnRecount.Enabled = True

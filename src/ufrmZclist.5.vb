@@ -11,7 +11,7 @@ Partial Public Class ufrmZclist
         If edtForm.Mainds.Tables(myhashTab("DGRDDET2")) IsNot Nothing Then edtForm.Mainds.Tables(myhashTab("DGRDDET2")).Clear()
         adtDetn.SelectCommand.CommandText = "select * from " & myhashTab("DGRDDET2") & " where BH=" & Val(lbSysbh.Text.Trim) & IIf(myhashTab("SHOWDETWHE2") = "", " ", " and ") & myhashTab("SHOWDETWHE2")
         adtDetn.Fill(edtForm.Mainds, CStr(myhashTab("DGRDDET2")))
-        edtYJTQJ_KeyUp(ExpectedLifeRangeTextBox, Nothing)
+        edtYJTQJ_KeyUp(txtYJTQJ, Nothing)
     End Sub
 
     ''' <summary>The opened card shows its own schedules; a new card starts with none.</summary>
@@ -48,11 +48,11 @@ Partial Public Class ufrmZclist
     ''' </summary>
     Private Sub btnRecount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRecount.Click
         Dim strMsg As String = ""
-        If Not JointDepreciationCheckBox.Checked Then
+        If Not chkJTZJ.Checked Then
             strMsg = "本资产已设置为不计提折旧费"
         ElseIf readValue(lbSysbh.Text, "") = "" Or readValue(lbSysbh.Text, "") = "0" Then
             strMsg = "请先点击工具栏中[存储]按钮保存后再执行本操作!"
-        ElseIf readValue(PaymentMethodSecondComboBox.Text, ShowTyp) = readValue("工作量法", ShowTyp) Then
+        ElseIf readValue(cmbZJFF.Text, ShowTyp) = readValue("工作量法", ShowTyp) Then
             strMsg = "工作量法不需要初始化折旧"
         ElseIf Val(txtYZ.Text) = 0 Then
             strMsg = "资产原值不能为0"

@@ -45,10 +45,10 @@ Public Class AssetCardTests
             .txtSL.Text = "2" : .UnitPriceTextBox.Text = "1500"
             Ui.Invoke(frm, "edtNumeric_KeyUp", .txtSL, Nothing)
             .UsageDateBox.Text = Format(Today.AddDays(10), "yyyy-MM-dd")
-            .JointDepreciationCheckBox.Checked = True
-            Ui.Invoke(frm, "chkJTZJ_Click", .JointDepreciationCheckBox, EventArgs.Empty)
-            .txtYZ.Text = "3000" : .PriorValueTextBox.Text = "150" : .PriceRangeTextBox.Text = "5"
-            Ui.Invoke(frm, "txtSYNX_KeyUp", .PriceRangeTextBox, Nothing)
+            .chkJTZJ.Checked = True
+            Ui.Invoke(frm, "chkJTZJ_Click", .chkJTZJ, EventArgs.Empty)
+            .txtYZ.Text = "3000" : .txtYCZ.Text = "150" : .txtJGQJ.Text = "5"
+            Ui.Invoke(frm, "txtSYNX_KeyUp", .txtJGQJ, Nothing)
         End With
     End Sub
 
@@ -136,9 +136,9 @@ Public Class AssetCardTests
             Tuple.Create(Of Action, String)(Sub() frm.txtTYPNAM.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
             Tuple.Create(Of Action, String)(Sub() frm.AssetCodeBox.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
             Tuple.Create(Of Action, String)(Sub() frm.AssetNameBox.Text = "", "错误:资产类别、资产编号、资产名称项必填！"),
-            Tuple.Create(Of Action, String)(Sub() frm.PriorValueTextBox.Text = "3500", "错误:残值不能大于原值"),
+            Tuple.Create(Of Action, String)(Sub() frm.txtYCZ.Text = "3500", "错误:残值不能大于原值"),
             Tuple.Create(Of Action, String)(Sub() frm.DepreciationTextBox.Text = "2900", "错误:已折旧额不能超出应折扣总额"),
-            Tuple.Create(Of Action, String)(Sub() frm.ExpectedLifeRangeTextBox.Text = "61", "错误:计划折旧月数不能小于已经计提折旧的月数！"),
+            Tuple.Create(Of Action, String)(Sub() frm.txtYJTQJ.Text = "61", "错误:计划折旧月数不能小于已经计提折旧的月数！"),
             Tuple.Create(Of Action, String)(Sub() frm.AssetCodeBox.Text = "A001", "此编号现在已被占用，请手动将编号上调之后再保存！")}
         FillCard("A001", "笔记本电脑")
         SaveCard()
@@ -273,11 +273,11 @@ Public Class AssetCardTests
         AddCard(902, "A002", 4, "cfdd='仓库',jjyt='非经营用',sl=5,zcmc='激光打印机',rzrq='2012-05-01',yz=200")
         AddCard(903, "A003", 5, "cfdd='车间',jjyt='经营用',sl=1,rzrq='2013-02-01',yz=400")
         Assert.Equal("A001,A002,A003", Find())
-        frm.DepreciationRateCombo.SelectedIndex = 1
+        frm.cmb1JTZJ.SelectedIndex = 1
         Assert.Equal("A001", Find())
-        frm.DepreciationRateCombo.SelectedIndex = 2
+        frm.cmb1JTZJ.SelectedIndex = 2
         Assert.Equal("A002,A003", Find())
-        frm.DepreciationRateCombo.SelectedIndex = 0
+        frm.cmb1JTZJ.SelectedIndex = 0
         frm.DepreciationMethodCombo.SelectedItem = "平均年限法"
         Assert.Equal("A001", Find())
         frm.DepreciationMethodCombo.SelectedIndex = frm.DepreciationMethodCombo.Items.Count - 1
