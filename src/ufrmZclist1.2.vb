@@ -21,17 +21,17 @@ Partial Public Class ufrmZclist1
         txtSL.Text = "1"
         txtYZ.Text = "0"
         DepreciationPeriodText.Text = "0"
-        PreviousPeriodTextBox.Text = "0"
-        TotalTextBox.Text = "0"
-        ReductionRateText.Text = "0"
-        PriorReductionText.Text = "0"
-        PriorAdjustmentTextBox.Text = "0"
+        txtYJTQJ.Text = "0"
+        txtZJ.Text = "0"
+        txtCZL.Text = "0"
+        txtYCZ.Text = "0"
+        txtYZTZ.Text = "0"
         AssetNetValueText.Text = "0"
         AssetAmountTextBox.Text = "0"
         txtGZLALL.Text = "0"
         WorkloadTextBox.Text = "0"
-        PeriodPriceTextBox.Text = "12"
-        PeriodTotalTextBox.Text = "0"
+        txtJGQJ.Text = "12"
+        txtZJQJS.Text = "0"
         ' IIf evaluates both branches but only picks index 0 when the list has items; an empty
         ' list keeps its current index, since setting 0 on an empty ComboBox throws.
         cmbCFDD.SelectedIndex = IIf(cmbCFDD.Items.Count > 0, 0, cmbCFDD.SelectedIndex)
@@ -85,10 +85,10 @@ Partial Public Class ufrmZclist1
         ' the depreciation-method kind feeds three.
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'存放位置'", True, sysUtils.pubTempHash2, cmbCFDD)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'经济用途'", True, sysUtils.pubTempHash2, cmbJJYT)
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, PointsCategoryComboBox)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, cmbJFLB)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, cmbEXP3)
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, PaymentMethodComboBox)
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, PaymentMethodComboBoxB)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, cmbZJFF)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, cmbZJFF1)
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'折旧方法'", True, sysUtils.pubTempHash2, DepreciationMethodBox)
         ' "全部" is added after the load, so it is always the last entry and only appears in
         ' DepreciationMethodBox.

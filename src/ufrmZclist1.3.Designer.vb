@@ -9,7 +9,7 @@ Partial Class ufrmZclist1
     Friend WithEvents Label73 As System.Windows.Forms.Label
     Friend WithEvents ScrapQuantityTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label72 As System.Windows.Forms.Label
-    Friend WithEvents InQuantityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtJCSL As System.Windows.Forms.TextBox
     Friend WithEvents StockQuantityTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label71 As System.Windows.Forms.Label
     Friend WithEvents txtMEMO As System.Windows.Forms.TextBox
@@ -17,24 +17,24 @@ Partial Class ufrmZclist1
     Friend WithEvents MastExp1 As System.Windows.Forms.MaskedTextBox
     Friend WithEvents Label34 As System.Windows.Forms.Label
     Friend WithEvents PeriodMaskedBox As System.Windows.Forms.MaskedTextBox
-    Friend WithEvents PeriodPriceTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtJGQJ As System.Windows.Forms.TextBox
     Friend WithEvents Label31 As System.Windows.Forms.Label
     Friend WithEvents Label30 As System.Windows.Forms.Label
-    Friend WithEvents PeriodTotalTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtZJQJS As System.Windows.Forms.TextBox
     Friend WithEvents Label21 As System.Windows.Forms.Label
-    Friend WithEvents PaymentMethodComboBoxB As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbZJFF1 As System.Windows.Forms.ComboBox
     Friend WithEvents Label32 As System.Windows.Forms.Label
     Friend WithEvents WorkloadTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label28 As System.Windows.Forms.Label
-    Friend WithEvents PaymentMethodComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbZJFF As System.Windows.Forms.ComboBox
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents AssetAmountTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents PriorAdjustmentTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtYZTZ As System.Windows.Forms.TextBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents TotalTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtZJ As System.Windows.Forms.TextBox
     Friend WithEvents Label19 As System.Windows.Forms.Label
-    Friend WithEvents PreviousPeriodTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtYJTQJ As System.Windows.Forms.TextBox
     Friend WithEvents Label18 As System.Windows.Forms.Label
     Friend WithEvents txt2CZ As System.Windows.Forms.TextBox
     Friend WithEvents Label67 As System.Windows.Forms.Label
@@ -48,12 +48,12 @@ Partial Class ufrmZclist1
     Friend WithEvents UsageStatusComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents txtEXP2 As System.Windows.Forms.TextBox
     Friend WithEvents Label56 As System.Windows.Forms.Label
-    Friend WithEvents PointsDistributeButton As System.Windows.Forms.Button
-    Friend WithEvents PointsCategoryComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents btnJFFX As System.Windows.Forms.Button
+    Friend WithEvents cmbJFLB As System.Windows.Forms.ComboBox
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents cmbEXP3 As System.Windows.Forms.ComboBox
     Friend WithEvents Label58 As System.Windows.Forms.Label
-    Friend WithEvents AdjustmentCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJTZJ As System.Windows.Forms.CheckBox
     Friend WithEvents lbZCID As System.Windows.Forms.Label
     Friend WithEvents picPhoto As System.Windows.Forms.PictureBox
     Friend WithEvents btnPic As System.Windows.Forms.Button
@@ -63,6 +63,6 @@ Partial Class ufrmZclist1
     Friend WithEvents txt1DJ As System.Windows.Forms.TextBox
     Friend WithEvents txt1JE As System.Windows.Forms.TextBox
     Friend WithEvents txt1SL As System.Windows.Forms.TextBox
-    Friend WithEvents ReturnPriceComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb1FHDJ As System.Windows.Forms.ComboBox
 
 End Class

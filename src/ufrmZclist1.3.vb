@@ -21,7 +21,7 @@ Partial Public Class ufrmZclist1
 
         ' Index 0 applies no JTZJ filter. Only indexes 1 and 2 add a condition in oInitData. The
         ' IIf keeps the current index when the list is empty.
-        AccumulatedDepreciationBox.SelectedIndex = IIf(AccumulatedDepreciationBox.Items.Count > 0, 0, AccumulatedDepreciationBox.SelectedIndex)
+        cmb1JTZJ.SelectedIndex = IIf(cmb1JTZJ.Items.Count > 0, 0, cmb1JTZJ.SelectedIndex)
         ' The last entry of the method, change and status lists means "no filter", so these
         ' defaults start unfiltered.
         DepreciationMethodBox.SelectedIndex = IIf(DepreciationMethodBox.Items.Count > 0, DepreciationMethodBox.Items.Count - 1, DepreciationMethodBox.SelectedIndex)
@@ -209,10 +209,10 @@ Partial Public Class ufrmZclist1
         edtForm.Buildwhe = edtForm.Buildwhe & returnStr(strsel.Trim = "", "", " and (" & strsel & ")")
 
         strsel = ""
-        If AccumulatedDepreciationBox.SelectedIndex = 1 Then
+        If cmb1JTZJ.SelectedIndex = 1 Then
             ' isnull treats a missing JTZJ as 0, so index 2 also matches rows where JTZJ is null.
             strsel = "(isnull(JTZJ,0)=1)"
-        ElseIf AccumulatedDepreciationBox.SelectedIndex = 2 Then
+        ElseIf cmb1JTZJ.SelectedIndex = 2 Then
             strsel = "(isnull(JTZJ,0)=0)"
         End If
         edtForm.Buildwhe = edtForm.Buildwhe & returnStr(strsel.Trim = "", "", " and (" & strsel & ")")
@@ -252,8 +252,8 @@ Partial Public Class ufrmZclist1
         edtForm.Buildwhe = edtForm.Buildwhe & returnStr(strsel.Trim = "", "", " and (" & strsel & ")")
 
         strsel = ""
-        If (Not txt1DJ.Text.Trim = "") And (Not ReturnPriceComboBox.Text = "") And IsNumeric(txt1DJ.Text.Trim) And ReturnPriceComboBox.Items.Contains(ReturnPriceComboBox.Text.Trim) Then
-            strsel = "(isnull(JCSL,0)" & ReturnPriceComboBox.Text.Trim & "0" & txt1DJ.Text.Trim & ")"
+        If (Not txt1DJ.Text.Trim = "") And (Not cmb1FHDJ.Text = "") And IsNumeric(txt1DJ.Text.Trim) And cmb1FHDJ.Items.Contains(cmb1FHDJ.Text.Trim) Then
+            strsel = "(isnull(JCSL,0)" & cmb1FHDJ.Text.Trim & "0" & txt1DJ.Text.Trim & ")"
         End If
         edtForm.Buildwhe = edtForm.Buildwhe & returnStr(strsel.Trim = "", "", " and (" & strsel & ")")
 

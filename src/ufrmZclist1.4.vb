@@ -8,14 +8,14 @@ Partial Public Class ufrmZclist1
         Dim anyItemExist As Boolean
 
         '$NO>
-        If Val(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text.Trim)) > Val(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim)) Then
+        If Val(IIf(txtYCZ.Text = "", "0", txtYCZ.Text.Trim)) > Val(IIf(txtYZ.Text = "", "0", txtYZ.Text.Trim)) Then
             MsgBox(sysUtils.readValue("残值不能大于原值", sysUtils.ShowTyp))
             Return False
         End If
         '<$NO
 
         '$NO>
-        If Val(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - Val(IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text)) < Val(IIf(TotalTextBox.Text = "", "0", TotalTextBox.Text)) Then
+        If Val(IIf(txtYZ.Text = "", "0", txtYZ.Text)) - Val(IIf(txtYCZ.Text = "", "0", txtYCZ.Text)) < Val(IIf(txtZJ.Text = "", "0", txtZJ.Text)) Then
             ' Original value minus residual value must cover the depreciation already taken. For
             ' example, YZ 10000 and YCZ 500 leave 9500, so a ZJ of 9600 is rejected.
             MsgBox(sysUtils.readValue("已折旧额不能超出应折扣总额", sysUtils.ShowTyp))
@@ -24,7 +24,7 @@ Partial Public Class ufrmZclist1
         '<$NO
 
         '$NO>
-        If AdjustmentCheckBox.Checked And (txtYZ.Text = "" Or DepreciationPeriodText.Text = "" Or txtYZ.Text = "0" Or DepreciationPeriodText.Text = "0") Then
+        If chkJTZJ.Checked And (txtYZ.Text = "" Or DepreciationPeriodText.Text = "" Or txtYZ.Text = "0" Or DepreciationPeriodText.Text = "0") Then
             ' The text is compared, so only an empty box or the exact text "0" is rejected here.
             MsgBox(sysUtils.readValue("若需要计提折旧,则必须设置资产原值和计划折旧月数(使用年限)！", sysUtils.ShowTyp))
             Return False
@@ -32,7 +32,7 @@ Partial Public Class ufrmZclist1
 
         ' Beyond direction and method, depreciation also needs MastExp1 and the period box to hold
         ' at least 6 characters, though the message names only the first two.
-        If (AdjustmentCheckBox.Checked And PointsCategoryComboBox.Text = "") Or (AdjustmentCheckBox.Checked And PaymentMethodComboBox.Text = "") Or (AdjustmentCheckBox.Checked And (MastExp1.Text.Trim.Length < 6 Or PeriodMaskedBox.Text.Trim.Length < 6)) Then
+        If (chkJTZJ.Checked And cmbJFLB.Text = "") Or (chkJTZJ.Checked And cmbZJFF.Text = "") Or (chkJTZJ.Checked And (MastExp1.Text.Trim.Length < 6 Or PeriodMaskedBox.Text.Trim.Length < 6)) Then
             MsgBox(sysUtils.readValue("计提折旧必须设置计提方向和折旧方法！", sysUtils.ShowTyp))
             Return False
         End If
@@ -95,28 +95,28 @@ Partial Public Class ufrmZclist1
         dr("SYZT") = UsageStatusComboBox.Text.Trim
         dr("BDFS") = ChangeModeComboBox.Text.Trim
 
-        dr("JTZJ") = AdjustmentCheckBox.Checked
-        dr("JFLB") = PointsCategoryComboBox.Text.Trim
+        dr("JTZJ") = chkJTZJ.Checked
+        dr("JFLB") = cmbJFLB.Text.Trim
 
 
         dr("YZ") = IIf(txtYZ.Text = "", "0", txtYZ.Text)
-        dr("ZJ") = IIf(TotalTextBox.Text = "", "0", TotalTextBox.Text)
-        dr("YZTZ") = IIf(PriorAdjustmentTextBox.Text = "", "0", PriorAdjustmentTextBox.Text)
-        dr("CZL") = IIf(ReductionRateText.Text = "", "0", ReductionRateText.Text)
-        dr("YCZ") = IIf(PriorReductionText.Text = "", "0", PriorReductionText.Text)
+        dr("ZJ") = IIf(txtZJ.Text = "", "0", txtZJ.Text)
+        dr("YZTZ") = IIf(txtYZTZ.Text = "", "0", txtYZTZ.Text)
+        dr("CZL") = IIf(txtCZL.Text = "", "0", txtCZL.Text)
+        dr("YCZ") = IIf(txtYCZ.Text = "", "0", txtYCZ.Text)
         dr("GZLALL") = IIf(txtGZLALL.Text = "", "0", txtGZLALL.Text)
         dr("GZL") = IIf(WorkloadTextBox.Text = "", "0", WorkloadTextBox.Text.Trim)
         dr("ZJQJ") = IIf(DepreciationPeriodText.Text = "", "0", DepreciationPeriodText.Text)
-        dr("YJTQJ") = IIf(PreviousPeriodTextBox.Text = "", "0", PreviousPeriodTextBox.Text)
+        dr("YJTQJ") = IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text)
 
 
-        dr("ZJFF") = PaymentMethodComboBox.Text.Trim
+        dr("ZJFF") = cmbZJFF.Text.Trim
         ' The period is kept only when it is exactly 6 characters; otherwise an empty string is
         ' stored.
         dr("JTQJ") = IIf(PeriodMaskedBox.Text.Trim.Length = 6, PeriodMaskedBox.Text.Trim, "")
-        dr("JGQJ") = IIf(PeriodPriceTextBox.Text = "", "0", PeriodPriceTextBox.Text)
-        dr("ZJFF1") = PaymentMethodComboBoxB.Text.Trim
-        dr("ZJQJS") = IIf(PeriodTotalTextBox.Text = "", "0", PeriodTotalTextBox.Text)
+        dr("JGQJ") = IIf(txtJGQJ.Text = "", "0", txtJGQJ.Text)
+        dr("ZJFF1") = cmbZJFF1.Text.Trim
+        dr("ZJQJS") = IIf(txtZJQJS.Text = "", "0", txtZJQJS.Text)
 
 
         dr("MEMO") = txtMEMO.Text.Trim
@@ -203,7 +203,7 @@ Partial Public Class ufrmZclist1
         sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'存放位置'", True, sysUtils.pubTempHash2, Me.cmbCFDD)
     End Sub
 
-    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointsDistributeButton.Click
+    Private Sub btnJFFX_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJFFX.Click
 
         Dim frm As New ufrmType
         frm.SQLF = sysUtils.readValue("计费方向", sysUtils.ShowTyp)
@@ -213,7 +213,7 @@ Partial Public Class ufrmZclist1
         frm.Tag = "100100"
         frm.ShowDialog()
 
-        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, Me.PointsCategoryComboBox)
+        sysUtils.getFieldValues("tbsystyp", "val", "where kind=N'计费方向'", True, sysUtils.pubTempHash2, Me.cmbJFLB)
     End Sub
 
     Private Sub btnJJYT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJJYT.Click
@@ -292,13 +292,13 @@ Partial Public Class ufrmZclist1
     End Sub
 
 
-    Private Sub txtYCZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PriorReductionText.Leave
+    Private Sub txtYCZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYCZ.Leave
     End Sub
 
-    Private Sub txtZJ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TotalTextBox.Leave
+    Private Sub txtZJ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtZJ.Leave
     End Sub
 
-    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PriorAdjustmentTextBox.Leave
+    Private Sub txtYZTZ_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtYZTZ.Leave
     End Sub
 
 
@@ -325,14 +325,14 @@ Partial Public Class ufrmZclist1
         '<$NO
     End Sub
 
-    Private Sub cmbEXP3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PointsCategoryComboBox.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
+    Private Sub cmbEXP3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbJFLB.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
         '$NO>
-        If ((txtEXP2.Text = "" Or PointsCategoryComboBox.Text = "" Or cmbEXP3.Text = "") Or (PointsCategoryComboBox.Text <> "" And PointsCategoryComboBox.Text = cmbEXP3.Text)) Then
+        If ((txtEXP2.Text = "" Or cmbJFLB.Text = "" Or cmbEXP3.Text = "") Or (cmbJFLB.Text <> "" And cmbJFLB.Text = cmbEXP3.Text)) Then
             ' EXP2 is forced to "1" and locked whenever a value is missing or both directions
             ' match; it is editable only when the two directions differ.
             txtEXP2.Text = "1"
             txtEXP2.ReadOnly = True
-        ElseIf ((PointsCategoryComboBox.Text = "" And cmbEXP3.Text = "")) Then
+        ElseIf ((cmbJFLB.Text = "" And cmbEXP3.Text = "")) Then
             txtEXP2.Text = "0"
             txtEXP2.ReadOnly = True
         Else
@@ -344,24 +344,24 @@ Partial Public Class ufrmZclist1
     ''' <summary>
     ''' This also runs when cmbEXP3 changes, alongside the direction handler.
     ''' </summary>
-    Private Sub cmbZJFF_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PaymentMethodComboBox.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
+    Private Sub cmbZJFF_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbZJFF.SelectedIndexChanged, cmbEXP3.SelectedIndexChanged
         '$NO>
-        PaymentMethodComboBoxB.Enabled = False
+        cmbZJFF1.Enabled = False
         ' The secondary method is locked and set to its first entry only for the double-declining
         ' method; otherwise it is cleared.
-        PaymentMethodComboBoxB.SelectedIndex = IIf(PaymentMethodComboBox.Text = "双倍余额递减法", 0, -1)
-        PeriodTotalTextBox.Enabled = (PaymentMethodComboBox.Text = "双倍余额递减法")
+        cmbZJFF1.SelectedIndex = IIf(cmbZJFF.Text = "双倍余额递减法", 0, -1)
+        txtZJQJS.Enabled = (cmbZJFF.Text = "双倍余额递减法")
         ' Leaving the double-declining method resets its period total to "0" so no stale total is
         ' saved.
-        PeriodTotalTextBox.Text = IIf(PaymentMethodComboBox.Text <> "双倍余额递减法", "0", PeriodTotalTextBox.Text.Trim)
-        txtGZLALL.Enabled = (PaymentMethodComboBox.Text = "工作量法")
-        WorkloadTextBox.Enabled = (PaymentMethodComboBox.Text = "工作量法")
+        txtZJQJS.Text = IIf(cmbZJFF.Text <> "双倍余额递减法", "0", txtZJQJS.Text.Trim)
+        txtGZLALL.Enabled = (cmbZJFF.Text = "工作量法")
+        WorkloadTextBox.Enabled = (cmbZJFF.Text = "工作量法")
         ' Choosing any method turns depreciation on, and clearing the method turns it off.
-        AdjustmentCheckBox.Checked = PaymentMethodComboBox.Text <> ""
+        chkJTZJ.Checked = cmbZJFF.Text <> ""
         '<$NO
     End Sub
 
-    Private Sub txtSYNX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PeriodPriceTextBox.KeyPress, PeriodTotalTextBox.KeyPress, PreviousPeriodTextBox.KeyPress
+    Private Sub txtSYNX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtJGQJ.KeyPress, txtZJQJS.KeyPress, txtYJTQJ.KeyPress
         ' Only digits and backspace pass, so these boxes take whole numbers only.
         If IsNumeric(e.KeyChar) Or e.KeyChar = vbBack Then
             e.Handled = False
@@ -369,7 +369,7 @@ Partial Public Class ufrmZclist1
         End If
     End Sub
 
-    Private Sub txtEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSL.KeyPress, txtJE.KeyPress, UnitPriceTextBox.KeyPress, WorkloadTextBox.KeyPress, TotalTextBox.KeyPress, txtEXP2.KeyPress, txt1JZ.KeyPress, txt1DJ.KeyPress, txt1JE.KeyPress, txt1SL.KeyPress, txtYZ.KeyPress, txtGZLALL.KeyPress, PriorReductionText.KeyPress, ReductionRateText.KeyPress, DepreciationPeriodText.KeyPress
+    Private Sub txtEdit_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtSL.KeyPress, txtJE.KeyPress, UnitPriceTextBox.KeyPress, WorkloadTextBox.KeyPress, txtZJ.KeyPress, txtEXP2.KeyPress, txt1JZ.KeyPress, txt1DJ.KeyPress, txt1JE.KeyPress, txt1SL.KeyPress, txtYZ.KeyPress, txtGZLALL.KeyPress, txtYCZ.KeyPress, txtCZL.KeyPress, DepreciationPeriodText.KeyPress
         ' A second decimal point is refused, so the text holds at most one.
         If e.KeyChar.ToString.Trim = "." And CType(sender, TextBox).Text.IndexOf(".") >= 0 Then
             e.Handled = True

@@ -32,26 +32,26 @@ Partial Public Class ufrmZclist1
     Private Sub btnXlb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnXlb.Click
         txtTYPNAM_DoubleClick(txtTYPNAM, e)
     End Sub
-    Private Sub chkJTZJ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdjustmentCheckBox.Click
+    Private Sub chkJTZJ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkJTZJ.Click
         ' Turning depreciation off resets every depreciation field: EXP2 to 1, the rest to 0 or no
         ' selection.
-        If Not AdjustmentCheckBox.Checked Then
+        If Not chkJTZJ.Checked Then
             txtEXP2.Text = "1"
-            PointsCategoryComboBox.SelectedIndex = -1
+            cmbJFLB.SelectedIndex = -1
             cmbEXP3.SelectedIndex = -1
-            PeriodTotalTextBox.Text = "0"
-            PaymentMethodComboBoxB.SelectedIndex = -1
-            PaymentMethodComboBox.SelectedIndex = -1
+            txtZJQJS.Text = "0"
+            cmbZJFF1.SelectedIndex = -1
+            cmbZJFF.SelectedIndex = -1
             WorkloadTextBox.Text = "0"
             txtGZLALL.Text = "0"
-            PriorReductionText.Text = "0"
-            ReductionRateText.Text = "0"
+            txtYCZ.Text = "0"
+            txtCZL.Text = "0"
             AssetNetValueText.Text = "0"
-            TotalTextBox.Text = "0"
-            PreviousPeriodTextBox.Text = "0"
+            txtZJ.Text = "0"
+            txtYJTQJ.Text = "0"
             DepreciationPeriodText.Text = "0"
             txtYZ.Text = "0"
-            AdjustmentCheckBox.Checked = False
+            chkJTZJ.Checked = False
         End If
 
     End Sub
@@ -128,8 +128,8 @@ Partial Public Class ufrmZclist1
         txt1SL.ReadOnly = ItemCountCombo.Text.Trim = ""
         txt1SL.Text = IIf(txt1SL.ReadOnly, "0", txt1SL.Text)
     End Sub
-    Private Sub cmb1FHDJ_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReturnPriceComboBox.SelectedValueChanged
-        txt1DJ.ReadOnly = ReturnPriceComboBox.Text.Trim = ""
+    Private Sub cmb1FHDJ_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmb1FHDJ.SelectedValueChanged
+        txt1DJ.ReadOnly = cmb1FHDJ.Text.Trim = ""
         txt1DJ.Text = IIf(txt1DJ.ReadOnly, "0", txt1DJ.Text)
     End Sub
     Private Sub cmb1FHJE_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AmountOperatorBox.SelectedValueChanged

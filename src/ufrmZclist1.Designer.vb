@@ -65,7 +65,7 @@ Partial Class ufrmZclist1
         Me.btnCopy = New System.Windows.Forms.Button
         Me.tvData = New System.Windows.Forms.TreeView
         Me.Label63 = New System.Windows.Forms.Label
-        Me.AccumulatedDepreciationBox = New System.Windows.Forms.ComboBox
+        Me.cmb1JTZJ = New System.Windows.Forms.ComboBox
         Me.DepreciationMethodBox = New System.Windows.Forms.ComboBox
         Me.Label64 = New System.Windows.Forms.Label
         Me.btnXlb = New System.Windows.Forms.Button
@@ -86,35 +86,35 @@ Partial Class ufrmZclist1
         Me.DisposalGrid = New System.Windows.Forms.DataGridView
         Me.tabDJ = New System.Windows.Forms.TabPage
         Me.CardGrid = New System.Windows.Forms.DataGridView
-        Me.AdjustmentCheckBox = New System.Windows.Forms.CheckBox
+        Me.chkJTZJ = New System.Windows.Forms.CheckBox
         Me.AssetAmountTextBox = New System.Windows.Forms.TextBox
         Me.Label25 = New System.Windows.Forms.Label
-        Me.PriorAdjustmentTextBox = New System.Windows.Forms.TextBox
+        Me.txtYZTZ = New System.Windows.Forms.TextBox
         Me.Label23 = New System.Windows.Forms.Label
         Me.cmbEXP3 = New System.Windows.Forms.ComboBox
         Me.Label58 = New System.Windows.Forms.Label
         Me.txtEXP2 = New System.Windows.Forms.TextBox
         Me.Label56 = New System.Windows.Forms.Label
-        Me.PointsDistributeButton = New System.Windows.Forms.Button
-        Me.PointsCategoryComboBox = New System.Windows.Forms.ComboBox
+        Me.btnJFFX = New System.Windows.Forms.Button
+        Me.cmbJFLB = New System.Windows.Forms.ComboBox
         Me.Label14 = New System.Windows.Forms.Label
         Me.MastExp1 = New System.Windows.Forms.MaskedTextBox
         Me.Label34 = New System.Windows.Forms.Label
         Me.PeriodMaskedBox = New System.Windows.Forms.MaskedTextBox
-        Me.PeriodPriceTextBox = New System.Windows.Forms.TextBox
+        Me.txtJGQJ = New System.Windows.Forms.TextBox
         Me.Label31 = New System.Windows.Forms.Label
         Me.Label30 = New System.Windows.Forms.Label
-        Me.PeriodTotalTextBox = New System.Windows.Forms.TextBox
+        Me.txtZJQJS = New System.Windows.Forms.TextBox
         Me.Label21 = New System.Windows.Forms.Label
-        Me.PaymentMethodComboBoxB = New System.Windows.Forms.ComboBox
+        Me.cmbZJFF1 = New System.Windows.Forms.ComboBox
         Me.Label32 = New System.Windows.Forms.Label
         Me.WorkloadTextBox = New System.Windows.Forms.TextBox
         Me.Label28 = New System.Windows.Forms.Label
-        Me.PaymentMethodComboBox = New System.Windows.Forms.ComboBox
+        Me.cmbZJFF = New System.Windows.Forms.ComboBox
         Me.Label27 = New System.Windows.Forms.Label
-        Me.TotalTextBox = New System.Windows.Forms.TextBox
+        Me.txtZJ = New System.Windows.Forms.TextBox
         Me.Label19 = New System.Windows.Forms.Label
-        Me.PreviousPeriodTextBox = New System.Windows.Forms.TextBox
+        Me.txtYJTQJ = New System.Windows.Forms.TextBox
         Me.Label18 = New System.Windows.Forms.Label
         Me.UnitPriceTextBox = New System.Windows.Forms.TextBox
         Me.Label69 = New System.Windows.Forms.Label
@@ -122,7 +122,7 @@ Partial Class ufrmZclist1
         Me.Label70 = New System.Windows.Forms.Label
         Me.StockQuantityTextBox = New System.Windows.Forms.TextBox
         Me.Label71 = New System.Windows.Forms.Label
-        Me.InQuantityTextBox = New System.Windows.Forms.TextBox
+        Me.txtJCSL = New System.Windows.Forms.TextBox
         Me.Label72 = New System.Windows.Forms.Label
         Me.Label73 = New System.Windows.Forms.Label
         Me.ScrapQuantityTextBox = New System.Windows.Forms.TextBox
@@ -151,7 +151,7 @@ Partial Class ufrmZclist1
         Me.Label61 = New System.Windows.Forms.Label
         Me.AmountOperatorBox = New System.Windows.Forms.ComboBox
         Me.Label74 = New System.Windows.Forms.Label
-        Me.ReturnPriceComboBox = New System.Windows.Forms.ComboBox
+        Me.cmb1FHDJ = New System.Windows.Forms.ComboBox
         Me.Label75 = New System.Windows.Forms.Label
         Me.NetValueOperatorBox = New System.Windows.Forms.ComboBox
         Me.Label76 = New System.Windows.Forms.Label
@@ -164,15 +164,15 @@ Partial Class ufrmZclist1
         Me.Label78 = New System.Windows.Forms.Label
         Me.Label80 = New System.Windows.Forms.Label
         Me.Label81 = New System.Windows.Forms.Label
-        Me.ImportButton = New System.Windows.Forms.Button
+        Me.btnLJBX = New System.Windows.Forms.Button
         Me.Label82 = New System.Windows.Forms.Label
         Me.Label83 = New System.Windows.Forms.Label
         Me.Label84 = New System.Windows.Forms.Label
         Me.Label85 = New System.Windows.Forms.Label
         Me.txtGZLALL = New System.Windows.Forms.TextBox
         Me.Label29 = New System.Windows.Forms.Label
-        Me.PriorReductionText = New System.Windows.Forms.TextBox
-        Me.ReductionRateText = New System.Windows.Forms.TextBox
+        Me.txtYCZ = New System.Windows.Forms.TextBox
+        Me.txtCZL = New System.Windows.Forms.TextBox
         Me.Label20 = New System.Windows.Forms.Label
         Me.DepreciationPeriodText = New System.Windows.Forms.TextBox
         Me.Label17 = New System.Windows.Forms.Label
@@ -220,9 +220,9 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.Add(Me.Label25)
         Me.TabPage2.Controls.Add(Me.AssetNetValueText)
         Me.TabPage2.Controls.Add(Me.Label24)
-        Me.TabPage2.Controls.Add(Me.PointsDistributeButton)
-        Me.TabPage2.Controls.Add(Me.PriorAdjustmentTextBox)
-        Me.TabPage2.Controls.Add(Me.PeriodPriceTextBox)
+        Me.TabPage2.Controls.Add(Me.btnJFFX)
+        Me.TabPage2.Controls.Add(Me.txtYZTZ)
+        Me.TabPage2.Controls.Add(Me.txtJGQJ)
         Me.TabPage2.Controls.Add(Me.txtYZ)
         Me.TabPage2.Controls.Add(Me.Label31)
         Me.TabPage2.Controls.Add(Me.Label23)
@@ -235,32 +235,32 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.Add(Me.Label34)
         Me.TabPage2.Controls.Add(Me.txtGZLALL)
         Me.TabPage2.Controls.Add(Me.Label29)
-        Me.TabPage2.Controls.Add(Me.PriorReductionText)
-        Me.TabPage2.Controls.Add(Me.ReductionRateText)
+        Me.TabPage2.Controls.Add(Me.txtYCZ)
+        Me.TabPage2.Controls.Add(Me.txtCZL)
         Me.TabPage2.Controls.Add(Me.Label20)
-        Me.TabPage2.Controls.Add(Me.PeriodTotalTextBox)
+        Me.TabPage2.Controls.Add(Me.txtZJQJS)
         Me.TabPage2.Controls.Add(Me.DepreciationPeriodText)
         Me.TabPage2.Controls.Add(Me.Label21)
         Me.TabPage2.Controls.Add(Me.Label17)
         Me.TabPage2.Controls.Add(Me.WorkloadTextBox)
-        Me.TabPage2.Controls.Add(Me.AdjustmentCheckBox)
+        Me.TabPage2.Controls.Add(Me.chkJTZJ)
         Me.TabPage2.Controls.Add(Me.Label28)
-        Me.TabPage2.Controls.Add(Me.PreviousPeriodTextBox)
+        Me.TabPage2.Controls.Add(Me.txtYJTQJ)
         Me.TabPage2.Controls.Add(Me.Label18)
         Me.TabPage2.Controls.Add(Me.lbZCID)
         Me.TabPage2.Controls.Add(Me.picPhoto)
         Me.TabPage2.Controls.Add(Me.cmbEXP3)
-        Me.TabPage2.Controls.Add(Me.TotalTextBox)
+        Me.TabPage2.Controls.Add(Me.txtZJ)
         Me.TabPage2.Controls.Add(Me.Label19)
         Me.TabPage2.Controls.Add(Me.Label58)
         Me.TabPage2.Controls.Add(Me.txtMEMO)
         Me.TabPage2.Controls.Add(Me.Label9)
         Me.TabPage2.Controls.Add(Me.Label73)
-        Me.TabPage2.Controls.Add(Me.PointsCategoryComboBox)
+        Me.TabPage2.Controls.Add(Me.cmbJFLB)
         Me.TabPage2.Controls.Add(Me.Label14)
         Me.TabPage2.Controls.Add(Me.ScrapQuantityTextBox)
         Me.TabPage2.Controls.Add(Me.Label72)
-        Me.TabPage2.Controls.Add(Me.InQuantityTextBox)
+        Me.TabPage2.Controls.Add(Me.txtJCSL)
         Me.TabPage2.Controls.Add(Me.StockQuantityTextBox)
         Me.TabPage2.Controls.Add(Me.Label71)
         Me.TabPage2.Controls.Add(Me.btnBDFS)
@@ -270,7 +270,7 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.Add(Me.Label69)
         Me.TabPage2.Controls.Add(Me.btnXlb)
         Me.TabPage2.Controls.Add(Me.txtTYPID)
-        Me.TabPage2.Controls.Add(Me.PaymentMethodComboBoxB)
+        Me.TabPage2.Controls.Add(Me.cmbZJFF1)
         Me.TabPage2.Controls.Add(Me.Label32)
         Me.TabPage2.Controls.Add(Me.txtTYPBH)
         Me.TabPage2.Controls.Add(Me.txtTYPNAM)
@@ -278,7 +278,7 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.Add(Me.btnCopy)
         Me.TabPage2.Controls.Add(Me.btnSYZT)
         Me.TabPage2.Controls.Add(Me.btnJJYT)
-        Me.TabPage2.Controls.Add(Me.PaymentMethodComboBox)
+        Me.TabPage2.Controls.Add(Me.cmbZJFF)
         Me.TabPage2.Controls.Add(Me.Label27)
         Me.TabPage2.Controls.Add(Me.btnCFDD)
         Me.TabPage2.Controls.Add(Me.btnSYRQ)
@@ -342,7 +342,7 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.SetChildIndex(Me.btnSYRQ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnCFDD, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label27, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PaymentMethodComboBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.cmbZJFF, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnJJYT, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnSYZT, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnCopy, 0)
@@ -350,7 +350,7 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPNAM, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPBH, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label32, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PaymentMethodComboBoxB, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.cmbZJFF1, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtTYPID, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnXlb, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label69, 0)
@@ -360,32 +360,32 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.SetChildIndex(Me.btnBDFS, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label71, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.StockQuantityTextBox, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.InQuantityTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtJCSL, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label72, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.ScrapQuantityTextBox, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label14, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PointsCategoryComboBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.cmbJFLB, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label73, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label9, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtMEMO, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label58, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label19, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.TotalTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtZJ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.cmbEXP3, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.picPhoto, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.lbZCID, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label18, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PreviousPeriodTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtYJTQJ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label28, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.AdjustmentCheckBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.chkJTZJ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.WorkloadTextBox, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label17, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label21, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.DepreciationPeriodText, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PeriodTotalTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtZJQJS, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label20, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.ReductionRateText, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PriorReductionText, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtCZL, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtYCZ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label29, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtGZLALL, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label34, 0)
@@ -398,9 +398,9 @@ Partial Class ufrmZclist1
         Me.TabPage2.Controls.SetChildIndex(Me.Label23, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label31, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtYZ, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PeriodPriceTextBox, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PriorAdjustmentTextBox, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.PointsDistributeButton, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtJGQJ, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtYZTZ, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.btnJFFX, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label24, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.AssetNetValueText, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label25, 0)
@@ -427,7 +427,7 @@ Partial Class ufrmZclist1
         Me.pnlBottom.Controls.Add(Me.txt1DJ)
         Me.pnlBottom.Controls.Add(Me.txt1JE)
         Me.pnlBottom.Controls.Add(Me.txt1SL)
-        Me.pnlBottom.Controls.Add(Me.ReturnPriceComboBox)
+        Me.pnlBottom.Controls.Add(Me.cmb1FHDJ)
         Me.pnlBottom.Controls.Add(Me.Label75)
         Me.pnlBottom.Controls.Add(Me.NetValueOperatorBox)
         Me.pnlBottom.Controls.Add(Me.Label76)
@@ -441,7 +441,7 @@ Partial Class ufrmZclist1
         Me.pnlBottom.Controls.Add(Me.Label40)
         Me.pnlBottom.Controls.Add(Me.DepreciationMethodBox)
         Me.pnlBottom.Controls.Add(Me.Label64)
-        Me.pnlBottom.Controls.Add(Me.AccumulatedDepreciationBox)
+        Me.pnlBottom.Controls.Add(Me.cmb1JTZJ)
         Me.pnlBottom.Controls.Add(Me.Label63)
         Me.pnlBottom.Controls.Add(Me.chkView)
         Me.pnlBottom.Size = New System.Drawing.Size(985, 54)
@@ -456,7 +456,7 @@ Partial Class ufrmZclist1
         Me.pnlBottom.Controls.SetChildIndex(Me.btnAdvance, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.chkView, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label63, 0)
-        Me.pnlBottom.Controls.SetChildIndex(Me.AccumulatedDepreciationBox, 0)
+        Me.pnlBottom.Controls.SetChildIndex(Me.cmb1JTZJ, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label64, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.DepreciationMethodBox, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label40, 0)
@@ -470,7 +470,7 @@ Partial Class ufrmZclist1
         Me.pnlBottom.Controls.SetChildIndex(Me.Label76, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.NetValueOperatorBox, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label75, 0)
-        Me.pnlBottom.Controls.SetChildIndex(Me.ReturnPriceComboBox, 0)
+        Me.pnlBottom.Controls.SetChildIndex(Me.cmb1FHDJ, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.txt1SL, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.txt1JE, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.txt1DJ, 0)
@@ -483,7 +483,7 @@ Partial Class ufrmZclist1
         Me.pnlBottomts.Controls.Add(Me.Label85)
         Me.pnlBottomts.Controls.Add(Me.Label82)
         Me.pnlBottomts.Controls.Add(Me.Label83)
-        Me.pnlBottomts.Controls.Add(Me.ImportButton)
+        Me.pnlBottomts.Controls.Add(Me.btnLJBX)
         Me.pnlBottomts.Controls.Add(Me.Label80)
         Me.pnlBottomts.Controls.Add(Me.Label81)
         Me.pnlBottomts.Controls.Add(Me.Label78)
@@ -1122,15 +1122,15 @@ Partial Class ufrmZclist1
         Me.Label63.TabIndex = 78
         Me.Label63.Text = "是否折旧:"
         '
-        'AccumulatedDepreciationBox
+        'cmb1JTZJ
         '
-        Me.AccumulatedDepreciationBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.AccumulatedDepreciationBox.FormattingEnabled = True
-        Me.AccumulatedDepreciationBox.Items.AddRange(New Object() {"全部", "计提", "不计提"})
-        Me.AccumulatedDepreciationBox.Location = New System.Drawing.Point(280, 4)
-        Me.AccumulatedDepreciationBox.Name = "AccumulatedDepreciationBox"
-        Me.AccumulatedDepreciationBox.Size = New System.Drawing.Size(94, 22)
-        Me.AccumulatedDepreciationBox.TabIndex = 79
+        Me.cmb1JTZJ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb1JTZJ.FormattingEnabled = True
+        Me.cmb1JTZJ.Items.AddRange(New Object() {"全部", "计提", "不计提"})
+        Me.cmb1JTZJ.Location = New System.Drawing.Point(280, 4)
+        Me.cmb1JTZJ.Name = "cmb1JTZJ"
+        Me.cmb1JTZJ.Size = New System.Drawing.Size(94, 22)
+        Me.cmb1JTZJ.TabIndex = 79
         '
         'DepreciationMethodBox
         '
@@ -1401,17 +1401,17 @@ Partial Class ufrmZclist1
         Me.CardGrid.Size = New System.Drawing.Size(971, 139)
         Me.CardGrid.TabIndex = 5
         '
-        'AdjustmentCheckBox
+        'chkJTZJ
         '
-        Me.AdjustmentCheckBox.AutoSize = True
-        Me.AdjustmentCheckBox.Enabled = False
-        Me.AdjustmentCheckBox.ForeColor = System.Drawing.Color.Crimson
-        Me.AdjustmentCheckBox.Location = New System.Drawing.Point(8, 209)
-        Me.AdjustmentCheckBox.Name = "AdjustmentCheckBox"
-        Me.AdjustmentCheckBox.Size = New System.Drawing.Size(15, 14)
-        Me.AdjustmentCheckBox.TabIndex = 546
-        Me.AdjustmentCheckBox.Tag = "JTZJ"
-        Me.AdjustmentCheckBox.UseVisualStyleBackColor = True
+        Me.chkJTZJ.AutoSize = True
+        Me.chkJTZJ.Enabled = False
+        Me.chkJTZJ.ForeColor = System.Drawing.Color.Crimson
+        Me.chkJTZJ.Location = New System.Drawing.Point(8, 209)
+        Me.chkJTZJ.Name = "chkJTZJ"
+        Me.chkJTZJ.Size = New System.Drawing.Size(15, 14)
+        Me.chkJTZJ.TabIndex = 546
+        Me.chkJTZJ.Tag = "JTZJ"
+        Me.chkJTZJ.UseVisualStyleBackColor = True
         '
         'AssetAmountTextBox
         '
@@ -1434,15 +1434,15 @@ Partial Class ufrmZclist1
         Me.Label25.Text = "资产净额:"
         Me.Label25.Visible = False
         '
-        'PriorAdjustmentTextBox
+        'txtYZTZ
         '
-        Me.PriorAdjustmentTextBox.Location = New System.Drawing.Point(589, 261)
-        Me.PriorAdjustmentTextBox.Name = "PriorAdjustmentTextBox"
-        Me.PriorAdjustmentTextBox.Size = New System.Drawing.Size(67, 23)
-        Me.PriorAdjustmentTextBox.TabIndex = 398
-        Me.PriorAdjustmentTextBox.Tag = "YZTZ"
-        Me.PriorAdjustmentTextBox.Text = "0"
-        Me.PriorAdjustmentTextBox.Visible = False
+        Me.txtYZTZ.Location = New System.Drawing.Point(589, 261)
+        Me.txtYZTZ.Name = "txtYZTZ"
+        Me.txtYZTZ.Size = New System.Drawing.Size(67, 23)
+        Me.txtYZTZ.TabIndex = 398
+        Me.txtYZTZ.Tag = "YZTZ"
+        Me.txtYZTZ.Text = "0"
+        Me.txtYZTZ.Visible = False
         '
         'Label23
         '
@@ -1497,29 +1497,29 @@ Partial Class ufrmZclist1
         Me.Label56.Text = "计入比例1:"
         Me.Label56.Visible = False
         '
-        'PointsDistributeButton
+        'btnJFFX
         '
-        Me.PointsDistributeButton.Font = New System.Drawing.Font("宋体", 9.0!)
-        Me.PointsDistributeButton.Location = New System.Drawing.Point(629, 283)
-        Me.PointsDistributeButton.Name = "PointsDistributeButton"
-        Me.PointsDistributeButton.Size = New System.Drawing.Size(25, 22)
-        Me.PointsDistributeButton.TabIndex = 539
-        Me.PointsDistributeButton.Text = "..."
-        Me.PointsDistributeButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.PointsDistributeButton.UseVisualStyleBackColor = True
-        Me.PointsDistributeButton.Visible = False
+        Me.btnJFFX.Font = New System.Drawing.Font("宋体", 9.0!)
+        Me.btnJFFX.Location = New System.Drawing.Point(629, 283)
+        Me.btnJFFX.Name = "btnJFFX"
+        Me.btnJFFX.Size = New System.Drawing.Size(25, 22)
+        Me.btnJFFX.TabIndex = 539
+        Me.btnJFFX.Text = "..."
+        Me.btnJFFX.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnJFFX.UseVisualStyleBackColor = True
+        Me.btnJFFX.Visible = False
         '
-        'PointsCategoryComboBox
+        'cmbJFLB
         '
-        Me.PointsCategoryComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.PointsCategoryComboBox.Font = New System.Drawing.Font("宋体", 11.0!)
-        Me.PointsCategoryComboBox.FormattingEnabled = True
-        Me.PointsCategoryComboBox.Location = New System.Drawing.Point(209, 369)
-        Me.PointsCategoryComboBox.Name = "PointsCategoryComboBox"
-        Me.PointsCategoryComboBox.Size = New System.Drawing.Size(62, 23)
-        Me.PointsCategoryComboBox.TabIndex = 536
-        Me.PointsCategoryComboBox.Tag = "JFLB"
-        Me.PointsCategoryComboBox.Visible = False
+        Me.cmbJFLB.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbJFLB.Font = New System.Drawing.Font("宋体", 11.0!)
+        Me.cmbJFLB.FormattingEnabled = True
+        Me.cmbJFLB.Location = New System.Drawing.Point(209, 369)
+        Me.cmbJFLB.Name = "cmbJFLB"
+        Me.cmbJFLB.Size = New System.Drawing.Size(62, 23)
+        Me.cmbJFLB.TabIndex = 536
+        Me.cmbJFLB.Tag = "JFLB"
+        Me.cmbJFLB.Visible = False
         '
         'Label14
         '
@@ -1562,15 +1562,15 @@ Partial Class ufrmZclist1
         Me.PeriodMaskedBox.Tag = "JTQJ"
         Me.PeriodMaskedBox.Visible = False
         '
-        'PeriodPriceTextBox
+        'txtJGQJ
         '
-        Me.PeriodPriceTextBox.Location = New System.Drawing.Point(591, 285)
-        Me.PeriodPriceTextBox.Name = "PeriodPriceTextBox"
-        Me.PeriodPriceTextBox.Size = New System.Drawing.Size(22, 23)
-        Me.PeriodPriceTextBox.TabIndex = 429
-        Me.PeriodPriceTextBox.Tag = "JGQJ"
-        Me.PeriodPriceTextBox.Text = "12"
-        Me.PeriodPriceTextBox.Visible = False
+        Me.txtJGQJ.Location = New System.Drawing.Point(591, 285)
+        Me.txtJGQJ.Name = "txtJGQJ"
+        Me.txtJGQJ.Size = New System.Drawing.Size(22, 23)
+        Me.txtJGQJ.TabIndex = 429
+        Me.txtJGQJ.Tag = "JGQJ"
+        Me.txtJGQJ.Text = "12"
+        Me.txtJGQJ.Visible = False
         '
         'Label31
         '
@@ -1592,16 +1592,16 @@ Partial Class ufrmZclist1
         Me.Label30.Text = "更新折旧费月份:"
         Me.Label30.Visible = False
         '
-        'PeriodTotalTextBox
+        'txtZJQJS
         '
-        Me.PeriodTotalTextBox.Enabled = False
-        Me.PeriodTotalTextBox.Location = New System.Drawing.Point(443, 301)
-        Me.PeriodTotalTextBox.Name = "PeriodTotalTextBox"
-        Me.PeriodTotalTextBox.Size = New System.Drawing.Size(19, 23)
-        Me.PeriodTotalTextBox.TabIndex = 417
-        Me.PeriodTotalTextBox.Tag = "ZJQJS"
-        Me.PeriodTotalTextBox.Text = "0"
-        Me.PeriodTotalTextBox.Visible = False
+        Me.txtZJQJS.Enabled = False
+        Me.txtZJQJS.Location = New System.Drawing.Point(443, 301)
+        Me.txtZJQJS.Name = "txtZJQJS"
+        Me.txtZJQJS.Size = New System.Drawing.Size(19, 23)
+        Me.txtZJQJS.TabIndex = 417
+        Me.txtZJQJS.Tag = "ZJQJS"
+        Me.txtZJQJS.Text = "0"
+        Me.txtZJQJS.Visible = False
         '
         'Label21
         '
@@ -1613,18 +1613,18 @@ Partial Class ufrmZclist1
         Me.Label21.Text = "更换后摊销月数:"
         Me.Label21.Visible = False
         '
-        'PaymentMethodComboBoxB
+        'cmbZJFF1
         '
-        Me.PaymentMethodComboBoxB.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.PaymentMethodComboBoxB.Enabled = False
-        Me.PaymentMethodComboBoxB.Font = New System.Drawing.Font("宋体", 11.0!)
-        Me.PaymentMethodComboBoxB.FormattingEnabled = True
-        Me.PaymentMethodComboBoxB.Location = New System.Drawing.Point(128, 283)
-        Me.PaymentMethodComboBoxB.Name = "PaymentMethodComboBoxB"
-        Me.PaymentMethodComboBoxB.Size = New System.Drawing.Size(29, 23)
-        Me.PaymentMethodComboBoxB.TabIndex = 416
-        Me.PaymentMethodComboBoxB.Tag = "ZJFF1"
-        Me.PaymentMethodComboBoxB.Visible = False
+        Me.cmbZJFF1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbZJFF1.Enabled = False
+        Me.cmbZJFF1.Font = New System.Drawing.Font("宋体", 11.0!)
+        Me.cmbZJFF1.FormattingEnabled = True
+        Me.cmbZJFF1.Location = New System.Drawing.Point(128, 283)
+        Me.cmbZJFF1.Name = "cmbZJFF1"
+        Me.cmbZJFF1.Size = New System.Drawing.Size(29, 23)
+        Me.cmbZJFF1.TabIndex = 416
+        Me.cmbZJFF1.Tag = "ZJFF1"
+        Me.cmbZJFF1.Visible = False
         '
         'Label32
         '
@@ -1657,17 +1657,17 @@ Partial Class ufrmZclist1
         Me.Label28.Text = "已计提工作量:"
         Me.Label28.Visible = False
         '
-        'PaymentMethodComboBox
+        'cmbZJFF
         '
-        Me.PaymentMethodComboBox.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.PaymentMethodComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.PaymentMethodComboBox.Font = New System.Drawing.Font("宋体", 11.0!)
-        Me.PaymentMethodComboBox.FormattingEnabled = True
-        Me.PaymentMethodComboBox.Location = New System.Drawing.Point(91, 205)
-        Me.PaymentMethodComboBox.Name = "PaymentMethodComboBox"
-        Me.PaymentMethodComboBox.Size = New System.Drawing.Size(152, 23)
-        Me.PaymentMethodComboBox.TabIndex = 399
-        Me.PaymentMethodComboBox.Tag = "ZJFF"
+        Me.cmbZJFF.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.cmbZJFF.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbZJFF.Font = New System.Drawing.Font("宋体", 11.0!)
+        Me.cmbZJFF.FormattingEnabled = True
+        Me.cmbZJFF.Location = New System.Drawing.Point(91, 205)
+        Me.cmbZJFF.Name = "cmbZJFF"
+        Me.cmbZJFF.Size = New System.Drawing.Size(152, 23)
+        Me.cmbZJFF.TabIndex = 399
+        Me.cmbZJFF.Tag = "ZJFF"
         '
         'Label27
         '
@@ -1678,18 +1678,18 @@ Partial Class ufrmZclist1
         Me.Label27.TabIndex = 410
         Me.Label27.Text = "是否折旧:"
         '
-        'TotalTextBox
+        'txtZJ
         '
-        Me.TotalTextBox.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.TotalTextBox.ForeColor = System.Drawing.Color.Crimson
-        Me.TotalTextBox.Location = New System.Drawing.Point(328, 178)
-        Me.TotalTextBox.Name = "TotalTextBox"
-        Me.TotalTextBox.ReadOnly = True
-        Me.TotalTextBox.Size = New System.Drawing.Size(152, 23)
-        Me.TotalTextBox.TabIndex = 395
-        Me.TotalTextBox.Tag = "ZJ"
-        Me.TotalTextBox.Text = "0"
-        Me.TotalTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtZJ.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.txtZJ.ForeColor = System.Drawing.Color.Crimson
+        Me.txtZJ.Location = New System.Drawing.Point(328, 178)
+        Me.txtZJ.Name = "txtZJ"
+        Me.txtZJ.ReadOnly = True
+        Me.txtZJ.Size = New System.Drawing.Size(152, 23)
+        Me.txtZJ.TabIndex = 395
+        Me.txtZJ.Tag = "ZJ"
+        Me.txtZJ.Text = "0"
+        Me.txtZJ.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label19
         '
@@ -1700,15 +1700,15 @@ Partial Class ufrmZclist1
         Me.Label19.TabIndex = 403
         Me.Label19.Text = "已累计折旧:"
         '
-        'PreviousPeriodTextBox
+        'txtYJTQJ
         '
-        Me.PreviousPeriodTextBox.Location = New System.Drawing.Point(386, 368)
-        Me.PreviousPeriodTextBox.Name = "PreviousPeriodTextBox"
-        Me.PreviousPeriodTextBox.Size = New System.Drawing.Size(19, 23)
-        Me.PreviousPeriodTextBox.TabIndex = 394
-        Me.PreviousPeriodTextBox.Tag = "YJTQJ"
-        Me.PreviousPeriodTextBox.Text = "0"
-        Me.PreviousPeriodTextBox.Visible = False
+        Me.txtYJTQJ.Location = New System.Drawing.Point(386, 368)
+        Me.txtYJTQJ.Name = "txtYJTQJ"
+        Me.txtYJTQJ.Size = New System.Drawing.Size(19, 23)
+        Me.txtYJTQJ.TabIndex = 394
+        Me.txtYJTQJ.Tag = "YJTQJ"
+        Me.txtYJTQJ.Text = "0"
+        Me.txtYJTQJ.Visible = False
         '
         'Label18
         '
@@ -1786,19 +1786,19 @@ Partial Class ufrmZclist1
         Me.Label71.TabIndex = 514
         Me.Label71.Text = "库存数量:"
         '
-        'InQuantityTextBox
+        'txtJCSL
         '
-        Me.InQuantityTextBox.BackColor = System.Drawing.SystemColors.ButtonFace
-        Me.InQuantityTextBox.ForeColor = System.Drawing.Color.Crimson
-        Me.InQuantityTextBox.Location = New System.Drawing.Point(562, 124)
-        Me.InQuantityTextBox.MaxLength = 150
-        Me.InQuantityTextBox.Name = "InQuantityTextBox"
-        Me.InQuantityTextBox.ReadOnly = True
-        Me.InQuantityTextBox.Size = New System.Drawing.Size(158, 23)
-        Me.InQuantityTextBox.TabIndex = 516
-        Me.InQuantityTextBox.Tag = "JCSL"
-        Me.InQuantityTextBox.Text = "0"
-        Me.InQuantityTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.txtJCSL.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.txtJCSL.ForeColor = System.Drawing.Color.Crimson
+        Me.txtJCSL.Location = New System.Drawing.Point(562, 124)
+        Me.txtJCSL.MaxLength = 150
+        Me.txtJCSL.Name = "txtJCSL"
+        Me.txtJCSL.ReadOnly = True
+        Me.txtJCSL.Size = New System.Drawing.Size(158, 23)
+        Me.txtJCSL.TabIndex = 516
+        Me.txtJCSL.Tag = "JCSL"
+        Me.txtJCSL.Text = "0"
+        Me.txtJCSL.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Label72
         '
@@ -2088,15 +2088,15 @@ Partial Class ufrmZclist1
         Me.Label74.TabIndex = 86
         Me.Label74.Text = "报废:"
         '
-        'ReturnPriceComboBox
+        'cmb1FHDJ
         '
-        Me.ReturnPriceComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ReturnPriceComboBox.FormattingEnabled = True
-        Me.ReturnPriceComboBox.Items.AddRange(New Object() {"", "<", "<=", "=", ">", ">="})
-        Me.ReturnPriceComboBox.Location = New System.Drawing.Point(532, 4)
-        Me.ReturnPriceComboBox.Name = "ReturnPriceComboBox"
-        Me.ReturnPriceComboBox.Size = New System.Drawing.Size(36, 22)
-        Me.ReturnPriceComboBox.TabIndex = 93
+        Me.cmb1FHDJ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb1FHDJ.FormattingEnabled = True
+        Me.cmb1FHDJ.Items.AddRange(New Object() {"", "<", "<=", "=", ">", ">="})
+        Me.cmb1FHDJ.Location = New System.Drawing.Point(532, 4)
+        Me.cmb1FHDJ.Name = "cmb1FHDJ"
+        Me.cmb1FHDJ.Size = New System.Drawing.Size(36, 22)
+        Me.cmb1FHDJ.TabIndex = 93
         '
         'Label75
         '
@@ -2216,15 +2216,15 @@ Partial Class ufrmZclist1
         Me.Label81.Text = "  "
         Me.Label81.Visible = False
         '
-        'ImportButton
+        'btnLJBX
         '
-        Me.ImportButton.Location = New System.Drawing.Point(229, 5)
-        Me.ImportButton.Name = "ImportButton"
-        Me.ImportButton.Size = New System.Drawing.Size(185, 31)
-        Me.ImportButton.TabIndex = 100
-        Me.ImportButton.Text = "查看20天内保修到期的资产"
-        Me.ImportButton.UseVisualStyleBackColor = True
-        Me.ImportButton.Visible = False
+        Me.btnLJBX.Location = New System.Drawing.Point(229, 5)
+        Me.btnLJBX.Name = "btnLJBX"
+        Me.btnLJBX.Size = New System.Drawing.Size(185, 31)
+        Me.btnLJBX.TabIndex = 100
+        Me.btnLJBX.Text = "查看20天内保修到期的资产"
+        Me.btnLJBX.UseVisualStyleBackColor = True
+        Me.btnLJBX.Visible = False
         '
         'Label82
         '
@@ -2287,25 +2287,25 @@ Partial Class ufrmZclist1
         Me.Label29.Text = "计划总工作量:"
         Me.Label29.Visible = False
         '
-        'PriorReductionText
+        'txtYCZ
         '
-        Me.PriorReductionText.Location = New System.Drawing.Point(316, 284)
-        Me.PriorReductionText.Name = "PriorReductionText"
-        Me.PriorReductionText.Size = New System.Drawing.Size(12, 23)
-        Me.PriorReductionText.TabIndex = 559
-        Me.PriorReductionText.Tag = "YCZ"
-        Me.PriorReductionText.Text = "0"
-        Me.PriorReductionText.Visible = False
+        Me.txtYCZ.Location = New System.Drawing.Point(316, 284)
+        Me.txtYCZ.Name = "txtYCZ"
+        Me.txtYCZ.Size = New System.Drawing.Size(12, 23)
+        Me.txtYCZ.TabIndex = 559
+        Me.txtYCZ.Tag = "YCZ"
+        Me.txtYCZ.Text = "0"
+        Me.txtYCZ.Visible = False
         '
-        'ReductionRateText
+        'txtCZL
         '
-        Me.ReductionRateText.Location = New System.Drawing.Point(305, 284)
-        Me.ReductionRateText.Name = "ReductionRateText"
-        Me.ReductionRateText.Size = New System.Drawing.Size(12, 23)
-        Me.ReductionRateText.TabIndex = 558
-        Me.ReductionRateText.Tag = "CZL"
-        Me.ReductionRateText.Text = "0"
-        Me.ReductionRateText.Visible = False
+        Me.txtCZL.Location = New System.Drawing.Point(305, 284)
+        Me.txtCZL.Name = "txtCZL"
+        Me.txtCZL.Size = New System.Drawing.Size(12, 23)
+        Me.txtCZL.TabIndex = 558
+        Me.txtCZL.Tag = "CZL"
+        Me.txtCZL.Text = "0"
+        Me.txtCZL.Visible = False
         '
         'Label20
         '

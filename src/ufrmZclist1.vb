@@ -35,7 +35,7 @@ Partial Public Class ufrmZclist1
     Friend WithEvents Label85 As System.Windows.Forms.Label
     Friend WithEvents Label82 As System.Windows.Forms.Label
     Friend WithEvents Label83 As System.Windows.Forms.Label
-    Friend WithEvents ImportButton As System.Windows.Forms.Button
+    Friend WithEvents btnLJBX As System.Windows.Forms.Button
     Friend WithEvents Label80 As System.Windows.Forms.Label
     Friend WithEvents Label81 As System.Windows.Forms.Label
     Friend WithEvents Label78 As System.Windows.Forms.Label
@@ -55,8 +55,8 @@ Partial Public Class ufrmZclist1
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents txtGZLALL As System.Windows.Forms.TextBox
     Friend WithEvents Label29 As System.Windows.Forms.Label
-    Friend WithEvents PriorReductionText As System.Windows.Forms.TextBox
-    Friend WithEvents ReductionRateText As System.Windows.Forms.TextBox
+    Friend WithEvents txtYCZ As System.Windows.Forms.TextBox
+    Friend WithEvents txtCZL As System.Windows.Forms.TextBox
     Friend WithEvents Label20 As System.Windows.Forms.Label
     Friend WithEvents DepreciationPeriodText As System.Windows.Forms.TextBox
     Friend WithEvents Label17 As System.Windows.Forms.Label
