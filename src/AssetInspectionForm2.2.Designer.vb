@@ -89,14 +89,14 @@ Partial Class AssetInspectionForm2
         Me.btn1BFQL = New System.Windows.Forms.Button
         Me.Label77 = New System.Windows.Forms.Label
         Me.Label78 = New System.Windows.Forms.Label
-        Me.AccumulateButton = New System.Windows.Forms.Button
+        Me.btnLJBX = New System.Windows.Forms.Button
         Me.Label82 = New System.Windows.Forms.Label
         Me.Label83 = New System.Windows.Forms.Label
         Me.Label84 = New System.Windows.Forms.Label
         Me.Label85 = New System.Windows.Forms.Label
         Me.AssetCodeBox = New System.Windows.Forms.TextBox
         Me.Label86 = New System.Windows.Forms.Label
-        Me.ReturnButton = New System.Windows.Forms.Button
+        Me.btnXcg = New System.Windows.Forms.Button
         Me.txtZCID = New System.Windows.Forms.TextBox
         Me.txtEMPID = New System.Windows.Forms.TextBox
         Me.txtEMPBH = New System.Windows.Forms.TextBox
@@ -132,7 +132,7 @@ Partial Class AssetInspectionForm2
         Me.TabPage2.Controls.Add(Me.Label69)
         Me.TabPage2.Controls.Add(Me.BorrowedCountBox)
         Me.TabPage2.Controls.Add(Me.Label4)
-        Me.TabPage2.Controls.Add(Me.ReturnButton)
+        Me.TabPage2.Controls.Add(Me.btnXcg)
         Me.TabPage2.Controls.Add(Me.txtDJ)
         Me.TabPage2.Controls.Add(Me.DepartmentCodeBox)
         Me.TabPage2.Controls.Add(Me.txtBMID)
@@ -204,7 +204,7 @@ Partial Class AssetInspectionForm2
         Me.TabPage2.Controls.SetChildIndex(Me.txtBMID, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.DepartmentCodeBox, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.txtDJ, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.ReturnButton, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.btnXcg, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label4, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.BorrowedCountBox, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label69, 0)
@@ -273,7 +273,7 @@ Partial Class AssetInspectionForm2
         Me.pnlBottomts.Controls.Add(Me.Label85)
         Me.pnlBottomts.Controls.Add(Me.Label82)
         Me.pnlBottomts.Controls.Add(Me.Label83)
-        Me.pnlBottomts.Controls.Add(Me.AccumulateButton)
+        Me.pnlBottomts.Controls.Add(Me.btnLJBX)
         Me.pnlBottomts.Controls.Add(Me.Label78)
         Me.pnlBottomts.Controls.Add(Me.Label77)
         Me.pnlBottomts.Controls.Add(Me.btn1BFQL)
@@ -1113,14 +1113,14 @@ Partial Class AssetInspectionForm2
         Me.Label78.TabIndex = 97
         Me.Label78.Text = "逾期未还"
         '
-        'AccumulateButton
+        'btnLJBX
         '
-        Me.AccumulateButton.Location = New System.Drawing.Point(160, 5)
-        Me.AccumulateButton.Name = "btnLJBX"
-        Me.AccumulateButton.Size = New System.Drawing.Size(221, 31)
-        Me.AccumulateButton.TabIndex = 100
-        Me.AccumulateButton.Text = "查看即将离职员工借用未还资产"
-        Me.AccumulateButton.UseVisualStyleBackColor = True
+        Me.btnLJBX.Location = New System.Drawing.Point(160, 5)
+        Me.btnLJBX.Name = "btnLJBX"
+        Me.btnLJBX.Size = New System.Drawing.Size(221, 31)
+        Me.btnLJBX.TabIndex = 100
+        Me.btnLJBX.Text = "查看即将离职员工借用未还资产"
+        Me.btnLJBX.UseVisualStyleBackColor = True
         '
         'Label82
         '
@@ -1181,17 +1181,17 @@ Partial Class AssetInspectionForm2
         Me.Label86.TabIndex = 558
         Me.Label86.Text = "资产编号:"
         '
-        'ReturnButton
+        'btnXcg
         '
-        Me.ReturnButton.Font = New System.Drawing.Font("宋体", 9.0!)
-        Me.ReturnButton.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.ReturnButton.Location = New System.Drawing.Point(170, 96)
-        Me.ReturnButton.Name = "btnXcg"
-        Me.ReturnButton.Size = New System.Drawing.Size(87, 25)
-        Me.ReturnButton.TabIndex = 559
-        Me.ReturnButton.Text = "选择借用人"
-        Me.ReturnButton.TextAlign = System.Drawing.ContentAlignment.BottomCenter
-        Me.ReturnButton.UseVisualStyleBackColor = True
+        Me.btnXcg.Font = New System.Drawing.Font("宋体", 9.0!)
+        Me.btnXcg.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.btnXcg.Location = New System.Drawing.Point(170, 96)
+        Me.btnXcg.Name = "btnXcg"
+        Me.btnXcg.Size = New System.Drawing.Size(87, 25)
+        Me.btnXcg.TabIndex = 559
+        Me.btnXcg.Text = "选择借用人"
+        Me.btnXcg.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnXcg.UseVisualStyleBackColor = True
         '
         'txtZCID
         '

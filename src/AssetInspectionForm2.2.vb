@@ -312,7 +312,7 @@ Partial Public Class AssetInspectionForm2
     End Sub
 
     '离职人员
-    Private Sub btnLJBX_Click(sender As System.Object, e As System.EventArgs) Handles AccumulateButton.Click
+    Private Sub btnLJBX_Click(sender As System.Object, e As System.EventArgs) Handles btnLJBX.Click
         ' The same open-loan filter, narrowed to borrowers whose Employees row has a leaving date
         ' filled in.
         Buildwhe = "(isnull(JYSL,0)>isnull(GHSL,0)) and (EMPID in (select SYSBH from Employees where (ZZZT=N'在职') and (isnull(離職日期,'')<>'')))"

@@ -4,7 +4,7 @@ Imports MicoLibrary.sysUtils
 Partial Public Class AssetInspectionForm2
     Inherits ufrmTabOne
 
-    Private Sub btnXcg_Click(sender As System.Object, e As System.EventArgs) Handles ReturnButton.Click
+    Private Sub btnXcg_Click(sender As System.Object, e As System.EventArgs) Handles btnXcg.Click
         Dim fg As New ufrmShowtip
         fg.thisCheck = False
         fg.thisImport = True

@@ -101,14 +101,14 @@ Partial Class AssetInspectionForm2
     Friend WithEvents Label85 As System.Windows.Forms.Label
     Friend WithEvents Label82 As System.Windows.Forms.Label
     Friend WithEvents Label83 As System.Windows.Forms.Label
-    Friend WithEvents AccumulateButton As System.Windows.Forms.Button
+    Friend WithEvents btnLJBX As System.Windows.Forms.Button
     Friend WithEvents Label78 As System.Windows.Forms.Label
     Friend WithEvents Label77 As System.Windows.Forms.Label
     Friend WithEvents btn1BFQL As System.Windows.Forms.Button
     Friend WithEvents AssetCodeBox As System.Windows.Forms.TextBox
     Friend WithEvents Label86 As System.Windows.Forms.Label
     Friend WithEvents Label87 As System.Windows.Forms.Label
-    Friend WithEvents ReturnButton As System.Windows.Forms.Button
+    Friend WithEvents btnXcg As System.Windows.Forms.Button
     Friend WithEvents txtZCID As System.Windows.Forms.TextBox
     Friend WithEvents txtEMPID As System.Windows.Forms.TextBox
     Friend WithEvents txtEMPBH As System.Windows.Forms.TextBox

@@ -107,7 +107,7 @@ Public Class LoanRepairScrapTests
           Private Shared Sub NewLoan(ByVal frm As AssetInspectionForm2, ByVal zcbh As String, ByVal emp As String, ByVal qty As String)
               frm.btnAdd.PerformClick()
               Pick(frm, "btnCopy", "资产编号", zcbh)
-              If emp <> "" Then Pick(frm, "ReturnButton", "姓名", emp)
+              If emp <> "" Then Pick(frm, "btnXcg", "姓名", emp)
               Box(frm, "BorrowedCountBox").Text = qty
               Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
               Save(frm)
@@ -164,7 +164,7 @@ Public Class LoanRepairScrapTests
             Assert.Equal(3, frm.dgvView.Rows.Count)
             Click(frm, "btn1BFQL")
             Assert.Equal(2, frm.dgvView.Rows.Count)
-            Click(frm, "AccumulateButton")
+            Click(frm, "btnLJBX")
             Assert.Equal("李四", readValue(frm.dgvView.Rows.Cast(Of DataGridViewRow).Single.Cells("EMPMC").Value, ""))
             OpenRow(frm, "JHBH", "000001002")
             Box(frm, "BorrowedCountBox").Text = "2"
@@ -302,7 +302,7 @@ Public Class LoanRepairScrapTests
         Using boxes As New MsgBoxes
             Dim frm = Shown(New AssetInspectionForm2, "210021")
             NewLoan(frm, "A001", "", "2")
-            Pick(frm, "ReturnButton", "姓名", "张三")
+            Pick(frm, "btnXcg", "姓名", "张三")
             Box(frm, "BorrowedCountBox").Text = "6"
             Ui.Invoke(frm, "txtJYSL_Leave", frm, EventArgs.Empty)
             Assert.Equal("0", Box(frm, "BorrowedCountBox").Text)
