@@ -69,7 +69,7 @@ Partial Class ufrmZclist2
         Me.btnCopy = New System.Windows.Forms.Button()
         Me.tvData = New System.Windows.Forms.TreeView()
         Me.Label63 = New System.Windows.Forms.Label()
-        Me.ClassComboBox = New System.Windows.Forms.ComboBox()
+        Me.cmb1JTZJ = New System.Windows.Forms.ComboBox()
         Me.DepreciationComboBox = New System.Windows.Forms.ComboBox()
         Me.Label64 = New System.Windows.Forms.Label()
         Me.btnXlb = New System.Windows.Forms.Button()
@@ -197,7 +197,7 @@ Partial Class ufrmZclist2
         Me.Label86 = New System.Windows.Forms.Label()
         Me.btnXcg = New System.Windows.Forms.Button()
         Me.btnJTQJ = New System.Windows.Forms.Button()
-        Me.DateTextBox = New System.Windows.Forms.TextBox()
+        Me.txtJTQJ = New System.Windows.Forms.TextBox()
         Me.Label46 = New System.Windows.Forms.Label()
         Me.Label25 = New System.Windows.Forms.Label()
         Me.Label30 = New System.Windows.Forms.Label()
@@ -239,7 +239,7 @@ Partial Class ufrmZclist2
         '
         Me.TabPage2.Controls.Add(Me.picPhoto)
         Me.TabPage2.Controls.Add(Me.btnJTQJ)
-        Me.TabPage2.Controls.Add(Me.DateTextBox)
+        Me.TabPage2.Controls.Add(Me.txtJTQJ)
         Me.TabPage2.Controls.Add(Me.Label46)
         Me.TabPage2.Controls.Add(Me.btnXcg)
         Me.TabPage2.Controls.Add(Me.txtSSCZ)
@@ -369,7 +369,7 @@ Partial Class ufrmZclist2
         Me.TabPage2.Controls.SetChildIndex(Me.txtSSCZ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnXcg, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.Label46, 0)
-        Me.TabPage2.Controls.SetChildIndex(Me.DateTextBox, 0)
+        Me.TabPage2.Controls.SetChildIndex(Me.txtJTQJ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.btnJTQJ, 0)
         Me.TabPage2.Controls.SetChildIndex(Me.picPhoto, 0)
         '
@@ -402,7 +402,7 @@ Partial Class ufrmZclist2
         Me.pnlBottom.Controls.Add(Me.Label40)
         Me.pnlBottom.Controls.Add(Me.DepreciationComboBox)
         Me.pnlBottom.Controls.Add(Me.Label64)
-        Me.pnlBottom.Controls.Add(Me.ClassComboBox)
+        Me.pnlBottom.Controls.Add(Me.cmb1JTZJ)
         Me.pnlBottom.Controls.Add(Me.Label63)
         Me.pnlBottom.Controls.Add(Me.chkView)
         Me.pnlBottom.Size = New System.Drawing.Size(985, 54)
@@ -417,7 +417,7 @@ Partial Class ufrmZclist2
         Me.pnlBottom.Controls.SetChildIndex(Me.btnAdvance, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.chkView, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label63, 0)
-        Me.pnlBottom.Controls.SetChildIndex(Me.ClassComboBox, 0)
+        Me.pnlBottom.Controls.SetChildIndex(Me.cmb1JTZJ, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label64, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.DepreciationComboBox, 0)
         Me.pnlBottom.Controls.SetChildIndex(Me.Label40, 0)
@@ -1085,15 +1085,15 @@ Partial Class ufrmZclist2
         Me.Label63.TabIndex = 78
         Me.Label63.Text = "是否折旧:"
         '
-        'ClassComboBox
+        'cmb1JTZJ
         '
-        Me.ClassComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ClassComboBox.FormattingEnabled = True
-        Me.ClassComboBox.Items.AddRange(New Object() {"全部", "计提", "不计提"})
-        Me.ClassComboBox.Location = New System.Drawing.Point(280, 4)
-        Me.ClassComboBox.Name = "ClassComboBox"
-        Me.ClassComboBox.Size = New System.Drawing.Size(94, 22)
-        Me.ClassComboBox.TabIndex = 79
+        Me.cmb1JTZJ.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmb1JTZJ.FormattingEnabled = True
+        Me.cmb1JTZJ.Items.AddRange(New Object() {"全部", "计提", "不计提"})
+        Me.cmb1JTZJ.Location = New System.Drawing.Point(280, 4)
+        Me.cmb1JTZJ.Name = "cmb1JTZJ"
+        Me.cmb1JTZJ.Size = New System.Drawing.Size(94, 22)
+        Me.cmb1JTZJ.TabIndex = 79
         '
         'DepreciationComboBox
         '
@@ -2476,13 +2476,13 @@ Partial Class ufrmZclist2
         Me.btnJTQJ.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.btnJTQJ.UseVisualStyleBackColor = True
         '
-        'DateTextBox
+        'txtJTQJ
         '
-        Me.DateTextBox.Location = New System.Drawing.Point(562, 205)
-        Me.DateTextBox.Name = "DateTextBox"
-        Me.DateTextBox.Size = New System.Drawing.Size(157, 23)
-        Me.DateTextBox.TabIndex = 561
-        Me.DateTextBox.Tag = "JTQJ"
+        Me.txtJTQJ.Location = New System.Drawing.Point(562, 205)
+        Me.txtJTQJ.Name = "txtJTQJ"
+        Me.txtJTQJ.Size = New System.Drawing.Size(157, 23)
+        Me.txtJTQJ.TabIndex = 561
+        Me.txtJTQJ.Tag = "JTQJ"
         '
         'Label46
         '

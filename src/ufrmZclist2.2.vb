@@ -45,7 +45,7 @@ Partial Public Class ufrmZclist2
         cmbJJYT.SelectedIndex = IIf(cmbJJYT.Items.Count > 0, 0, cmbJJYT.SelectedIndex)
         cmbBDFS.SelectedIndex = IIf(cmbBDFS.Items.Count > 0, 0, cmbBDFS.SelectedIndex)
         MastExp1.Text = mm
-        DateTextBox.Text = Format(Date.Today, "yyyy-MM-dd")
+        txtJTQJ.Text = Format(Date.Today, "yyyy-MM-dd")
         txtRZRQ.Text = Format(Date.Today, "yyyy-MM-dd")
         ' A card that has not been saved yet cannot be recounted.
         btnRecount.Enabled = False
@@ -132,7 +132,7 @@ Partial Public Class ufrmZclist2
             sysUtils.ReadChild(Me.tvData.Nodes, 0, "vTbzctyp")
             If Not tvData.TopNode Is Nothing Then tvData.TopNode.Expand()
         End If
-        ClassComboBox.SelectedIndex = IIf(ClassComboBox.Items.Count > 0, 0, ClassComboBox.SelectedIndex)
+        cmb1JTZJ.SelectedIndex = IIf(cmb1JTZJ.Items.Count > 0, 0, cmb1JTZJ.SelectedIndex)
         ' Load appends the all-entry last, so the last index selects it by default.
         DepreciationComboBox.SelectedIndex = IIf(DepreciationComboBox.Items.Count > 0, DepreciationComboBox.Items.Count - 1, DepreciationComboBox.SelectedIndex)
 

@@ -59,7 +59,7 @@ Partial Class ufrmZclist2
     Friend WithEvents tvData As System.Windows.Forms.TreeView
     Friend WithEvents DepreciationComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents Label64 As System.Windows.Forms.Label
-    Friend WithEvents ClassComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents cmb1JTZJ As System.Windows.Forms.ComboBox
     Friend WithEvents Label63 As System.Windows.Forms.Label
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents tabD1 As System.Windows.Forms.TabPage

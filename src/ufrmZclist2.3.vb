@@ -70,9 +70,9 @@ Partial Public Class ufrmZclist2
         WherTxt = ""
         ' Only index 1 (JTZJ = 1) and index 2 (JTZJ = 0) filter. With isnull, rows whose JTZJ is
         ' null count as 0. Any other index adds no condition.
-        If Me.ClassComboBox.SelectedIndex = 1 Then
+        If Me.cmb1JTZJ.SelectedIndex = 1 Then
             WherTxt = "(isnull(JTZJ,0)=1)"
-        ElseIf Me.ClassComboBox.SelectedIndex = 2 Then
+        ElseIf Me.cmb1JTZJ.SelectedIndex = 2 Then
             WherTxt = "(isnull(JTZJ,0)=0)"
         End If
         edtForm.Buildwhe = edtForm.Buildwhe & returnStr((WherTxt.Trim = ""), "", " and (" & WherTxt & ")")

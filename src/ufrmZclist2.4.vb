@@ -128,7 +128,7 @@ Partial Public Class ufrmZclist2
         oDR("ZJQJ") = IIf(txtZJQJ.Text = "", "0", txtZJQJ.Text)
         oDR("YJTQJ") = IIf(txtYJTQJ.Text = "", "0", txtYJTQJ.Text)
         oDR("ZJFF") = cmbZJFF.Text.Trim
-        oDR("JTQJ") = IIf(DateTextBox.Text = "", "0", DateTextBox.Text)
+        oDR("JTQJ") = IIf(txtJTQJ.Text = "", "0", txtJTQJ.Text)
         oDR("JGQJ") = IIf(txtJGQJ.Text = "", "0", txtJGQJ.Text)
         oDR("ZJFF1") = cmbZJFF1.Text.Trim
         oDR("ZJQJS") = IIf(txtZJQJS.Text = "", "0", txtZJQJS.Text)

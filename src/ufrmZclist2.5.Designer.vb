@@ -50,7 +50,7 @@ Partial Class ufrmZclist2
     Friend WithEvents Label39 As System.Windows.Forms.Label
     Friend WithEvents Label43 As System.Windows.Forms.Label
     Friend WithEvents btnJTQJ As System.Windows.Forms.Button
-    Friend WithEvents DateTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents txtJTQJ As System.Windows.Forms.TextBox
     Friend WithEvents Label46 As System.Windows.Forms.Label
     Friend WithEvents Label57 As System.Windows.Forms.Label
     Friend WithEvents Label62 As System.Windows.Forms.Label

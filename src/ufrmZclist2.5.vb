@@ -243,7 +243,7 @@ Partial Public Class ufrmZclist2
     ''' Digit keys open the date picker through showDat instead of typing, and Backspace clears the
     ''' whole date. The box holds only a picked date or nothing.
     ''' </summary>
-    Private Sub DelDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRZRQ.KeyPress, txtSYRQ.KeyPress, DateTextBox.KeyPress
+    Private Sub DelDate_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtRZRQ.KeyPress, txtSYRQ.KeyPress, txtJTQJ.KeyPress
         If e.KeyChar = Chr(8) Then
             DirectCast(sender, TextBox).Text = ""
             e.Handled = False
@@ -286,7 +286,7 @@ Partial Public Class ufrmZclist2
     ''' Non-empty text that is not exactly 10 characters (yyyy-MM-dd) is cleared. Only the length is
     ''' checked.
     ''' </summary>
-    Private Sub leaveDate_Leave(sender As Object, e As EventArgs) Handles txtSYRQ.Leave, DateTextBox.Leave, txtRZRQ.Leave
+    Private Sub leaveDate_Leave(sender As Object, e As EventArgs) Handles txtSYRQ.Leave, txtJTQJ.Leave, txtRZRQ.Leave
         If DirectCast(sender, TextBox).Text.Length <> 10 And DirectCast(sender, TextBox).Text.Trim <> "" Then
             MsgBox(readValue("日期格式不正确(正确格式:xxxx-xx-xx),请点击栏位旁边的三角按钮重新选择日期", ShowTyp))
             DirectCast(sender, TextBox).Text = ""

@@ -240,7 +240,7 @@ Partial Public Class ufrmZclist2
     End Sub
 
     Private Sub btnJTQJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJTQJ.Click
-        showDat(DateTextBox)
+        showDat(txtJTQJ)
     End Sub
 
 End Class
