@@ -1,4 +1,0 @@
-Partial Class AssetInspectionForm2
-    Inherits RALBETRA.ufrmTabOne
-
-End Class
