@@ -81,7 +81,7 @@ Partial Public Class AssetInspectionForm2
 
             ' The grid row is updated in place to match the saved values instead of being
             ' reloaded.
-            dgvView.CurrentRow.Cells("GHSL").Value = (dgvView.CurrentRow.Cells("GHSL").Value + CDbl(sysUtils.pubStrTmp1)).ToString  '归还数量
+            dgvView.CurrentRow.Cells("GHSL").Value = (CDbl(st2) + CDbl(sysUtils.pubStrTmp1)).ToString  '归还数量
             dgvView.CurrentRow.Cells("WGHSL").Value = sysUtils.pubStrTmp2  '未归还数量
             dgvView.CurrentRow.Cells("GHMC").Value = sysUtils.pubEmpNam
         End If

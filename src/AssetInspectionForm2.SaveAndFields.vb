@@ -336,9 +336,9 @@ Partial Public Class AssetInspectionForm2
         ' Pink marks a loan not fully returned whose return date is today or earlier. The dates
         ' are yyyy-MM-dd text, so comparing the strings follows date order. Fully returned rows
         ' are Khaki.
-        If dgvView.Rows(e.RowIndex).Cells("JYSL").Value > dgvView.Rows(e.RowIndex).Cells("GHSL").Value And sysUtils.readValue(dgvView.Rows(e.RowIndex).Cells("GHRQ").Value, "") <= Format(Date.Today, "yyyy-MM-dd") Then
+        If dgvView.Rows(e.RowIndex).Cells("JYSL").Value > IIf(IsDBNull(dgvView.Rows(e.RowIndex).Cells("GHSL").Value), 0, dgvView.Rows(e.RowIndex).Cells("GHSL").Value) And sysUtils.readValue(dgvView.Rows(e.RowIndex).Cells("GHRQ").Value, "") <= Format(Date.Today, "yyyy-MM-dd") Then
             e.CellStyle.BackColor = Color.Pink
-        ElseIf dgvView.Rows(e.RowIndex).Cells("JYSL").Value = dgvView.Rows(e.RowIndex).Cells("GHSL").Value Then
+        ElseIf dgvView.Rows(e.RowIndex).Cells("JYSL").Value = IIf(IsDBNull(dgvView.Rows(e.RowIndex).Cells("GHSL").Value), 0, dgvView.Rows(e.RowIndex).Cells("GHSL").Value) Then
             e.CellStyle.BackColor = Color.Khaki
         End If
 

@@ -154,6 +154,15 @@ Public Class LoanRepairScrapTests
             Assert.Equal("", boxes.All)
             frm.Close()
         End Using
+        ' a loan whose returned quantity is still empty
+        Seed(LoanSql(1001, 101, 2, 3, 0) & "update tbzcjc set ghsl=null;")
+        Using boxes As New MsgBoxes
+            Dim frm = Shown(New AssetInspectionForm2, "210021")
+            OpenRow(frm, "JHBH", "000001001")
+            ReturnItems(frm, "1")
+            Assert.Equal("1", readValue(frm.dgvView.CurrentRow.Cells("GHSL").Value, ""))
+            frm.Close()
+        End Using
     End Sub
 
     <Fact>
