@@ -208,8 +208,8 @@ Partial Public Class ufrmFindOne
         Friend Function ModWidth(ByVal dgvTmp As DataGridView, ByVal intCol As Short)
             Dim StrTmp1 As String
             StrTmp1 = InputBox(readValue("請輸入新列寬：", ShowTyp), readValue("輸入", ShowTyp), dgvTmp.Columns(intCol).Width.ToString)
-            ' The text is converted to a number implicitly, so input that is not numeric throws.
-            If StrTmp1.Trim <> "" Then dgvTmp.Columns(intCol).Width = StrTmp1.Trim : Return True
+            ' Blank input, Cancel or input that is not numeric leaves the width unchanged.
+            If IsNumeric(StrTmp1.Trim) Then dgvTmp.Columns(intCol).Width = StrTmp1.Trim : Return True
             Return False
         End Function
 
@@ -226,10 +226,11 @@ Partial Public Class ufrmFindOne
 
         Friend Function ModShow(ByVal dgvTmp As DataGridView, ByVal intCol As Short)
             Dim StrTmp1 As String
-            ' Users enter a 1-based position. Entering 3 sets DisplayIndex 2, and 0 or less is
-            ' held at 0.
+            ' Users enter a 1-based position. Entering 3 sets DisplayIndex 2, 0 or less is held at
+            ' 0 and a position past the last column at the last; input that is not numeric
+            ' changes nothing.
             StrTmp1 = InputBox(readValue("請輸入列顯示的新順序號(比如想顯示為第3列，則在下面輸入數字3即可)：", ShowTyp), readValue("輸入", ShowTyp), (dgvTmp.Columns(intCol).DisplayIndex + 1).ToString)
-            If StrTmp1.Trim <> "" Then dgvTmp.Columns(intCol).DisplayIndex = Math.Max(CInt(StrTmp1) - 1, 0) : Return True
+            If IsNumeric(StrTmp1.Trim) Then dgvTmp.Columns(intCol).DisplayIndex = Math.Min(Math.Max(CInt(StrTmp1) - 1, 0), dgvTmp.ColumnCount - 1) : Return True
             Return False
         End Function
 

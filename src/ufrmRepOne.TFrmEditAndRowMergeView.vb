@@ -192,10 +192,10 @@ Partial Public Class ufrmRepOne
         Friend Function ModWidth(ByVal dgvTmp As DataGridView, ByVal intCol As Short)
             Dim strTitle As String
 
-            ' InputBox returns "" when cancelled, so the width stays unchanged. Any non-numeric
-            ' entry makes CInt throw.
+            ' InputBox returns "" when cancelled, so the width stays unchanged, as it does for any
+            ' non-numeric entry.
             strTitle = InputBox(readValue("請輸入新列寬：", ShowTyp), readValue("輸入", ShowTyp), dgvTmp.Columns.Item(intCol).Width.ToString)
-            If ((strTitle.Trim) <> "") Then
+            If IsNumeric(strTitle.Trim) Then
                 dgvTmp.Columns.Item(intCol).Width = CInt(strTitle.Trim)
                 Return True
             Else
@@ -222,10 +222,11 @@ Partial Public Class ufrmRepOne
             Dim strTitle As String
 
             ' The user gives a 1-based position and DisplayIndex is 0-based, so an entry of 3
-            ' becomes 2. A value outside the column range throws.
+            ' becomes 2. A value outside the column range is held to the first or last position,
+            ' and a non-numeric one changes nothing.
             strTitle = InputBox(readValue("請輸入列顯示的新順序號(比如想顯示為第3列，則在下面輸入數字3即可)：", ShowTyp), readValue("輸入", ShowTyp), (dgvTmp.Columns.Item(intCol).DisplayIndex + 1).ToString)
-            If ((strTitle.Trim) <> "") Then
-                dgvTmp.Columns.Item(intCol).DisplayIndex = CInt(strTitle) - 1
+            If IsNumeric(strTitle.Trim) Then
+                dgvTmp.Columns.Item(intCol).DisplayIndex = Math.Min(Math.Max(CInt(strTitle) - 1, 0), dgvTmp.ColumnCount - 1)
                 Return True
             Else
                 Return False

@@ -436,6 +436,17 @@ Public Class DepreciationTests
                     frm.tsmExcel.PerformClick()
                     Assert.Equal(1, dlg.Count)
                 End Using
+                ' a column width or position that is not a number leaves the column as it is
+                Dim col As DataGridViewColumn = frm.ReportGrid.Columns(frm.ReportGrid.CurrentCell.ColumnIndex)
+                Dim intWas() As Integer = {col.Width, col.DisplayIndex}
+                Using dlg As New OnDialog(Of Form)(Sub(f)
+                                                       f.Controls.OfType(Of TextBox).First.Text = "abc"
+                                                       f.AcceptButton.PerformClick()
+                                                   End Sub, "Form")
+                    frm.tsmModWidth.PerformClick()
+                    frm.tsmShowOrder.PerformClick()
+                End Using
+                Assert.Equal(intWas, {col.Width, col.DisplayIndex})
                 frm.cmsMenu.Close()
                 Assert.Contains("执行资料的更新保存操作", IO.File.ReadAllText(file))
                 Assert.Contains("已导出到", boxes.All)

@@ -426,6 +426,18 @@ Public Class FindOneTests
         Dim col As DataGridViewColumn = frm.dgvView.Columns("部門名稱")
         Assert.Equal({"部门", "123", "True"}, {col.HeaderText, col.Width.ToString, col.Frozen.ToString})
         Assert.True(col.DisplayIndex < 2)
+        ' a width or a position that is not a number leaves the column as it is
+        Dim other As DataGridViewColumn = frm.dgvView.Columns(frm.dgvView.ColumnCount - 2)
+        frm.dgvView.CurrentCell = frm.dgvView.Rows(0).Cells(other.Index)
+        Dim intWas() As Integer = {other.Width, other.DisplayIndex}
+        Using boxes As New MsgBoxes, dlg As New OnDialog(Of Form)(Sub(f)
+                                                                      f.Controls.Cast(Of Control).OfType(Of TextBox).First.Text = "abc"
+                                                                      f.AcceptButton.PerformClick()
+                                                                  End Sub, InputBoxType)
+            MenuClick(frm.tsmModWidth)
+            MenuClick(frm.tsmShowOrder)
+        End Using
+        Assert.Equal(intWas, {other.Width, other.DisplayIndex})
         Using boxes As New MsgBoxes
             boxes.Answers.Enqueue(DialogResult.Yes)
             MenuClick(frm.tsmFormat)
