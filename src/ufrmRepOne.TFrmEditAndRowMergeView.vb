@@ -338,7 +338,7 @@ Partial Public Class ufrmRepOne
 
                 Dim linepen As New Pen(backBrush)
                 Dim cellContent As String = CType(e.Value, String)
-                Dim previewContent As String = CType(Me.CurrentRow.Cells(e.ColumnIndex).Value, String)
+                Dim previewContent As String = CType(Me.CurrentRow?.Cells(e.ColumnIndex).Value, String)
 
                 ' Counts equal values downward from this row, including the row itself, and stops
                 ' at a null or a different value.
@@ -362,9 +362,13 @@ Partial Public Class ufrmRepOne
                     End If
 
                 Next
-                ' Counts equal values upward from this row, including the row itself.
+                ' Counts equal values upward from this row, including the row itself, and stops
+                ' at a null or a different value.
                 For RowIndex As Integer = e.RowIndex To 0 Step -1
 
+                    If Me.Rows(RowIndex).Cells(e.ColumnIndex).Value Is Nothing Then
+                        Exit For
+                    End If
                     If Me.Rows(RowIndex).Cells(e.ColumnIndex).Value.ToString.Equals(cellContent) Then
                         i += 1
                         If Not e.RowIndex = RowIndex Then
